@@ -1,0 +1,77 @@
+Partial Class Options
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents ckbGraphPropOnTop As System.Windows.Forms.CheckBox
+    Friend WithEvents ckbRowStart0 As System.Windows.Forms.CheckBox
+    Friend WithEvents GroupBox18 As System.Windows.Forms.GroupBox
+    Friend WithEvents ckbDigiHoldLastSample As System.Windows.Forms.CheckBox
+    Friend WithEvents ckbDigiBoldLow As System.Windows.Forms.CheckBox
+    Friend WithEvents ckbDigiShowLeadingZeros As System.Windows.Forms.CheckBox
+    Friend WithEvents ckbDigiShowBase As System.Windows.Forms.CheckBox
+    Friend WithEvents ckbMajorHgrid As System.Windows.Forms.CheckBox
+    Friend WithEvents ckbMajorVgrid As System.Windows.Forms.CheckBox
+    Friend WithEvents ckbMinorHgrid As System.Windows.Forms.CheckBox
+    Friend WithEvents ckbMinorVgrid As System.Windows.Forms.CheckBox
+    Friend WithEvents ckbGridStyleDashed As System.Windows.Forms.CheckBox
+    Friend WithEvents ckbFrameGraph As System.Windows.Forms.CheckBox
+    Friend WithEvents ckbShowScriptProgress As System.Windows.Forms.CheckBox
+    Friend WithEvents ckbShowMouseCoordinates As System.Windows.Forms.CheckBox
+    Friend WithEvents ckbSynchXmargins As System.Windows.Forms.CheckBox
+    Friend WithEvents ckbApplyFontSizeToCursorLength As System.Windows.Forms.CheckBox
+    Friend WithEvents ckbApplyLineWidthToCursorWidth As System.Windows.Forms.CheckBox
+    Friend WithEvents GroupBox19 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox20 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox27 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox26 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox25 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox24 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox21 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox23 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox22 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox4 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox28 As System.Windows.Forms.GroupBox
+    Friend WithEvents GraphAdvanced As System.Windows.Forms.TabPage
+    Friend WithEvents GroupBox29 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox30 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox32 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox33 As System.Windows.Forms.GroupBox
+    Friend WithEvents cmbGraphType As System.Windows.Forms.ComboBox
+    Friend WithEvents GroupBox36 As System.Windows.Forms.GroupBox
+    Friend WithEvents cmbDigitalDisplayType As System.Windows.Forms.ComboBox
+    Friend WithEvents Label45 As System.windows.forms.Label
+    Friend WithEvents Label46 As System.windows.forms.Label
+    Friend WithEvents txtDigitalThreshold As System.Windows.Forms.TextBox
+    Friend WithEvents ckbAskBeforeLoadNew As System.Windows.Forms.CheckBox
+    Friend WithEvents ckbFrozenWindowsFrameless As System.Windows.Forms.CheckBox
+    Friend WithEvents ckbSaveFreezeState As System.Windows.Forms.CheckBox
+    Friend WithEvents ckbUnitsAtAxis As System.Windows.Forms.CheckBox
+    Friend WithEvents ckbFreezeWindowsAfterArrange As System.Windows.Forms.CheckBox
+    Friend WithEvents GroupBox38 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox37 As System.Windows.Forms.GroupBox
+    Friend WithEvents cmbMinorGridWidth As System.Windows.Forms.ComboBox
+    Friend WithEvents cmbMajorGridWidth As System.Windows.Forms.ComboBox
+    Protected Friend WithEvents Label47 As System.Windows.Forms.Label
+    Protected Friend WithEvents Label48 As System.Windows.Forms.Label
+    Friend WithEvents GroupBox11 As System.Windows.Forms.GroupBox
+    Friend WithEvents nudMinGridDistY As System.Windows.Forms.NumericUpDown
+    Friend WithEvents nudMinGridDistX As System.Windows.Forms.NumericUpDown
+    Friend WithEvents Label52 As System.Windows.Forms.Label
+    Friend WithEvents Label50 As System.Windows.Forms.Label
+    Friend WithEvents Label51 As System.Windows.Forms.Label
+    Friend WithEvents Label49 As System.Windows.Forms.Label
+    Friend WithEvents GroupBox31 As System.Windows.Forms.GroupBox
+    Friend WithEvents ckbNoSizeChangeExtension As System.Windows.Forms.CheckBox
+    Friend WithEvents cmbUnitWrapper As System.Windows.Forms.ComboBox
+    Friend WithEvents Label53 As System.Windows.Forms.Label
+    Friend WithEvents ckbSmartSelectCursorPropertiesTab As System.Windows.Forms.CheckBox
+    Friend WithEvents ckbTransparentMarkers As System.Windows.Forms.CheckBox
+    Friend WithEvents ckbRememberDialogPosition As System.Windows.Forms.CheckBox
+    Friend WithEvents ckbAutoScaleReloadSingleCurve As System.Windows.Forms.CheckBox
+    Friend WithEvents ckbAutoScaleAutoReloadCurves As System.Windows.Forms.CheckBox
+    Friend WithEvents cmbAutoDecimalPlaces As System.Windows.Forms.ComboBox
+    Friend WithEvents Label55 As System.Windows.Forms.Label
+    Friend WithEvents ckbMouseWheelCenters As System.Windows.Forms.CheckBox
+    Friend WithEvents ckbDigiAutoDecreaseWordFont As System.Windows.Forms.CheckBox
+    Friend WithEvents Label54 As System.Windows.Forms.Label
+    Friend WithEvents cmbXYgraphContextMenu As System.Windows.Forms.ComboBox
+End Class
