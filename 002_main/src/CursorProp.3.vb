@@ -58,7 +58,7 @@ Partial Public Class CursorProp
 
 
         ' Without a tab or a plot, everything is disabled and the method returns before
-        ' InitValueSets is set. The controls keep whatever values they last showed.
+        ' updatingControls is set. The controls keep whatever values they last showed.
         If (main.ActiveTab Is Nothing) Or (main.activeXYplot Is Nothing) Then 'no selected tabpage in tabcontrol
             SetAllEnabled(False, False, True)
             txtWindowName.Enabled = False
@@ -79,7 +79,7 @@ Partial Public Class CursorProp
         ' filled below would write its value back into the cursor and call getValuesFromGraph
         ' again. It is cleared only at the end of this method, so an early Return before this
         ' point leaves it untouched.
-        InitValueSets = True
+        updatingControls = True
 
         cmbCurve.Items.Clear() 'remove all previous items
         ' The combo lists only visible curves, so its index differs from the CurveList index. This
@@ -226,7 +226,7 @@ Partial Public Class CursorProp
         Try
             cmbLabelDigits.Text = xyplotTab.ActiveCursor.labelDigits.ToString
         Catch ex As Exception
-            MsgBox("Cant convert digits " & xyplotTab.ActiveCursor.labelFontSize.ToString)
+            MsgBox("Cant convert digits " & xyplotTab.ActiveCursor.labelDigits.ToString)
         End Try
 
         ' The cross label is drawn in the cursor colour, but a white cross would not show on the
@@ -251,10 +251,8 @@ Partial Public Class CursorProp
         xyplotTab = Nothing
 
 
-        UpdateCursorLabelsTextInfo()
-        InitValueSets = False
-        OKtoCheckLimits = True
-        OkToEnter = True
+        UpdateCursorInfoBoxes()
+        updatingControls = False
 
         ' This redraws the cursors after the settings have been read into the dialog.
         main.UpdateCursors()
@@ -417,7 +415,7 @@ Partial Public Class CursorProp
         If main.ActiveTab() Is Nothing Then Return
         ' Changes caused by getValuesFromGraph filling the box must not be written back to the
         ' cursor.
-        If InitValueSets Then Exit Sub
+        If updatingControls Then Exit Sub
         main.ActiveTab.ActiveCursor.showlabel = ckbShowLabel.Checked
         main.UpdateCursors(main.ActiveTab)
         ' The refresh is needed because the enabled state of all label options depends on
@@ -429,7 +427,7 @@ Partial Public Class CursorProp
                                           ByVal eventArgs As System.EventArgs) _
         Handles ckbVisible.CheckedChanged
         If main.ActiveTab() Is Nothing Then Return
-        If InitValueSets Then Return
+        If updatingControls Then Return
         main.ActiveTab.ActiveCursor.visible = ckbVisible.Checked
         main.UpdateCursors(main.ActiveTab)
         ' The refresh is needed because visibility decides which controls are enabled.
@@ -482,7 +480,7 @@ Partial Public Class CursorProp
 
             ' The cursor moves within its current sweep, so a peak search never changes the sweep.
             .ActiveCursor.MoveToXvalueInSweep(xpos, .ActiveCursor.sweep)
-            UpdateCursorLabelsTextInfo()
+            UpdateCursorInfoBoxes()
         End With
         main.UpdateCursors(main.ActiveTab)
         Me.getValuesFromGraph()
@@ -518,7 +516,7 @@ Partial Public Class CursorProp
             End If
 
             .ActiveCursor.MoveToXvalueInSweep(xpos, .ActiveCursor.sweep)
-            UpdateCursorLabelsTextInfo()
+            UpdateCursorInfoBoxes()
         End With
         main.UpdateCursors(main.ActiveTab)
         Me.getValuesFromGraph()
@@ -557,7 +555,7 @@ Partial Public Class CursorProp
             End If
 
             .ActiveCursor.MoveToXvalueInSweep(xpos, .ActiveCursor.sweep)
-            UpdateCursorLabelsTextInfo()
+            UpdateCursorInfoBoxes()
         End With
         main.UpdateCursors(main.ActiveTab)
         Me.getValuesFromGraph()
@@ -594,7 +592,7 @@ Partial Public Class CursorProp
             End If
 
             .ActiveCursor.MoveToXvalueInSweep(xpos, .ActiveCursor.sweep)
-            UpdateCursorLabelsTextInfo()
+            UpdateCursorInfoBoxes()
         End With
         main.UpdateCursors(main.ActiveTab)
         Me.getValuesFromGraph()
@@ -626,7 +624,7 @@ Partial Public Class CursorProp
 
 
             main.UpdateCursors()
-            UpdateCursorLabelsTextInfo()
+            UpdateCursorInfoBoxes()
         End With
         getValuesFromGraph()
 
@@ -649,7 +647,7 @@ Partial Public Class CursorProp
     Private Sub cmbSize_SelectedIndexChanged(ByVal eventSender As System.Object,
                                              ByVal eventArgs As System.EventArgs) Handles cmbSize.SelectedIndexChanged
         If main.ActiveTab() Is Nothing Then Return
-        If InitValueSets Then Exit Sub
+        If updatingControls Then Exit Sub
         ' Only the length changes here, so no full refresh of the dialog follows.
         SetCursorLength(main.ActiveTab.ActiveCursor, cmbSize.SelectedIndex)
 
@@ -687,7 +685,7 @@ Partial Public Class CursorProp
     Private Sub ckbRelativeInStatusBar_CheckedChanged(ByVal eventSender As System.Object,
                                              ByVal eventArgs As System.EventArgs) Handles ckbRelativeInStatusBar.CheckedChanged
         If main.ActiveTab() Is Nothing Then Return
-        If InitValueSets Then Exit Sub
+        If updatingControls Then Exit Sub
         main.ActiveTab.ActiveCursor.relativeStatusBar = ckbRelativeInStatusBar.Checked
         main.UpdateCursors(main.ActiveTab)
         getValuesFromGraph()
@@ -698,7 +696,7 @@ Partial Public Class CursorProp
     Private Sub cmbCurve_SelectedIndexChanged(ByVal eventSender As System.Object,
                                      ByVal eventArgs As System.EventArgs) Handles cmbCurve.SelectedIndexChanged
         If main.ActiveTab() Is Nothing Then Return
-        If InitValueSets Then Exit Sub
+        If updatingControls Then Exit Sub
         ' SelectedIndex is -1 after the combo is cleared or has no selection. It must also stay
         ' inside the map built in getValuesFromGraph.
         If cmbCurve.SelectedIndex < 0 Or cmbCurve.SelectedIndex > CurvemapToCursorSelection.Count - 1 Then Return
@@ -710,7 +708,7 @@ Partial Public Class CursorProp
         ' chosen curve.
         main.ActiveTab.ActiveCursor.MoveToXvalueInSweep(main.ActiveTab.ActiveCursor.x)
         main.UpdateCursors(main.ActiveTab)
-        UpdateCursorLabelsTextInfo()
+        UpdateCursorInfoBoxes()
 
     End Sub
 
@@ -731,7 +729,7 @@ Partial Public Class CursorProp
     Private Sub ckbLockToCurve_CheckedChanged(ByVal eventSender As System.Object,
                                     ByVal eventArgs As System.EventArgs) Handles ckbLockToCurve.CheckedChanged
         If main.ActiveTab() Is Nothing Then Return
-        If InitValueSets Then Exit Sub
+        If updatingControls Then Exit Sub
         main.ActiveTab.ActiveCursor.lockToCurve = ckbLockToCurve.Checked
         ' Only the cursor flag changes here, with no redraw. The refresh below re-enables or
         ' clears ckbLockToSweep, which depends on lockToCurve.
@@ -741,7 +739,7 @@ Partial Public Class CursorProp
     Private Sub cmbLabelLocation_SelectedIndexChanged(ByVal eventSender As System.Object,
                                    ByVal eventArgs As System.EventArgs) Handles cmbLabelLocation.SelectedIndexChanged
         If main.ActiveTab() Is Nothing Then Return
-        If InitValueSets Then Exit Sub
+        If updatingControls Then Exit Sub
         main.ActiveTab.ActiveCursor.labelLocation = cmbLabelLocation.SelectedIndex
         main.UpdateCursors(main.ActiveTab)
     End Sub
@@ -749,7 +747,7 @@ Partial Public Class CursorProp
     Private Sub ckbAutoLabelLoc_CheckedChanged(ByVal eventSender As System.Object,
                               ByVal eventArgs As System.EventArgs) Handles ckbAutoLabelLoc.CheckedChanged
         If main.ActiveTab() Is Nothing Then Return
-        If InitValueSets Then Exit Sub
+        If updatingControls Then Exit Sub
         ' Unlike the other settings here, auto label location is applied to both cursors at once.
         main.ActiveTab.Cursor1.autoLabelLocation = ckbAutoLabelLoc.Checked
         main.ActiveTab.Cursor2.autoLabelLocation = ckbAutoLabelLoc.Checked
@@ -760,7 +758,7 @@ Partial Public Class CursorProp
     Private Sub cmbLabelFontSize_SelectedIndexChanged(ByVal eventSender As System.Object,
                                   ByVal eventArgs As System.EventArgs) Handles cmbLabelFontSize.SelectedIndexChanged
         If main.ActiveTab() Is Nothing Then Return
-        If InitValueSets Then Exit Sub
+        If updatingControls Then Exit Sub
         Try
             ' If the selected item cannot be converted to Integer, the font size stays as it was.
             main.ActiveTab.ActiveCursor.labelFontSize = CType(cmbLabelFontSize.SelectedItem, Integer)
@@ -774,7 +772,7 @@ Partial Public Class CursorProp
                                     ByVal eventArgs As System.EventArgs) Handles ckbShowCurve.CheckedChanged
 
         If main.ActiveTab() Is Nothing Then Return
-        If InitValueSets Then Exit Sub
+        If updatingControls Then Exit Sub
         main.ActiveTab.ActiveCursor.showCurveInLabel = ckbShowCurve.Checked
         main.UpdateCursors(main.ActiveTab)
 

@@ -279,7 +279,7 @@ Partial Public Class CursorProp
         ' dyS is the slope unit: Y unit over suffix and X unit, e.g. "V", "m" and "s" give "V/ms".
         If tab.xyGraph.Yunit.Length = 0 And tab.xyGraph.Xunit.Length = 0 And tab.xyGraph.Xsuffix.Length = 0 Then
             dyS = ""
-        ElseIf tab.xyGraph.Yunit.Length > 0 Or tab.xyGraph.Xunit.Length > 0 Or tab.xyGraph.Xsuffix.Length > 0 Then
+        ElseIf tab.xyGraph.Xunit.Length > 0 Or tab.xyGraph.Xsuffix.Length > 0 Then
             dyS = tab.xyGraph.Yunit & "/" & tab.xyGraph.Xsuffix & tab.xyGraph.Xunit
         Else
             dyS = tab.xyGraph.Yunit
@@ -345,7 +345,7 @@ Partial Public Class CursorProp
                     txtDyDx.Text = ScientificString(slope, digits)
                 End If
                 txtSlope.Text = ScientificString(tab.ActiveCursor.slope, digits)
-
+                txtDistance.Text = "n.a."
             End If
         Else
             ' Euclidean distance across both axes, e.g. dx = 3 and dy = 4 give 5. Its unit is
@@ -525,6 +525,10 @@ Partial Public Class CursorProp
 
     Private Sub txtTargetSample_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtTargetSample.GotFocus
         Me.AcceptButton = btnGotoSample
+    End Sub
+
+    Private Sub txtTargetSample_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtTargetSample.LostFocus
+        Me.AcceptButton = Nothing
     End Sub
 
     Private Sub btnGotoMaximum_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnGotoMaximum.Click
@@ -737,6 +741,7 @@ Partial Public Class CursorProp
     End Sub
 
     Private Sub Label3_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Label3.DoubleClick
+        If My.Forms.Main.ActiveTab() Is Nothing OrElse My.Forms.Main.activeXYplot() Is Nothing Then Exit Sub
         If nudSweep.Value > 0 Then
             ' Flips the sign of the sweep number, clamped to how many sweeps exist on the other
             ' side, so sweep 5 with 3 negative sweeps becomes -3. The assignment fires

@@ -7,7 +7,6 @@ Partial Public Class CursorProp
     ' TO BE CALLED OTHERWISE IF ACTION OF COMMAND FROM INTERFACE ELEMENT IS REQUIRED 
     '================================================================================================
 
-    Dim m_blnProcessingDataCursor As Boolean
     '================ SHOW / HIDE CURSOR LABEL ELEMENTS =============================================
     Private Sub ckbShowFrequency_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ckbShowFrequency.CheckedChanged
         ' avoid this when data is loaded into the data cursor as this triggers events
@@ -15,7 +14,7 @@ Partial Public Class CursorProp
         If Main.ActiveTab Is Nothing Then Exit Sub
         ' The ActiveTab check has to come first: with no tab open there is no cursor to write to,
         ' whatever the flag says.
-        If m_blnProcessingDataCursor Then Exit Sub
+        If updatingControls Then Exit Sub
         ' Only ActiveTab is tested for Nothing, so an active cursor must be set whenever a tab is
         ' active.
         Main.ActiveTab.ActiveCursor.showFrequencyInLabel = ckbShowFrequency.Checked
@@ -28,7 +27,7 @@ Partial Public Class CursorProp
         ' avoid this when data is loaded into the data cursor as this triggers events
         ' when initializing UI elements
         If Main.ActiveTab Is Nothing Then Exit Sub
-        If m_blnProcessingDataCursor Then Exit Sub
+        If updatingControls Then Exit Sub
         Main.ActiveTab.ActiveCursor.showSlopeInLabel = ckbShowSlope.Checked
         Main.UpdateCursors(Main.ActiveTab)
     End Sub
@@ -38,7 +37,7 @@ Partial Public Class CursorProp
         ' avoid this when data is loaded into the data cursor as this triggers events
         ' when initializing UI elements
         If Main.ActiveTab Is Nothing Then Exit Sub
-        If m_blnProcessingDataCursor Then Exit Sub
+        If updatingControls Then Exit Sub
         Main.ActiveTab.ActiveCursor.showDYDXinLabel = ckbShowDYDX.Checked
         Main.UpdateCursors(Main.ActiveTab)
     End Sub
@@ -48,7 +47,7 @@ Partial Public Class CursorProp
         ' avoid this when data is loaded into the data cursor as this triggers events
         ' when initializing UI elements
         If Main.ActiveTab Is Nothing Then Exit Sub
-        If m_blnProcessingDataCursor Then Exit Sub
+        If updatingControls Then Exit Sub
         Main.ActiveTab.ActiveCursor.showDYinLabel = ckbShowDY.Checked
         Main.UpdateCursors(Main.ActiveTab)
     End Sub
@@ -58,7 +57,7 @@ Partial Public Class CursorProp
         ' avoid this when data is loaded into the data cursor as this triggers events
         ' when initializing UI elements
         If Main.ActiveTab Is Nothing Then Exit Sub
-        If m_blnProcessingDataCursor Then Exit Sub
+        If updatingControls Then Exit Sub
         Main.ActiveTab.ActiveCursor.showDXinLabel = ckbShowDX.Checked
         Main.UpdateCursors(Main.ActiveTab)
     End Sub
@@ -70,7 +69,7 @@ Partial Public Class CursorProp
         ' avoid this when data is loaded into the data cursor as this triggers events
         ' when initializing UI elements
         If Main.ActiveTab Is Nothing Then Exit Sub
-        If m_blnProcessingDataCursor Then Exit Sub
+        If updatingControls Then Exit Sub
         Try
             ' A non-numeric item makes CInt throw, and the cursor then keeps its previous digit
             ' count.
@@ -93,7 +92,7 @@ Partial Public Class CursorProp
         ' avoid this when data is loaded into the data cursor as this triggers events
         ' when initializing UI elements
         If Main.ActiveTab Is Nothing Then Exit Sub
-        If m_blnProcessingDataCursor Then Exit Sub
+        If updatingControls Then Exit Sub
         ' The distance option follows the same order as the other label options: check the tab,
         ' check the flag, store, then redraw.
         Main.ActiveTab.ActiveCursor.showDistanceInLabel = ckbShowDist.Checked
@@ -105,7 +104,7 @@ Partial Public Class CursorProp
         ' avoid this when data is loaded into the data cursor as this triggers events
         ' when initializing UI elements
         If Main.ActiveTab Is Nothing Then Exit Sub
-        If m_blnProcessingDataCursor Then Exit Sub
+        If updatingControls Then Exit Sub
         ' Unlike the label options, this only stores the lock flag and does not redraw the
         ' cursors.
         Main.ActiveTab.ActiveCursor.lockToSweep = ckbLockToSweep.Checked

@@ -126,13 +126,16 @@ Partial Public Class CursorProp
     Private Label32 As System.Windows.Forms.Label
 
     '내부 변수
-    Private indexList As New List(Of Integer)
+    Private CurvemapToCursorSelection As New List(Of Integer)
     ''' <summary>
     ''' Closing the dialog only hides it and keeps this instance, so these values carry over from
     ''' one showing to the next unless something resets them.
     ''' </summary>
     Private syncStep As Boolean = False
-    Private suppressEvents As Boolean = False
+    Private updatingControls As Boolean = False
+    Private adjustingMaxNud As Boolean = False
+    Private adjustingMinNud As Boolean = False
+    Private lastSweepNumber As Integer = 0
     Private isDirty As Boolean = False
     ''' <summary>
     ''' 0 is also a valid index, so this starting value cannot be told apart from a real choice of

@@ -5,7 +5,7 @@ Partial Public Class Options
 
     '''''''''''''''''''''''''''''''''''''''''
     'Creates the default ini file
-    Private Sub makedefaultini(ByVal file As String)
+    Private Sub saveOptionsToDisk(ByVal file As String)
         ' This constructor creates the file or overwrites an existing one, and writes UTF-8 text.
         Dim sw As New StreamWriter(file)
         Dim i As Integer

@@ -30,15 +30,15 @@ Partial Module Script
             If cp2 = "" Then Exit Do
 
             ' Legge il valore attribuito al parametro
-            pv = prendiDistinto(cp2).ToLower
+            pv = getParameterName(cp2).ToLower
             ' pv is lowercased, so parameter names match in any case. vp2 is compared exactly as
-            ' prendiValore returns it, against lowercase literals.
+            ' getParameterValue returns it, against lowercase literals.
             If pv = "" Then Return "Missing value after parameter """ & cp2 & """"
 
             '
             ' Valuta i parametri
             '
-            Dim vp2 As String = prendiValore(cp2)
+            Dim vp2 As String = getParameterValue(cp2)
             Select Case pv
 
                 ' Imposta lo stato della finestra principale
@@ -55,7 +55,7 @@ Partial Module Script
 
                     ' Imposta la posizione della finestra principale
                 Case "location"
-                    spaccaStringa4(vp2, ":", pv1, pv2)
+                    SplitString(vp2, ":", pv1, pv2)
                     ' Or and OrElse share precedence and group left to right, so CInt runs only
                     ' after both parts pass IsNumeric. For example "100:-50" gives Point(100,
                     ' -50). Coordinates down to -1000 are accepted.
@@ -67,7 +67,7 @@ Partial Module Script
 
                     ' Imposta le dimensioni della finestra principale
                 Case "size", "si"
-                    spaccaStringa4(vp2, ":", pv1, pv2)
+                    SplitString(vp2, ":", pv1, pv2)
                     If Not IsNumeric(pv1) Or Not IsNumeric(pv2) _
                         OrElse (CInt(pv1) < 1 OrElse CInt(pv2) < 1) Then
                         Return "Wrong value """ & vp2 & """ for parameter """ & pv & """"
@@ -81,10 +81,10 @@ Partial Module Script
 
                     ' Imposta la visibilità della tool bar
                 Case "showtoolbar", "sht"
-                    ' Checked is a property passed ByRef, so Visual Basic copies the value bmv
+                    ' Checked is a property passed ByRef, so Visual Basic copies the value parseBool
                     ' sets back into it after the call. The line below then reads the updated
                     ' state.
-                    If Not bmv(Main.menuSessionShowToolbar.Checked, vp2) Then
+                    If Not parseBool(Main.menuSessionShowToolbar.Checked, vp2) Then
                         Return "Wrong value """ & vp2 & """ for parameter """ & pv & """"
                     End If
                     Main.ToolStrip1.Visible = Main.menuSessionShowToolbar.Checked
@@ -93,7 +93,7 @@ Partial Module Script
                 Case "showprogressbar", "shp"
 
                 Case "showstatusbar", "shs"
-                    If Not bmv(Main.menuSessionShowStatusbar.Checked, vp2) Then
+                    If Not parseBool(Main.menuSessionShowStatusbar.Checked, vp2) Then
                         Return "Wrong value """ & vp2 & """ for parameter """ & pv & """"
                     End If
                     Main.StatusStrip1.Visible = Main.menuSessionShowStatusbar.Checked
@@ -141,7 +141,7 @@ Partial Module Script
                         n = n + 1
                         Continue Do
                     End If
-                    If Not bmv(Main.menuWindowFreeze.Checked, vp2) Then
+                    If Not parseBool(Main.menuWindowFreeze.Checked, vp2) Then
                         Return "Wrong value """ & vp2 & """ for parameter """ & pv & """"
                     End If
 
@@ -176,7 +176,7 @@ Partial Module Script
 
                     ' Sincronizza il cambio di tab
                 Case "synchtab", "syt"
-                    If Not bmv(Main.menuSessionSynchronizeTabs.Checked, vp2) Then
+                    If Not parseBool(Main.menuSessionSynchronizeTabs.Checked, vp2) Then
                         Return "Wrong value """ & vp2 & """ for parameter """ & pv & """"
                     End If
                     Main.SynchTabs = Main.menuSessionSynchronizeTabs.Checked
@@ -212,13 +212,13 @@ Partial Module Script
                     ' Sincronizza la visualizzazione dei cursori nelle finestre
                 Case "synchcursors", "syc"
                     ' Only the menu check is updated here. Nothing else on Main is set from it.
-                    If Not bmv(Main.menuSessionSynchronizeCursors.Checked, vp2) Then
+                    If Not parseBool(Main.menuSessionSynchronizeCursors.Checked, vp2) Then
                         Return "Wrong value """ & vp2 & """ for parameter """ & pv & """"
                     End If
 
                 Case "autoreloaddata", "aur"
                     ' Imposta la ricarica automatica di tutti i dati quando cambiano
-                    If Not bmv(Main.menuSessionAutoReloadChangedData.Checked, vp2) Then
+                    If Not parseBool(Main.menuSessionAutoReloadChangedData.Checked, vp2) Then
                         Return "Wrong value """ & vp2 & """ for parameter """ & pv & """"
                     End If
 
@@ -237,16 +237,16 @@ Partial Module Script
     ' ======================================================================================================================
     ' ESTRAE IL VLORE DI UNA CHECKBOX
     ' ======================================================================================================================
-    Private Function bmu(ByRef ch As CheckBox, ByVal vp2 As String) As Boolean
+    Private Function setCheckBoxOption(ByRef ch As CheckBox, ByVal vp2 As String) As Boolean
         ' ch.Checked is written back through copy-out, so the checkbox takes the new state only
         ' when the value is recognised.
-        Return bmv(ch.Checked, vp2)
+        Return parseBool(ch.Checked, vp2)
     End Function
 
     ' ======================================================================================================================
     ' ESTRAE IL VLORE DI UNA CHECKBOX
     ' ======================================================================================================================
-    Private Function bmv(ByRef b As Boolean, ByVal vp2 As String) As Boolean
+    Private Function parseBool(ByRef b As Boolean, ByVal vp2 As String) As Boolean
         If vp2 = "on" Or vp2 = "yes" Then
             b = True
             Return True

@@ -16,7 +16,7 @@ Partial Module Script
         Dim parameter As String
         Dim value As String
         Dim filename, optionname As String
-        Dim dir As IO.DirectoryInfo
+        Dim dir As DirectoryInfo
 
         ' An empty result means every pair on the line was applied. Any other result is the
         ' message for the first pair that failed, and no later pair on the line is looked at.
@@ -32,11 +32,11 @@ Partial Module Script
             ' An empty column ends the loop normally. A line with no options returns the empty
             ' result without touching the dialog.
             If parameter = "" Then Exit Do   ' End of line reached
-            value = getWordInString(parameter).ToLower
+            value = getParameterName(parameter).ToLower
             ' A keyword with nothing after it is an error rather than being skipped, so later
             ' pairs on the line are not applied.
             If value = "" Then Return "Missing value after parameter """ & parameter & """"
-            optionname = getOptionName(parameter)
+            optionname = getParameterValue(parameter)
             ' value holds the keyword matched below. It is lower-cased, so keywords are
             ' case-insensitive and every Case label must be written in lower case or it can never
             ' match. optionname keeps its original case, which matters for folder paths and the
@@ -54,7 +54,7 @@ Partial Module Script
                     Else
                         ' filename is used only in the message. The stored folder is never the
                         ' shortened form.
-                        filename = shortenPathName(optionname)
+                        filename = getExistingDirectory(optionname)
                         Return "Directory """ & filename & """ does not exist"
                     End If
                 Case "defdataext"

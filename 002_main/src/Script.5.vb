@@ -22,9 +22,9 @@ Partial Module Script
             If c = "" Then Exit Do
             ' Only the parameter name is lowercased here. Error messages therefore quote the
             ' lowercased name b, while the empty-name error quotes the raw word c.
-            b = ᙃ(c).ToLower
+            b = getParameterName(c).ToLower
             If b = "" Then Return "Missing value after parameter """ & c & """"
-            Dim s As String = ᙄ(c)
+            Dim s As String = getParameterValue(c)
             With My.Forms.Options
                 Select Case b
                     Case "type", "ty"
@@ -41,28 +41,28 @@ Partial Module Script
                     Case "yunit", "yu" : .txtYunit.Text = s
                     ' A setting can set several controls, and several aliases can map to one
                     ' control. Later settings overwrite earlier ones.
-                    Case "verticalylabel", "vy" : If Not bmu(.ckbVerticalYlabel, s) Then Return "Wrong value """ & s & """ for parameter """ & b & """"
-                    Case "labelaxisends", "lae" : If Not bmu(.ckbLabelsAtAxisEnds, s) Then Return "Wrong value """ & s & """ for parameter """ & b & """"
+                    Case "verticalylabel", "vy" : If Not setCheckBoxOption(.ckbVerticalYlabel, s) Then Return "Wrong value """ & s & """ for parameter """ & b & """"
+                    Case "labelaxisends", "lae" : If Not setCheckBoxOption(.ckbLabelsAtAxisEnds, s) Then Return "Wrong value """ & s & """ for parameter """ & b & """"
                     Case "majorgrid", "ma"
-                        If Not bmu(.ckbMajorHgrid, s) Then Return "Wrong value """ & s & """ for parameter """ & b & """"
-                        If Not bmu(.ckbMajorVgrid, s) Then Return "Wrong value """ & s & """ for parameter """ & b & """"
-                    Case "majorhgrid", "mah" : If Not bmu(.ckbMajorHgrid, s) Then Return "Wrong value """ & s & """ for parameter """ & b & """"
-                    Case "majorvgrid", "mav" : If Not bmu(.ckbMajorVgrid, s) Then Return "Wrong value """ & s & """ for parameter """ & b & """"
+                        If Not setCheckBoxOption(.ckbMajorHgrid, s) Then Return "Wrong value """ & s & """ for parameter """ & b & """"
+                        If Not setCheckBoxOption(.ckbMajorVgrid, s) Then Return "Wrong value """ & s & """ for parameter """ & b & """"
+                    Case "majorhgrid", "mah" : If Not setCheckBoxOption(.ckbMajorHgrid, s) Then Return "Wrong value """ & s & """ for parameter """ & b & """"
+                    Case "majorvgrid", "mav" : If Not setCheckBoxOption(.ckbMajorVgrid, s) Then Return "Wrong value """ & s & """ for parameter """ & b & """"
                     Case "minorgrid", "mi"
-                        If Not bmu(.ckbMinorHgrid, s) Then Return "Wrong value """ & s & """ for parameter """ & b & """"
-                        If Not bmu(.ckbMinorVgrid, s) Then Return "Wrong value """ & s & """ for parameter """ & b & """"
-                    Case "minorhgrid", "mih" : If Not bmu(.ckbMinorHgrid, s) Then Return "Wrong value """ & s & """ for parameter """ & b & """"
-                    Case "minorvgrid", "miv" : If Not bmu(.ckbMinorVgrid, s) Then Return "Wrong value """ & s & """ for parameter """ & b & """"
+                        If Not setCheckBoxOption(.ckbMinorHgrid, s) Then Return "Wrong value """ & s & """ for parameter """ & b & """"
+                        If Not setCheckBoxOption(.ckbMinorVgrid, s) Then Return "Wrong value """ & s & """ for parameter """ & b & """"
+                    Case "minorhgrid", "mih" : If Not setCheckBoxOption(.ckbMinorHgrid, s) Then Return "Wrong value """ & s & """ for parameter """ & b & """"
+                    Case "minorvgrid", "miv" : If Not setCheckBoxOption(.ckbMinorVgrid, s) Then Return "Wrong value """ & s & """ for parameter """ & b & """"
                     ' Only widths 1, 3, 5 and 7 pass this check. Any other number is rejected
                     ' before the combo box text is set.
                     Case "majorgridlinewidth", "mjgw" : If Not IsNumeric(s) OrElse (Not CInt(s) = 1 And Not CInt(s) = 3 And Not CInt(s) = 5 And Not CInt(s) = 7) Then Return "Wrong value """ & s & """ for parameter """ & b & """" Else .cmbMajorGridWidth.Text = s
                     Case "minorgridlinewidth", "mngw" : If Not IsNumeric(s) OrElse (Not CInt(s) = 1 And Not CInt(s) = 3 And Not CInt(s) = 5 And Not CInt(s) = 7) Then Return "Wrong value """ & s & """ for parameter """ & b & """" Else .cmbMinorGridWidth.Text = s
-                    Case "legend", "le" : If Not bmu(.ckbShowLegend, s) Then Return "Wrong value """ & s & """ for parameter """ & b & """"
-                    Case "engineering", "eng", "prefix", "pf", "suffix", "su" : If Not bmu(.ckbEngineering, s) Then Return "Wrong value """ & s & """ for parameter """ & b & """"
-                    Case "unitsataxis", "ua" : If Not bmu(.ckbUnitsAtAxis, s) Then Return "Wrong value """ & s & """ for parameter """ & b & """"
-                    Case "invback", "ib" : If Not bmu(.ckbInvertBackground, s) Then Return "Wrong value """ & s & """ for parameter """ & b & """"
-                    Case "dashgrid", "dg" : If Not bmu(.ckbGridStyleDashed, s) Then Return "Wrong value """ & s & """ for parameter """ & b & """"
-                    Case "framegraph", "fg" : If Not bmu(.ckbFrameGraph, s) Then Return "Wrong value """ & s & """ for parameter """ & b & """"
+                    Case "legend", "le" : If Not setCheckBoxOption(.ckbShowLegend, s) Then Return "Wrong value """ & s & """ for parameter """ & b & """"
+                    Case "engineering", "eng", "prefix", "pf", "suffix", "su" : If Not setCheckBoxOption(.ckbEngineering, s) Then Return "Wrong value """ & s & """ for parameter """ & b & """"
+                    Case "unitsataxis", "ua" : If Not setCheckBoxOption(.ckbUnitsAtAxis, s) Then Return "Wrong value """ & s & """ for parameter """ & b & """"
+                    Case "invback", "ib" : If Not setCheckBoxOption(.ckbInvertBackground, s) Then Return "Wrong value """ & s & """ for parameter """ & b & """"
+                    Case "dashgrid", "dg" : If Not setCheckBoxOption(.ckbGridStyleDashed, s) Then Return "Wrong value """ & s & """ for parameter """ & b & """"
+                    Case "framegraph", "fg" : If Not setCheckBoxOption(.ckbFrameGraph, s) Then Return "Wrong value """ & s & """ for parameter """ & b & """"
                     ' The position given is 1-based, so "lp 2" selects index 1. The upper bound
                     ' follows the number of items in the combo box.
                     Case "legendpos", "lp" : If Not IsNumeric(s) OrElse Integer.Parse(s) < 1 OrElse Integer.Parse(s) > .cmbLegendPosition.Items.Count Then Return "Wrong value """ & s & """ for parameter """ & b & """" Else .cmbLegendPosition.SelectedIndex = Integer.Parse(s) - 1
@@ -71,11 +71,11 @@ Partial Module Script
                     Case "legendcol", "lc" : If Not IsNumeric(s) OrElse Integer.Parse(s) < 1 OrElse Integer.Parse(s) > 100 Then Return "Wrong value """ & s & """ for parameter """ & b & """" Else .nudLegendColumns.Value = Integer.Parse(s)
                     ' Unlike legendpos, this value is used directly as a 0-based index.
                     Case "areaext", "ae" : If Not IsNumeric(s) OrElse Integer.Parse(s) < 0 OrElse Integer.Parse(s) >= .cmbAreaExtension.Items.Count Then Return "Wrong value """ & s & """ for parameter """ & b & """" Else .cmbAreaExtension.SelectedIndex = Integer.Parse(s)
-                    Case "logx", "lx" : If Not bmu(.ckbLogX, s) Then Return "Wrong value """ & s & """ for parameter """ & b & """"
-                    Case "logy", "ly" : If Not bmu(.ckbLogY, s) Then Return "Wrong value """ & s & """ for parameter """ & b & """"
+                    Case "logx", "lx" : If Not setCheckBoxOption(.ckbLogX, s) Then Return "Wrong value """ & s & """ for parameter """ & b & """"
+                    Case "logy", "ly" : If Not setCheckBoxOption(.ckbLogY, s) Then Return "Wrong value """ & s & """ for parameter """ & b & """"
                     ' Both a and d must be numeric, or the axis range is left unchanged.
-                    Case "xrange", "xr" : ᙅ(s, ":", a, d) : If Not (IsNumeric(a)) Or Not (IsNumeric(d)) Then Return "Wrong value """ & s & """ for parameter """ & b & """" Else .txtXmin.Text = a : .txtXmax.Text = d
-                    Case "yrange", "yr" : ᙅ(s, ":", a, d) : If Not (IsNumeric(a)) Or Not (IsNumeric(d)) Then Return "Wrong value """ & s & """ for parameter """ & b & """" Else .txtYmin.Text = a : .txtYmax.Text = d
+                    Case "xrange", "xr" : SplitString(s, ":", a, d) : If Not (IsNumeric(a)) Or Not (IsNumeric(d)) Then Return "Wrong value """ & s & """ for parameter """ & b & """" Else .txtXmin.Text = a : .txtXmax.Text = d
+                    Case "yrange", "yr" : SplitString(s, ":", a, d) : If Not (IsNumeric(a)) Or Not (IsNumeric(d)) Then Return "Wrong value """ & s & """ for parameter """ & b & """" Else .txtYmin.Text = a : .txtYmax.Text = d
                     ' The size is written back in parsed form, so "+012" is stored as "12". Valid
                     ' sizes are 2 through 100.
                     Case "headsize", "hds" : If Not IsNumeric(s) OrElse Integer.Parse(s) < 2 OrElse Integer.Parse(s) > 100 Then Return "Wrong value """ & s & """ for parameter """ & b & """" Else .cmbHeadFontSize.Text = Integer.Parse(s).ToString()

@@ -28,16 +28,16 @@ Partial Module Script
             ' There is no Case Else, so unknown names are skipped without an error, unlike the
             ' curve and note commands.
             Select Case _val
-                Case "snaptosamples" : If Not checkBox_for_script(My.Forms.Options.ckbCursorSnapToSamples, v) Then Return "Wrong value """ & v & """ for parameter """ & _val & """"
-                Case "showlabel" : If Not checkBox_for_script(My.Forms.Options.ckbCursorShowLabel, v) Then Return "Wrong value """ & v & """ for parameter """ & _val & """"
-                Case "showcurve" : If Not checkBox_for_script(My.Forms.Options.ckbCursorShowCurveTitle, v) Then Return "Wrong value """ & v & """ for parameter """ & _val & """"
-                Case "showsample" : If Not checkBox_for_script(My.Forms.Options.ckbCursorShowSample, v) Then Return "Wrong value """ & v & """ for parameter """ & _val & """"
-                Case "shownumber" : If Not checkBox_for_script(My.Forms.Options.ckbShowCursorNumber, v) Then Return "Wrong value """ & v & """ for parameter """ & _val & """"
-                Case "showsweep" : If Not checkBox_for_script(My.Forms.Options.ckbCursorShowSweep, v) Then Return "Wrong value """ & v & """ for parameter """ & _val & """"
+                Case "snaptosamples" : If Not setCheckBoxOption(My.Forms.Options.ckbCursorSnapToSamples, v) Then Return "Wrong value """ & v & """ for parameter """ & _val & """"
+                Case "showlabel" : If Not setCheckBoxOption(My.Forms.Options.ckbCursorShowLabel, v) Then Return "Wrong value """ & v & """ for parameter """ & _val & """"
+                Case "showcurve" : If Not setCheckBoxOption(My.Forms.Options.ckbCursorShowCurveTitle, v) Then Return "Wrong value """ & v & """ for parameter """ & _val & """"
+                Case "showsample" : If Not setCheckBoxOption(My.Forms.Options.ckbCursorShowSample, v) Then Return "Wrong value """ & v & """ for parameter """ & _val & """"
+                Case "shownumber" : If Not setCheckBoxOption(My.Forms.Options.ckbShowCursorNumber, v) Then Return "Wrong value """ & v & """ for parameter """ & _val & """"
+                Case "showsweep" : If Not setCheckBoxOption(My.Forms.Options.ckbCursorShowSweep, v) Then Return "Wrong value """ & v & """ for parameter """ & _val & """"
                 ' showx and showy are accepted but change nothing.
                 Case "showx"
                 Case "showy"
-                Case "autolabelloc" : If Not checkBox_for_script(My.Forms.Options.ckbCursorAutoLabelLoc, v) Then Return "Wrong value """ & v & """ for parameter """ & _val & """"
+                Case "autolabelloc" : If Not setCheckBoxOption(My.Forms.Options.ckbCursorAutoLabelLoc, v) Then Return "Wrong value """ & v & """ for parameter """ & _val & """"
                 ' A value the combo box rejects is dropped without a message, and the loop goes on
                 ' to the next pair.
                 Case "length" : Try : My.Forms.Options.cmbCursorLength.Text = v : Catch ex As Exception : End Try
@@ -186,12 +186,12 @@ Partial Module Script
                 Case "markfreq", "mf"
                     If Not IsNumeric(v) OrElse Integer.Parse(v) < 0 OrElse Integer.Parse(v) > My.Forms.Options.cmbMarkFreq.Items.Count - 1 Then Return "Wrong value """ & v & """ for parameter """ & _val & """"
                     My.Forms.Options.cmbMarkFreq.SelectedIndex = CInt(v)
-                Case "marktrans", "mr" : If Not checkBox_for_script(My.Forms.Options.ckbTransparentMarkers, v) Then Return "Wrong value """ & v & """ for parameter """ & _val & """"
-                Case "visible", "vi" : If Not checkBox_for_script(My.Forms.Options.ckbCurveVisible, v) Then Return "Wrong value """ & v & """ for parameter """ & _val & """"
-                Case "inlegend", "il" : If Not checkBox_for_script(My.Forms.Options.ckbShowCurveInLegend, v) Then Return "Wrong value """ & v & """ for parameter """ & _val & """"
-                Case "backtrace", "bt" : If Not checkBox_for_script(My.Forms.Options.ckbCurveBacktrace, v) Then Return "Wrong value """ & v & """ for parameter """ & _val & """"
-                Case "forwardtrace", "ft" : If Not checkBox_for_script(My.Forms.Options.ckbCurveForwardtrace, v) Then Return "Wrong value """ & v & """ for parameter """ & _val & """"
-                Case "verticaltrace", "vt" : If Not checkBox_for_script(My.Forms.Options.ckbCurveVerticaltrace, v) Then Return "Wrong value """ & v & """ for parameter """ & _val & """"
+                Case "marktrans", "mr" : If Not setCheckBoxOption(My.Forms.Options.ckbTransparentMarkers, v) Then Return "Wrong value """ & v & """ for parameter """ & _val & """"
+                Case "visible", "vi" : If Not setCheckBoxOption(My.Forms.Options.ckbCurveVisible, v) Then Return "Wrong value """ & v & """ for parameter """ & _val & """"
+                Case "inlegend", "il" : If Not setCheckBoxOption(My.Forms.Options.ckbShowCurveInLegend, v) Then Return "Wrong value """ & v & """ for parameter """ & _val & """"
+                Case "backtrace", "bt" : If Not setCheckBoxOption(My.Forms.Options.ckbCurveBacktrace, v) Then Return "Wrong value """ & v & """ for parameter """ & _val & """"
+                Case "forwardtrace", "ft" : If Not setCheckBoxOption(My.Forms.Options.ckbCurveForwardtrace, v) Then Return "Wrong value """ & v & """ for parameter """ & _val & """"
+                Case "verticaltrace", "vt" : If Not setCheckBoxOption(My.Forms.Options.ckbCurveVerticaltrace, v) Then Return "Wrong value """ & v & """ for parameter """ & _val & """"
                 Case "connect", "cn"
                     ' connect accepts 0..4 and clip accepts 0..2 as direct indexes.
                     If Not IsNumeric(v) OrElse Integer.Parse(v) < 0 OrElse Integer.Parse(v) > 4 Then Return "Wrong value """ & v & """ for parameter """ & _val & """"
@@ -236,11 +236,11 @@ Partial Module Script
 
             Dim v As String = getParameterValue(p)
             Select Case _val
-                Case "visible", "vi" : If Not checkBox_for_script(My.Forms.Options.ckbNoteVisible, v) Then Return "Wrong value """ & v & """ for parameter """ & _val & """"
-                Case "arrow", "ar" : If Not checkBox_for_script(My.Forms.Options.ckbNoteShowArrow, v) Then Return "Wrong value """ & v & """ for parameter """ & _val & """"
-                Case "transparent", "tr" : If Not checkBox_for_script(My.Forms.Options.ckbNoteTransparent, v) Then Return "Wrong value """ & v & """ for parameter """ & _val & """"
-                Case "italic", "it" : If Not checkBox_for_script(My.Forms.Options.ckbNoteItalic, v) Then Return "Wrong value """ & v & """ for parameter """ & _val & """"
-                Case "useco", "uc" : If Not checkBox_for_script(My.Forms.Options.ckbNoteUseCoordinates, v) Then Return "Wrong value """ & v & """ for parameter """ & _val & """"
+                Case "visible", "vi" : If Not setCheckBoxOption(My.Forms.Options.ckbNoteVisible, v) Then Return "Wrong value """ & v & """ for parameter """ & _val & """"
+                Case "arrow", "ar" : If Not setCheckBoxOption(My.Forms.Options.ckbNoteShowArrow, v) Then Return "Wrong value """ & v & """ for parameter """ & _val & """"
+                Case "transparent", "tr" : If Not setCheckBoxOption(My.Forms.Options.ckbNoteTransparent, v) Then Return "Wrong value """ & v & """ for parameter """ & _val & """"
+                Case "italic", "it" : If Not setCheckBoxOption(My.Forms.Options.ckbNoteItalic, v) Then Return "Wrong value """ & v & """ for parameter """ & _val & """"
+                Case "useco", "uc" : If Not setCheckBoxOption(My.Forms.Options.ckbNoteUseCoordinates, v) Then Return "Wrong value """ & v & """ for parameter """ & _val & """"
                 Case "orientation", "or"
                     ' Orientation is 1-based like dd: or=1 selects item 0.
                     If Not IsNumeric(v) OrElse Integer.Parse(v) < 1 OrElse Integer.Parse(v) > My.Forms.Options.cmbNoteOrientation.Items.Count Then Return "Wrong value """ & v & """ for parameter """ & _val & """"

@@ -15,9 +15,9 @@ Partial Module Script
         Do
             Word = getWordInColumn(line, i + 1)
             If Word = "" Then Exit Do
-            parval = firstparameter(Word).ToLower
+            parval = getParameterName(Word).ToLower
             If parval = "" Then Return "Missing value after parameter """ & Word & """"
-            Dim val As String = secondparameter(Word)
+            Dim val As String = getParameterValue(Word)
             Select Case parval
 
                 Case "title", "ti"
@@ -36,7 +36,7 @@ Partial Module Script
                 Case "location", "loc"
                     ' x and y are shared by the location and size cases and are refilled from val
                     ' split at ":", e.g. "100:50" gives x=100, y=50.
-                    splitstring(val, ":", x, y)
+                    SplitString(val, ":", x, y)
                     If Not IsNumeric(x) Or Not IsNumeric(y) Then Return "Wrong value """ & val & """ for parameter """ & parval & """"
                     ' Negative coordinates are rejected. 0:0 is allowed.
                     If CInt(x) < 0 Then Return "Wrong value """ & val & """ for parameter """ & parval & """"
@@ -44,7 +44,7 @@ Partial Module Script
                     Main.ActiveWindow.Location = New Point(CInt(x), CInt(y))
 
                 Case "size", "si"
-                    splitstring(val, ":", x, y)
+                    SplitString(val, ":", x, y)
                     If Not IsNumeric(x) Or Not IsNumeric(y) Then Return "Wrong value """ & val & """ for parameter """ & parval & """"
                     ' Both dimensions must be at least 1.
                     If CInt(x) < 1 Then Return "Wrong value """ & val & """ for parameter """ & parval & """"
@@ -85,54 +85,54 @@ Partial Module Script
             Word = getWordInColumn(line, i + 1)
             If Word = "" Then Exit Do
 
-            parname = firstparameter(Word).ToLower
+            parname = getParameterName(Word).ToLower
             If parname = "" Then Return "Missing value after parameter """ & Word & """"
-            Dim parval As String = secondparameter(Word)
+            Dim parval As String = getParameterValue(Word)
             Select Case parname
                 Case "visible", "vi"
                     With C
-                        ' Each on/off flag goes through isonoroff. A False result ends the command
+                        ' Each on/off flag goes through parseBool. A False result ends the command
                         ' with an error naming the parameter.
-                        If Not isonoroff(.visible, parval) Then Return "Wrong value """ & parval & """ for parameter """ & parname & """"
+                        If Not parseBool(.visible, parval) Then Return "Wrong value """ & parval & """ for parameter """ & parname & """"
                     End With
                 Case "relative", "rel"
-                    If Not isonoroff(C.relativeStatusBar, parval) Then Return "Wrong value """ & parval & """ for parameter """ & parname & """"
+                    If Not parseBool(C.relativeStatusBar, parval) Then Return "Wrong value """ & parval & """ for parameter """ & parname & """"
                 Case "snaptosamples", "sns"
-                    If Not isonoroff(C.snaptosamples, parval) Then Return "Wrong value """ & parval & """ for parameter """ & parname & """"
+                    If Not parseBool(C.snaptosamples, parval) Then Return "Wrong value """ & parval & """ for parameter """ & parname & """"
                 Case "lockcurve", "lkc"
-                    If Not isonoroff(C.lockToCurve, parval) Then Return "Wrong value """ & parval & """ for parameter """ & parname & """"
+                    If Not parseBool(C.lockToCurve, parval) Then Return "Wrong value """ & parval & """ for parameter """ & parname & """"
                 Case "locksweep", "lks"
-                    If Not isonoroff(C.lockToSweep, parval) Then Return "Wrong value """ & parval & """ for parameter """ & parname & """"
+                    If Not parseBool(C.lockToSweep, parval) Then Return "Wrong value """ & parval & """ for parameter """ & parname & """"
                 Case "showlabel", "shl"
-                    If Not isonoroff(C.showlabel, parval) Then Return "Wrong value """ & parval & """ for parameter """ & parname & """"
+                    If Not parseBool(C.showlabel, parval) Then Return "Wrong value """ & parval & """ for parameter """ & parname & """"
                 Case "showcurve", "shc"
-                    If Not isonoroff(C.showCurveInLabel, parval) Then Return "Wrong value """ & parval & """ for parameter """ & parname & """"
+                    If Not parseBool(C.showCurveInLabel, parval) Then Return "Wrong value """ & parval & """ for parameter """ & parname & """"
                 Case "showsweep", "shsw"
-                    If Not isonoroff(C.showSweepInLabel, parval) Then Return "Wrong value """ & parval & """ for parameter """ & parname & """"
+                    If Not parseBool(C.showSweepInLabel, parval) Then Return "Wrong value """ & parval & """ for parameter """ & parname & """"
                 Case "showsample", "shsa"
-                    If Not isonoroff(C.showSampleInLabel, parval) Then Return "Wrong value """ & parval & """ for parameter """ & parname & """"
+                    If Not parseBool(C.showSampleInLabel, parval) Then Return "Wrong value """ & parval & """ for parameter """ & parname & """"
                 Case "shownumber", "shn"
-                    If Not isonoroff(C.showNumberInLabel, parval) Then Return "Wrong value """ & parval & """ for parameter """ & parname & """"
+                    If Not parseBool(C.showNumberInLabel, parval) Then Return "Wrong value """ & parval & """ for parameter """ & parname & """"
                 Case "showx", "shx"
-                    If Not isonoroff(C.showXinLabel, parval) Then Return "Wrong value """ & parval & """ for parameter """ & parname & """"
+                    If Not parseBool(C.showXinLabel, parval) Then Return "Wrong value """ & parval & """ for parameter """ & parname & """"
                 Case "showy", "shy"
-                    If Not isonoroff(C.showYinLabel, parval) Then Return "Wrong value """ & parval & """ for parameter """ & parname & """"
+                    If Not parseBool(C.showYinLabel, parval) Then Return "Wrong value """ & parval & """ for parameter """ & parname & """"
                 Case "showdist", "shdi"
-                    If Not isonoroff(C.showDistanceInLabel, parval) Then Return "Wrong value """ & parval & """ for parameter """ & parname & """"
+                    If Not parseBool(C.showDistanceInLabel, parval) Then Return "Wrong value """ & parval & """ for parameter """ & parname & """"
                 Case "showdx", "shdx"
-                    If Not isonoroff(C.showDXinLabel, parval) Then Return "Wrong value """ & parval & """ for parameter """ & parname & """"
+                    If Not parseBool(C.showDXinLabel, parval) Then Return "Wrong value """ & parval & """ for parameter """ & parname & """"
                 Case "showdy", "shdy"
-                    If Not isonoroff(C.showDYinLabel, parval) Then Return "Wrong value """ & parval & """ for parameter """ & parname & """"
+                    If Not parseBool(C.showDYinLabel, parval) Then Return "Wrong value """ & parval & """ for parameter """ & parname & """"
                 Case "showdydx", "shdydx"
-                    If Not isonoroff(C.showDYDXinLabel, parval) Then Return "Wrong value """ & parval & """ for parameter """ & parname & """"
+                    If Not parseBool(C.showDYDXinLabel, parval) Then Return "Wrong value """ & parval & """ for parameter """ & parname & """"
                 Case "showslope", "shsl"
-                    If Not isonoroff(C.showSlopeInLabel, parval) Then Return "Wrong value """ & parval & """ for parameter """ & parname & """"
+                    If Not parseBool(C.showSlopeInLabel, parval) Then Return "Wrong value """ & parval & """ for parameter """ & parname & """"
                 Case "showfreq", "shf"
-                    If Not isonoroff(C.showFrequencyInLabel, parval) Then Return "Wrong value """ & parval & """ for parameter """ & parname & """"
+                    If Not parseBool(C.showFrequencyInLabel, parval) Then Return "Wrong value """ & parval & """ for parameter """ & parname & """"
                 Case "autolabelloc", "all"
-                    If Not isonoroff(C.autoLabelLocation, parval) Then Return "Wrong value """ & parval & """ for parameter """ & parname & """"
+                    If Not parseBool(C.autoLabelLocation, parval) Then Return "Wrong value """ & parval & """ for parameter """ & parname & """"
                 Case "track", "tr"
-                    If Not isonoroff(C.trackCursors, parval) Then Return "Wrong value """ & parval & """ for parameter """ & parname & """"
+                    If Not parseBool(C.trackCursors, parval) Then Return "Wrong value """ & parval & """ for parameter """ & parname & """"
 
                 Case "curveidx", "cri"
                     ' -1 is the lowest accepted index. Larger values are clamped to the last

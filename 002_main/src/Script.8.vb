@@ -30,13 +30,13 @@ Partial Module Script
             ' Only the name is lowercased, so names match in any case. Most values are
             ' compared as written, so "Digital" or "XY" are rejected. Only xscale and yscale
             ' accept "auto" in any case.
-            value = getParamName(param).ToLower
+            value = getParameterName(param).ToLower
             If value = "" Then
                 ' The message quotes the whole raw parameter, because no name could be taken
                 ' from it.
                 Return "Missing value after parameter """ + param + """"
             End If
-            val = getParamValue(param)
+            val = getParameterValue(param)
 
             Select Case value
 
@@ -83,7 +83,7 @@ Partial Module Script
                     ' -------------------------------------------------------------
                 Case "size", "si"
                     ' The value is "width:height" in pixels, for example "640:480".
-                    splitStr(val, ":", strXr, strYr)
+                    SplitString(val, ":", strXr, strYr)
                     ' Both numbers must be at least 1. CInt rounds, so a fractional value such
                     ' as "2.6" is taken as 3.
                     If Not IsNumeric(strXr) Or Not IsNumeric(strYr) OrElse CInt(strXr) < 1 OrElse CInt(strYr) < 1 Then
@@ -323,7 +323,7 @@ Partial Module Script
                     ' The value has two numbers separated by a colon, read by parseEng. They
                     ' go to the range constructor in the order they are written. The order of
                     ' the two numbers is not checked here.
-                    splitStr(val, ":", strXr, strYr)
+                    SplitString(val, ":", strXr, strYr)
                     If Not parseEng(strXr, inpXr) Or Not parseEng(strYr, steXr) Then
                         Return "Wrong value """ + val + """ for parameter """ + value + """"
                     End If
@@ -337,8 +337,8 @@ Partial Module Script
                     ' y range --> yrange (yr)
                     ' -------------------------------------------------------------
                 Case "yrange", "yr"
-                    splitStr(val, ":", strXr, strYr)
-                    splitStr(val, ":", strXr, strYr)
+                    SplitString(val, ":", strXr, strYr)
+                    SplitString(val, ":", strXr, strYr)
                     If Not parseEng(strXr, fiXr) Or Not parseEng(strYr, inpYr) Then
                         Return "Wrong value """ + val + """ for parameter """ + value + """"
                     End If

@@ -25,13 +25,13 @@ Partial Module Script
         Do
             parameter = getWordInColumn(s, col + 2)
             If parameter = "" Then Exit Do
-            value = getParamName(parameter).ToLower
-            ' An empty result from getParamName is reported as a missing value for the statement
+            value = getParameterName(parameter).ToLower
+            ' An empty result from getParameterName is reported as a missing value for the statement
             ' as written.
             If value = "" Then
                 Return "Missing value after parameter """ & parameter & """"
             Else
-                param = getParamValue(parameter)
+                param = getParameterValue(parameter)
             End If
             ' There is no Case Else here, so an unrecognised parameter name is skipped without
             ' error, unlike in buildCurve.
@@ -47,15 +47,15 @@ Partial Module Script
                 Case "yloc", "yl" : If IsNumeric(param) = False Then Return "Wrong value """ & param & """ for parameter """ & value & """" _
                                                              Else n.yloc = Double.Parse(param, parseformat)
                 Case "useco", "uc"
-                    If setswitch(n.usecoordinates, param) = False Then Return "Wrong value """ & param & """ for parameter """ & value & """"
+                    If parseBool(n.usecoordinates, param) = False Then Return "Wrong value """ & param & """ for parameter """ & value & """"
                 Case "arrow", "ar"
-                    If setswitch(n.showarrow, param) = False Then Return "Wrong value """ & param & """ for parameter """ & value & """"
+                    If parseBool(n.showarrow, param) = False Then Return "Wrong value """ & param & """ for parameter """ & value & """"
                 Case "italic", "it"
-                    If setswitch(n.italic, param) = False Then Return "Wrong value """ & param & """ for parameter """ & value & """"
+                    If parseBool(n.italic, param) = False Then Return "Wrong value """ & param & """ for parameter """ & value & """"
                 Case "transparent", "tr"
-                    If setswitch(n.transparent, param) = False Then Return "Wrong value """ & param & """ for parameter """ & value & """"
+                    If parseBool(n.transparent, param) = False Then Return "Wrong value """ & param & """ for parameter """ & value & """"
                 Case "visible", "vi"
-                    If setswitch(n.visible, param) = False Then Return "Wrong value """ & param & """ for parameter """ & value & """"
+                    If parseBool(n.visible, param) = False Then Return "Wrong value """ & param & """ for parameter """ & value & """"
                 Case "orientation", "or"
                     ' Only 1 to 9 is accepted, and the value is stored unchanged.
                     If IsNumeric(param) = False OrElse Integer.Parse(param) < 1 OrElse Integer.Parse(param) > 9 Then Return "Wrong value """ & param & """ for parameter """ & value & """" _
@@ -84,11 +84,11 @@ Partial Module Script
         Do
             parameter = getWordInColumn(s, col + 2)
             If parameter = "" Then Exit Do
-            value = getParamName(parameter).ToLower
+            value = getParameterName(parameter).ToLower
             If value = "" Then
                 Return "Missing value after parameter """ & parameter & """"
             Else
-                param = getParamValue(parameter)
+                param = getParameterValue(parameter)
             End If
             Select Case value
                 ' The title is taken as given, with no check on its content.
@@ -112,12 +112,12 @@ Partial Module Script
                                                                                                          Else n.marktype = Integer.Parse(param)
                 Case "markfreq", "mf" : If IsNumeric(param) = False OrElse Integer.Parse(param) < 0 OrElse Integer.Parse(param) > GraphProp.cmbMarkFreq.Items.Count - 1 Then Return "Wrong value """ & param & """ for parameter """ & value & """" _
                                                                                                          Else n.markfreq = Integer.Parse(param)
-                Case "marktrans", "mr" : If setswitch(n.transpmarker, param) = False Then Return "Wrong value """ & param & """ for parameter """ & value & """"
-                Case "visible", "vi" : If setswitch(n.visible, param) = False Then Return "Wrong value """ & param & """ for parameter """ & value & """"
-                Case "inlegend", "il" : If setswitch(n.inLegend, param) = False Then Return "Wrong value """ & param & """ for parameter """ & value & """"
-                Case "backtrace", "bt" : If setswitch(n.backtrace, param) = False Then Return "Wrong value """ & param & """ for parameter """ & value & """"
-                Case "forwardtrace", "ft" : If setswitch(n.forwardtrace, param) = False Then Return "Wrong value """ & param & """ for parameter """ & value & """"
-                Case "verticaltrace", "vt" : If setswitch(n.verticaltrace, param) = False Then Return "Wrong value """ & param & """ for parameter """ & value & """"
+                Case "marktrans", "mr" : If parseBool(n.transpmarker, param) = False Then Return "Wrong value """ & param & """ for parameter """ & value & """"
+                Case "visible", "vi" : If parseBool(n.visible, param) = False Then Return "Wrong value """ & param & """ for parameter """ & value & """"
+                Case "inlegend", "il" : If parseBool(n.inLegend, param) = False Then Return "Wrong value """ & param & """ for parameter """ & value & """"
+                Case "backtrace", "bt" : If parseBool(n.backtrace, param) = False Then Return "Wrong value """ & param & """ for parameter """ & value & """"
+                Case "forwardtrace", "ft" : If parseBool(n.forwardtrace, param) = False Then Return "Wrong value """ & param & """ for parameter """ & value & """"
+                Case "verticaltrace", "vt" : If parseBool(n.verticaltrace, param) = False Then Return "Wrong value """ & param & """ for parameter """ & value & """"
                 ' Like marktype and markfreq, the allowed range comes from the item count of the
                 ' matching GraphProp combo box.
                 Case "connect", "cn" : If IsNumeric(param) = False OrElse Integer.Parse(param) < 0 OrElse Integer.Parse(param) > GraphProp.cmbConnect.Items.Count - 1 Then Return "Wrong value """ & param & """ for parameter """ & value & """" _

@@ -226,12 +226,12 @@ Partial Module Script
                         End If
 
 
-                        ' The curve is added before its options are parsed by bnf. If that fails,
+                        ' The curve is added before its options are parsed by buildCurve. If that fails,
                         ' addcurve marks it, and the retry path deletes the last curve in
                         ' CurveList, which is this one.
                         Main.activeXYplot.AddCurve(selectedcurve)
                         redrawsynch = True 'synchronize redraw of all graphs after the script
-                        returnerror = bnf(line, 3, selectedcurve)
+                        returnerror = buildCurve(line, 3, selectedcurve)
 
                         If returnerror <> "" Then addcurve = True 'remove the curve in the error handling procedure if error
 
@@ -268,10 +268,10 @@ Partial Module Script
                     End If
 
                     Main.addGraph()
-                    ' Once set, addgraph stays True for the rest of this run and is passed to bne
+                    ' Once set, addgraph stays True for the rest of this run and is passed to prop
                     ' and RedrawSynchActiveXY.
                     addgraph = True
-                    returnerror = bne(line, addgraph)
+                    returnerror = prop(line, addgraph)
                     If returnerror <> "" Then removegraph = True 'remove the graph in the error handling procedure if error
 
                 Case "addproject", "addp", "addwindow", "addw"
@@ -282,10 +282,10 @@ Partial Module Script
                         redrawsynch = False
                     End If
 
-                    ' The window is created before bnc parses its options. If they fail,
+                    ' The window is created before setwindowprop parses its options. If they fail,
                     ' curwindowpresent closes it again on retry.
                     Main.AddWindow(False) 'add a new window for subsequent curves
-                    returnerror = bnc(line)
+                    returnerror = setwindowprop(line)
                     If returnerror <> "" Then
                         curwindowpresent = True  'mark to close the added window if an error happens
                         GoTo 901
@@ -294,11 +294,11 @@ Partial Module Script
 
                 Case "curvedefault", "cdef"
 
-                    returnerror = bna(line)
+                    returnerror = scriptCurveOptions(line)
 
                 Case "notedefault", "ndef"
 
-                    returnerror = bnb(line)
+                    returnerror = scriptNoteOptions(line)
 
                 Case "endscript", "ends"
                     Exit While
@@ -308,7 +308,7 @@ Partial Module Script
                     returnerror = BAAAA(line)
 
                 Case "cursordefault", "csdef"
-                    returnerror = CAAA0(line)
+                    returnerror = scriptCursorOptions(line)
 
 
                 Case "colorclearall", "cocla"
@@ -318,7 +318,7 @@ Partial Module Script
 
 
                 Case "colordef", "codef"
-                    returnerror = bmz(line)
+                    returnerror = scriptColorDef(line)
 
 
                 Case "load", "lo"
@@ -338,7 +338,7 @@ Partial Module Script
 
 
                 Case "projectdefault", "pdef", "windowdefault", "wdef"
-                    returnerror = bmy(line)
+                    returnerror = setWindowOptions(line)
                     GoTo 901
 
                 Case "savegfx", "sgfx"
@@ -380,7 +380,7 @@ Partial Module Script
                     ' setcurve always acts on the last curve in the list, and setnote on the last
                     ' note.
                     selectedcurve = Main.activeXYplot.CurveList(Main.activeXYplot.CurveList.Count - 1)
-                    returnerror = bnf(line, 0, selectedcurve)
+                    returnerror = buildCurve(line, 0, selectedcurve)
                     redrawsynch = True
                     GoTo 901
 
@@ -398,7 +398,7 @@ Partial Module Script
                     End If
 
                     selectednote = Main.activeXYplot.NoteList(Main.activeXYplot.NoteList.Count - 1)
-                    returnerror = bng(line, 0, selectednote)
+                    returnerror = buildNote(line, 0, selectednote)
                     redrawsynch = True
                     GoTo 901
 
@@ -412,7 +412,7 @@ Partial Module Script
                         GoTo 901
                     End If
 
-                    returnerror = bne(line, addgraph)
+                    returnerror = prop(line, addgraph)
                     redrawsynch = True
                     GoTo 901
 
@@ -425,7 +425,7 @@ Partial Module Script
                         GoTo 901
                     End If
 
-                    returnerror = bnd(line, 1)
+                    returnerror = setcursorprop(line, 1)
                     Main.UpdateCursors(Main.ActiveTab)
 
 
@@ -438,11 +438,11 @@ Partial Module Script
                         GoTo 901
                     End If
 
-                    returnerror = bnd(line, 2)
+                    returnerror = setcursorprop(line, 2)
                     Main.UpdateCursors(Main.ActiveTab)
 
                 Case "setoption", "sopt"
-                    returnerror = bmw(line)
+                    returnerror = SetAppOptions(line)
 
                 Case "setproject", "setp", "setwindow", "setw"
                     If onlyOptions Then Continue While
@@ -452,7 +452,7 @@ Partial Module Script
                         GoTo 901
                     End If
 
-                    returnerror = bnc(line)
+                    returnerror = setwindowprop(line)
                     GoTo 901
 
                 Case Else
@@ -594,12 +594,12 @@ Partial Module Script
     ''' Only the first "=" splits, so "a=b=c" gives "a" here and "b=c" on the right. Without "="
     ''' both return "".
     ''' </summary>
-    Private Function getLeftOfEqualSign(ByVal str As String) As String
+    Private Function getParameterName(ByVal str As String) As String
         Dim position As Integer = InStr(1, str, "=", CompareMethod.Binary)
         If position <= 0 Then Return ""
         Return Left(str, position - 1)
     End Function
-    Private Function getRightOfEqualSign(ByVal str As String) As String
+    Private Function getParameterValue(ByVal str As String) As String
         Dim position As Integer = InStr(1, str, "=", CompareMethod.Binary)
         If position <= 0 Then Return ""
         Return Right(str, str.Length - position)

@@ -24,12 +24,9 @@ Partial Public Class XYplot
     Private mMarginTop As Int32
     Private mMarginBottom As Int32
     Private DigiLabelWidth As Int32
-    Private LabelFontSize As Int32
-    Private LegendFontSize As Int32
 
     'area memory
     Private AreaList() As area
-    Private CurrentArea As Int32        'area in use
     Private LastStoredArea As Int32     'latest area in list
 
     Private LegendWidth As Int32

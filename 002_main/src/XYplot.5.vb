@@ -11,7 +11,6 @@ Partial Public Class XYplot
     Private SYG As Integer
     Private Ymargin As Integer
     Private GYD As Integer
-    Private AutoMargin As Boolean
     Private AutoExtension As Integer
     Private XFactor As Double
     Private YFactor As Double

@@ -62,7 +62,7 @@ Partial Public Class XYplot
    Dim frameG As Boolean
    Dim areaMax As Integer
    Dim area() As area
-   Dim nextArea As Integer
+   Dim CurrentArea As Integer
    Dim areaCount As Integer
    Dim _enablePrefix As Boolean
    Dim fn As String
@@ -993,7 +993,7 @@ Partial Public Class XYplot
       area(0).X.max = x_max
       area(0).Y.min = ymin
       area(0).Y.max = ymax
-      nextArea = 0
+      CurrentArea = 0
       areaCount = 0
    End Sub
 

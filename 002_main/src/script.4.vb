@@ -41,7 +41,7 @@ Partial Module Script
                 Case "size", "si"
                     ' Expects "width:height", e.g. "800:600". IsNumeric accepts "10.6", which CInt
                     ' rounds to 11.
-                    CenterPartToHorizontalSeparator(wValue, ":", wWidth, wHeight)
+                    SplitString(wValue, ":", wWidth, wHeight)
                     If Not IsNumeric(wWidth) Or Not IsNumeric(wHeight) Then Return "Wrong value """ & wValue & """ for parameter """ & wParameter & """"
                     If CInt(wWidth) < 1 Then Return "Wrong value """ & wValue & """ for parameter """ & wParameter & """"
                     If CInt(wHeight) < 1 Then Return "Wrong value """ & wValue & """ for parameter """ & wParameter & """"
@@ -49,22 +49,22 @@ Partial Module Script
                     Options.txtWindowHeight.Text = CInt(wHeight).ToString
                 Case "location", "loc"
                     ' The width/height variables hold X and Y here; zero is allowed, unlike size.
-                    CenterPartToHorizontalSeparator(wValue, ":", wWidth, wHeight)
+                    SplitString(wValue, ":", wWidth, wHeight)
                     If Not IsNumeric(wWidth) Or Not IsNumeric(wHeight) Then Return "Wrong value """ & wValue & """ for parameter """ & wParameter & """"
                     If CInt(wWidth) < 0 Then Return "Wrong value """ & wValue & """ for parameter """ & wParameter & """"
                     If CInt(wHeight) < 0 Then Return "Wrong value """ & wValue & """ for parameter """ & wParameter & """"
                     Options.txtWindowX.Text = CInt(wWidth).ToString
                     Options.txtWindowY.Text = CInt(wHeight).ToString
                 Case "maximize"
-                    If Not setChecked(Options.ckbMaximize, wValue) Then Return "Wrong value """ & wValue & """ for parameter """ & wParameter & """"
+                    If Not setCheckBoxOption(Options.ckbMaximize, wValue) Then Return "Wrong value """ & wValue & """ for parameter """ & wParameter & """"
                 Case "hidesingletab"
-                    If Not setChecked(Options.ckbHideSingleTab, wValue) Then Return "Wrong value """ & wValue & """ for parameter """ & wParameter & """"
+                    If Not setCheckBoxOption(Options.ckbHideSingleTab, wValue) Then Return "Wrong value """ & wValue & """ for parameter """ & wParameter & """"
                 Case "framelessfrozen"
-                    If Not setChecked(Options.ckbFrozenWindowsFrameless, wValue) Then Return "Wrong value """ & wValue & """ for parameter """ & wParameter & """"
+                    If Not setCheckBoxOption(Options.ckbFrozenWindowsFrameless, wValue) Then Return "Wrong value """ & wValue & """ for parameter """ & wParameter & """"
                 Case "freezeafterarrange"
-                    If Not setChecked(Options.ckbFreezeWindowsAfterArrange, wValue) Then Return "Wrong value """ & wValue & """ for parameter """ & wParameter & """"
+                    If Not setCheckBoxOption(Options.ckbFreezeWindowsAfterArrange, wValue) Then Return "Wrong value """ & wValue & """ for parameter """ & wParameter & """"
                 Case "initial"
-                    If Not setChecked(Options.ckbInitialWindow, wValue) Then Return "Wrong value """ & wValue & """ for parameter """ & wParameter & """"
+                    If Not setCheckBoxOption(Options.ckbInitialWindow, wValue) Then Return "Wrong value """ & wValue & """ for parameter """ & wParameter & """"
             End Select
             q += 1
         Loop
