@@ -85,7 +85,7 @@ Public Class Child
         ' children.
         If Not Options.ckbAskBeforeCloseWindow.Checked Or e.CloseReason = CloseReason.MdiFormClosing Then Exit Sub
         Dim title As String
-        title = Main.ActiveWindow.Text
+        title = Me.Text
         If MessageBox.Show("Do you really want to close """ & title & """?", "Close Project", MessageBoxButtons.OKCancel) = Windows.Forms.DialogResult.Cancel Then
             e.Cancel = True
         End If
@@ -103,7 +103,7 @@ Public Class Child
 
     End Sub
 
-    Friend Sub AdjustTabControl(ByVal force As Boolean)
+    Friend Sub AdjustTabControl(Optional ByVal force As Boolean = False)
 
         ' With the option off, force still runs the Else branch, which restores normal tab
         ' headers.
@@ -193,7 +193,7 @@ Public Class Child
             Exit Sub
         End If
 
-        If options.ckbRedrawSizeChange.Checked Then
+        If options.ckbRedrawSizeChange.Checked AndAlso Main.activeXYplot(Me) IsNot Nothing Then
             If ((Not (Main.activeXYplot(Me).XpixCount = Main.ActiveXYplotPictureboxOfWindow(Me).Width)) Or (Not (Main.activeXYplot(Me).YpixCount = Main.ActiveXYplotPictureboxOfWindow(Me).Height))) Then
                 If Not Main.SynchWindowsEnabled Then
                     If options.ckbNoSizeChangeExtension.Checked Then

@@ -290,6 +290,7 @@ Public Class CurveEditor
             For i = 0 To origSamples
                 .data(i) = origData(i)
             Next
+            .CalcDataProperties()
         End With
 
         Me.Close()
@@ -425,11 +426,12 @@ Public Class CurveEditor
             If .samples < 1 Then Exit Sub
 
             ' Preloads the first and last X in axis units with suffix and unit. The text is read
-            ' back by parseEng below.
-            Normalize.txtXpoint1.Text = (.data(0).x / Main.activeXYplot().AxisScaleX).ToString & _
-                                         Main.activeXYplot().Xsuffix & Main.activeXYplot().Xunit
-            Normalize.txtXpoint2.Text = (.data(.samples - 1).x / Main.activeXYplot().AxisScaleX).ToString & _
-                                         Main.activeXYplot().Xsuffix & Main.activeXYplot().Xunit
+            ' back by parseEng below; the space keeps a unit letter such as "m" or "A" from being
+            ' read as a prefix.
+            Normalize.txtXpoint1.Text = (.data(0).x / Main.activeXYplot().AxisScaleX).ToString(parseformat) & _
+                                         Main.activeXYplot().Xsuffix & " " & Main.activeXYplot().Xunit
+            Normalize.txtXpoint2.Text = (.data(.samples - 1).x / Main.activeXYplot().AxisScaleX).ToString(parseformat) & _
+                                         Main.activeXYplot().Xsuffix & " " & Main.activeXYplot().Xunit
             Normalize.cmbYtarget1.Text = "0.0"
             Normalize.cmbYtarget2.Text = "1.0"
 
@@ -448,6 +450,7 @@ Public Class CurveEditor
                 MsgBox("Y-Target 2 value inalid!") : Exit Sub
             End If
 
+            .CalcDataProperties()
             yx1 = .YofX(x1)
             yx2 = .YofX(x2)
 

@@ -4,10 +4,8 @@ Partial Public Class GraphProp
 #Region "variables"
     'Flag to determine whether program or user is changing values
 
-    Private amp As Boolean
-    Private amv, amw As Boolean
-    Private BD0AA, CD0A0 As Boolean
-    Private amx, amy As Boolean
+    Private suppressEvents As Boolean
+    Private suspressXrangeUpdate, suspressYrangeUpdate As Boolean
 
 #End Region 'variables
 
@@ -34,7 +32,7 @@ Partial Public Class GraphProp
 #Region "Curve properties"
     'Data file of the curve
     Private Sub txtCurveFile_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtCurveFile.TextChanged
-        If amp Then Exit Sub
+        If suppressEvents Then Exit Sub
         If lbxCurves.SelectedIndex >= 0 Then
             btnDiscard.Enabled = True
             ' Double quotes in the file name are turned into single quotes in the box itself.
@@ -58,7 +56,7 @@ Partial Public Class GraphProp
     End Sub
     'color of the curve
     Private Sub cmbColor_SelectedValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmbColor.SelectedValueChanged
-        If amp Then Exit Sub
+        If suppressEvents Then Exit Sub
         ' No colour is picked, for example while the list is being reset, so there is nothing to
         ' apply.
         If cmbColor.SelectedIndex < 0 Then Exit Sub
@@ -91,7 +89,7 @@ Partial Public Class GraphProp
     End Sub
     'clipping of the curve
     Private Sub cmbClip_SelectedValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmbClip.SelectedValueChanged
-        If amp Then Exit Sub
+        If suppressEvents Then Exit Sub
         If cmbClip.SelectedIndex < 0 Then Exit Sub
         If lbxCurves.SelectedIndex >= 0 Then
             btnDiscard.Enabled = True
@@ -120,10 +118,10 @@ Partial Public Class GraphProp
 
     'Button 'Refresh'
     Private Sub btnRefresh_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRefresh.Click
-        ' amp blocks the change handlers while the refresh runs. The box that still has focus has
+        ' suppressEvents blocks the change handlers while the refresh runs. The box that still has focus has
         ' not fired LostFocus yet, so its value is applied here directly. Axis range boxes ask for
         ' a redraw with properties; all others use the plain redraw.
-        amp = True
+        suppressEvents = True
         Dim rdraw As Boolean = False
         If txtYmax.Focused Then rdraw = True
         If txtYmin.Focused Then rdraw = True
@@ -131,13 +129,13 @@ Partial Public Class GraphProp
         If txtXmin.Focused Then rdraw = True
         If txtXspan.Focused Then rdraw = True
         If txtXcenter.Focused Then rdraw = True
-        If txtNoteXco.Focused Then modifyNoteXco()
-        If txtNoteYco.Focused Then modifyNoteYco()
+        If txtNoteXco.Focused Then handleNoteCoordinates()
+        If txtNoteYco.Focused Then handleNoteYcoordinates()
         If txtCurveTitle.Focused Then modifySelectedCurves()
-        If txtNoteTitle.Focused Then modifyNoteTitle()
+        If txtNoteTitle.Focused Then writeNoteTitlesToLbx()
 
         redrawNow(rdraw)
-        amp = False
+        suppressEvents = False
     End Sub
 
     Private Sub redrawNow(ByVal drawproperties As Boolean)
@@ -158,15 +156,15 @@ Partial Public Class GraphProp
 
     'Update graph parameters, unless "Redraw on Properties change" is unchecked
     Private Sub updateGraphParameters(ByVal drawproperties As Boolean)
-        ' amp stays set while getGraphParameters writes values back into the controls, so the
+        ' suppressEvents stays set while getGraphParameters writes values back into the controls, so the
         ' change handlers return at once instead of starting another update. Nothing is saved or
         ' redrawn while the redraw option is unchecked.
-        amp = True
+        suppressEvents = True
         If Options.ckbRedrawPropertiesChanged.Checked Then
             redrawNow(drawproperties)
             getGraphParameters()
         End If
-        amp = False
+        suppressEvents = False
     End Sub
 
 
@@ -189,7 +187,7 @@ Partial Public Class GraphProp
     Private Sub LoadCurve()
         AdvancedLoadCurve.ShowDialog()
         getGraphParameters()
-        getNumberOfCurves()
+        updateCurveList()
         ' Clearing first leaves only the last item selected, which is the newest curve. With an
         ' empty list the index is -1 and nothing is selected.
         lbxCurves.SelectedIndex = -1
@@ -200,7 +198,7 @@ Partial Public Class GraphProp
     Private Sub LoadMultipleCurves()
         LoadMultiple.ShowDialog()
         getGraphParameters()
-        getNumberOfCurves()
+        updateCurveList()
         lbxCurves.SelectedIndex = -1
         lbxCurves.SelectedIndex = lbxCurves.Items.Count - 1
         btnDiscard.Enabled = True
@@ -209,7 +207,7 @@ Partial Public Class GraphProp
     Private Sub LoadAllColumns()
         Main.LoadAllColumns()
         getGraphParameters()
-        getNumberOfCurves()
+        updateCurveList()
         lbxCurves.SelectedIndex = -1
         lbxCurves.SelectedIndex = lbxCurves.Items.Count - 1
         btnDiscard.Enabled = True
@@ -240,11 +238,11 @@ Partial Public Class GraphProp
         For i = lbxCurves.SelectedIndices.Count - 1 To 0 Step -1
             Main.activeXYplot.DelCurve(lbxCurves.SelectedIndices(i))
         Next
-        getNumberOfCurves()
+        updateCurveList()
         SaveGraphParameters()
         Main.RedrawSynchActiveXY(False, False, False, False)
         getGraphParameters()
-        getNumberOfCurves()
+        updateCurveList()
         getCurveParameters()
         Try
             lbxCurves.SelectedIndex = -1
@@ -311,7 +309,7 @@ Partial Public Class GraphProp
             Main.activeXYplot.CurveList(itmp - 1) = Main.activeXYplot.CurveList(itmp)
             Main.activeXYplot.CurveList(itmp) = tmp
         Next m
-        getNumberOfCurves()
+        updateCurveList()
         getCurveParameters()
         Try
             lbxCurves.SelectedIndex = -1
@@ -344,7 +342,7 @@ Partial Public Class GraphProp
             Main.activeXYplot.CurveList(itmp + 1) = Main.activeXYplot.CurveList(itmp)
             Main.activeXYplot.CurveList(itmp) = tmp
         Next
-        getNumberOfCurves()
+        updateCurveList()
         getCurveParameters()
         Try
             lbxCurves.SelectedIndex = -1
@@ -378,7 +376,7 @@ Partial Public Class GraphProp
         tmpcurve.samples = 0
         Main.activeXYplot.AddCurve(tmpcurve)
         redrawNow(True)
-        getNumberOfCurves()
+        updateCurveList()
         lbxCurves.SelectedIndex = -1
         lbxCurves.SelectedIndex = lbxCurves.Items.Count - 1
         btnDiscard.Enabled = True
@@ -413,7 +411,9 @@ Partial Public Class GraphProp
 
         Main.activeXYplot.CurveList(lbxCurves.SelectedIndex).datafile = filename                                                        'set the new name of the file
         swFile.Close()                                                                                                                  'close the file
+        suppressEvents = True
         getCurveParameters()
+        suppressEvents = False
     End Sub
 #End Region
 
@@ -502,7 +502,7 @@ Partial Public Class GraphProp
 #Region "Column Values"
     'X-column of the curve
     Private Sub nudXcolumn_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles nudXcolumn.ValueChanged
-        If amp Then Exit Sub
+        If suppressEvents Then Exit Sub
         If lbxCurves.SelectedIndex < 0 Then Exit Sub
         nudXcolumn.BackColor = SystemColors.Window
         If lbxCurves.SelectedIndex >= 0 Then
@@ -517,7 +517,7 @@ Partial Public Class GraphProp
     End Sub
     'Y-column of the curve
     Private Sub nudYcolumn_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles nudYcolumn.ValueChanged
-        If amp Then Exit Sub
+        If suppressEvents Then Exit Sub
         If lbxCurves.SelectedIndex < 0 Then Exit Sub
         nudYcolumn.BackColor = SystemColors.Window
         If lbxCurves.SelectedIndex >= 0 Then
@@ -537,7 +537,7 @@ Partial Public Class GraphProp
         ' When the load reports failure, the list and selection stay as they were.
         If Main.LoadCurve2FirstCol = False Then Exit Sub
         getGraphParameters()
-        getNumberOfCurves()
+        updateCurveList()
         lbxCurves.SelectedIndex = -1
         lbxCurves.SelectedIndex = lbxCurves.Items.Count - 1
         btnDiscard.Enabled = True
@@ -568,143 +568,143 @@ Partial Public Class GraphProp
 #End Region
 #Region "Catching the actions"
     Private Sub txtXmin_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtXmin.KeyDown
-        amx = False
-        amy = False
+        suspressXrangeUpdate = False
+        suspressYrangeUpdate = False
     End Sub
     Private Sub txtXmin_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtXmin.LostFocus
-        If amp Then Exit Sub
+        If suppressEvents Then Exit Sub
         btnDiscard.Enabled = True
-        amx = False
-        amy = False
+        suspressXrangeUpdate = False
+        suspressYrangeUpdate = False
         updateGraphParameters(True)
     End Sub
     Private Sub txtXmax_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtXmax.KeyDown
-        amx = False
-        amy = False
+        suspressXrangeUpdate = False
+        suspressYrangeUpdate = False
     End Sub
     Private Sub txtXmax_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtXmax.LostFocus
-        If amp Then Exit Sub
+        If suppressEvents Then Exit Sub
         btnDiscard.Enabled = True
-        amx = False
-        amy = False
+        suspressXrangeUpdate = False
+        suspressYrangeUpdate = False
         updateGraphParameters(True)
     End Sub
     Private Sub txtXcenter_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtXcenter.KeyDown
-        amx = True
+        suspressXrangeUpdate = True
     End Sub
     Private Sub txtXcenter_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtXcenter.LostFocus
-        If amp Then Exit Sub
+        If suppressEvents Then Exit Sub
         btnDiscard.Enabled = True
-        amx = True
+        suspressXrangeUpdate = True
         updateGraphParameters(True)
     End Sub
     Private Sub txtXspan_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtXspan.KeyDown
-        amy = True
+        suspressYrangeUpdate = True
     End Sub
     Private Sub txtXspan_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtXspan.LostFocus
-        If amp Then Exit Sub
+        If suppressEvents Then Exit Sub
         btnDiscard.Enabled = True
-        amy = True
+        suspressYrangeUpdate = True
         updateGraphParameters(True)
     End Sub
     Private Sub txtYmin_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtYmin.LostFocus
-        If amp Then Exit Sub
+        If suppressEvents Then Exit Sub
         btnDiscard.Enabled = True
         updateGraphParameters(True)
     End Sub
     Private Sub txtYmax_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtYmax.LostFocus
-        If amp Then Exit Sub
+        If suppressEvents Then Exit Sub
         btnDiscard.Enabled = True
         updateGraphParameters(True)
     End Sub
     Private Sub txtGraphTitle_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtGraphTitle.LostFocus
-        If amp Then Exit Sub
+        If suppressEvents Then Exit Sub
         updateGraphParameters(False)
     End Sub
     Private Sub txtXlabel_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtXlabel.LostFocus
-        If amp Then Exit Sub
+        If suppressEvents Then Exit Sub
         btnDiscard.Enabled = True
-        If amw Then
+        If txtXlabelChanged Then
             updateGraphParameters(False)
-            amw = False
+            txtXlabelChanged = False
         End If
     End Sub
     Private Sub txtXunit_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtXunit.LostFocus
-        If amp Then Exit Sub
+        If suppressEvents Then Exit Sub
         btnDiscard.Enabled = True
-        If CD0A0 Then
+        If txtXunitChanged Then
             updateGraphParameters(False)
-            CD0A0 = False
+            txtXunitChanged = False
         End If
     End Sub
     Private Sub txtYlabel_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtYlabel.LostFocus
-        If amp Then Exit Sub
+        If suppressEvents Then Exit Sub
         btnDiscard.Enabled = True
-        If amv Then
+        If txtYlabelChanged Then
             updateGraphParameters(False)
-            amv = False
+            txtYlabelChanged = False
         End If
     End Sub
     Private Sub txtYunit_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtYunit.LostFocus
-        If amp Then Exit Sub
+        If suppressEvents Then Exit Sub
         btnDiscard.Enabled = True
-        If BD0AA Then
+        If txtYunitChanged Then
             updateGraphParameters(False)
-            BD0AA = False
+            txtYunitChanged = False
         End If
     End Sub
 
     Private Sub ckbShowLegend_CheckStateChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ckbShowLegend.CheckStateChanged
-        If amp Then Exit Sub
+        If suppressEvents Then Exit Sub
         btnDiscard.Enabled = True
         updateGraphParameters(False)
     End Sub
     Private Sub ckbShowPrefixes_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ckbShowPrefixes.CheckedChanged
-        If amp Then Exit Sub
+        If suppressEvents Then Exit Sub
         btnDiscard.Enabled = True
         updateGraphParameters(False)
     End Sub
     Private Sub cmbLabelFontSize_Changed(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmbLabelFontSize.SelectedIndexChanged
-        If amp Then Exit Sub
+        If suppressEvents Then Exit Sub
         btnDiscard.Enabled = True
         updateGraphParameters(True)
     End Sub
     Private Sub cmbGridFontSize_Changed(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmbGridFontSize.SelectedIndexChanged
-        If amp Then Exit Sub
+        If suppressEvents Then Exit Sub
         btnDiscard.Enabled = True
         updateGraphParameters(True)
     End Sub
     Private Sub cmbLegendFontSize_Changed(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmbLegendFontSize.SelectedIndexChanged
-        If amp Then Exit Sub
+        If suppressEvents Then Exit Sub
         btnDiscard.Enabled = True
         updateGraphParameters(True)
     End Sub
     Private Sub ckbLogY_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ckbLogY.CheckedChanged
-        If amp Then Exit Sub
+        If suppressEvents Then Exit Sub
         btnDiscard.Enabled = True
         updateGraphParameters(False)
     End Sub
     Private Sub ckbLogX_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ckbLogX.CheckedChanged
-        ' Read-only is set before the amp check, so it follows the check box even when the program
+        ' Read-only is set before the suppressEvents check, so it follows the check box even when the program
         ' sets it.
         If ckbLogX.Checked Then
             txtXspan.ReadOnly = True
         Else
             txtXspan.ReadOnly = False
         End If
-        If amp Then Exit Sub
+        If suppressEvents Then Exit Sub
         btnDiscard.Enabled = True
         updateGraphParameters(False)
     End Sub
 
     Private Sub cmbAreaExtension_Changed(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmbAreaExtension.SelectedIndexChanged
-        If amp Then Exit Sub
+        If suppressEvents Then Exit Sub
         btnDiscard.Enabled = True
         updateGraphParameters(False)
     End Sub
 
     Private Sub cmbLegendPosition_Changed(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmbLegendPosition.SelectedIndexChanged
-        If amp Then Exit Sub
+        If suppressEvents Then Exit Sub
         btnDiscard.Enabled = True
         updateGraphParameters(False)
         ' The column count can be edited only while LegendPosition is below 10.
@@ -713,7 +713,7 @@ Partial Public Class GraphProp
     End Sub
 
     Private Sub nudLegendColumns_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles nudLegendColumns.ValueChanged
-        If amp Then Exit Sub
+        If suppressEvents Then Exit Sub
         btnDiscard.Enabled = True
         updateGraphParameters(False)
     End Sub
@@ -780,7 +780,7 @@ Partial Public Class GraphProp
             Main.RedrawSynchActiveXY(True, True, True, False)
         End If
         redrawNow(True)
-        getNumberOfCurves()
+        updateCurveList()
         Try
             lbxCurves.SelectedIndex = -1
             For i = firstAdded To lastAdded

@@ -41,8 +41,8 @@ Partial Public Class GraphProp
         Next
         ' The graph parameters and the list box are refreshed before the pasted rows are selected
         ' by index, because the rows must already exist.
-        readGraphParameters(True)
-        UpdateNotePositions()
+        redrawNow(True)
+        updateNoteList()
         Try
             ' -1 clears the selection. Each later assignment adds one row, so the whole pasted
             ' range ends up selected. With an empty clipboard iend stays 0, so the loop runs only
@@ -57,16 +57,16 @@ Partial Public Class GraphProp
     End Sub
 
     Private Sub ctmCurvesCopy_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ctmCurvesCopy.Click
-        CopyCurvesToCopyList()
+        copyCurves()
     End Sub
 
     Private Sub ctmCurvesCut_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ctmCurvesCut.Click
-        CopyCurvesToCopyList()
-        RemoveCopiedCurvesFromList()
+        copyCurves()
+        DeleteCurve()
     End Sub
 
     Private Sub ctmCurvesPasteAfter_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ctmCurvesPasteAfter.Click
-        Paste2CurveList(False)
+        pasteCurves(False)
     End Sub
 
     Private Sub ctmCurvesSelAll_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ctmCurvesSelAll.Click
@@ -78,34 +78,34 @@ Partial Public Class GraphProp
 
 
     Private Sub ctmCurvesPasteBefore_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ctmCurvesPasteBefore.Click
-        Paste2CurveList(True)
+        pasteCurves(True)
     End Sub
 
     Private Sub ctmCurvesDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ctmCurvesDelete.Click
-        RemoveFromCurveList()
+        confirmDeleteCurve()
     End Sub
 
     Private Sub ctmCurvesNew_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ctmCurvesNew.Click
-        Add2CurveList()
+        addNewCurve()
     End Sub
     Private Sub ctmCurvesSaveAs_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ctmCurvesSaveAs.Click
-        SaveNewCurveData()
+        SaveCurveData()
     End Sub
 
     Private Sub ctmCurvesLoad2Col_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ctmCurvesLoad2Col.Click
-        LoadNewCurveData()
+        LoadCurve2FirstCol()
     End Sub
 
     Private Sub ctmCurvesLoadSelectCol_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ctmCurvesLoadSelectCol.Click
-        LoadNewCurveDataSelectedColumns()
+        LoadCurve()
     End Sub
 
     Private Sub ctmCurvesReload_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ctmCurvesReload.Click
-        ReloadCurveData()
+        ReloadCurves()
     End Sub
 
     Private Sub ctmCurvesEdit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ctmCurvesEdit.Click
-        EditCurveDataInExternalProgram()
+        editCurve()
     End Sub
 
     Private Sub ctmCurvesInvertSelection_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ctmCurvesInvertSelection.Click
@@ -150,11 +150,11 @@ Partial Public Class GraphProp
     End Sub
 
     Private Sub ctmCurvesLoadMultiCol_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ctmCurvesLoadMultiCol.Click
-        LoadMultiNewCurveData()
+        LoadMultipleCurves()
     End Sub
 
     Private Sub ctmCurvesLoadAllCol_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ctmCurvesLoadAllCol.Click
-        LoadNewCurveDataAllColumns()
+        LoadAllColumns()
     End Sub
 
 #End Region
@@ -174,13 +174,13 @@ Partial Public Class GraphProp
             Next ii
         End If
 
-        UpdateGraph()
+        redrawNoPropChange()
 
     End Sub
 
     Private Sub btnDiscard_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDiscard.Click
         'called when discard changes is clicked
-        temporaryXYplot.copyMe(Main.activeXYplot)
+        globalBackup.copyMe(Main.activeXYplot)
         Main.RedrawSynchActiveXY(False, False, True, False, False, True)
         get_all_graphdata(True, True)
     End Sub
@@ -200,7 +200,7 @@ Partial Public Class GraphProp
         newnote.title = "NOTE_" + k.ToString
         newnote.text = "N" + k.ToString
         Main.activeXYplot.AddNote(newnote)
-        UpdateNotePositions()
+        updateNoteList()
         Try
             lbxNotes.SelectedIndex = -1
             lbxNotes.SelectedIndex = k - 1
@@ -208,7 +208,7 @@ Partial Public Class GraphProp
 
         End Try
 
-        UpdateGraph()
+        redrawNoPropChange()
         Main.UpdateActiveGraphMenus()
     End Sub
 
@@ -233,13 +233,13 @@ Partial Public Class GraphProp
         For ii As Integer = lbxNotes.SelectedIndices.Count - 1 To 0 Step -1
             Main.activeXYplot.DelNote(lbxNotes.SelectedIndices(ii))
         Next
-        UpdateNotePositions()
+        updateNoteList()
         ' Saved before the redraw, and read back afterwards, so the controls match the graph
         ' without the deleted notes.
         SaveGraphParameters()
         Main.RedrawSynchActiveXY(False, False, False, False)
         getGraphParameters()
-        UpdateNotePositions()
+        updateNoteList()
         getNoteParameters()
 
         Try
@@ -271,9 +271,9 @@ Partial Public Class GraphProp
             For ii As Integer = 0 To lbxNotes.SelectedIndices.Count - 1
             With Main.activeXYplot.NoteList
                 If ii = 0 Then
-                    getCommon_1st(.Item(lbxNotes.SelectedIndices(ii)), nc)
+                    MainNoteInCompare(.Item(lbxNotes.SelectedIndices(ii)), nc)
                 Else
-                    addOtherCurveForCommon(.Item(lbxNotes.SelectedIndices(ii)), nc)
+                    initializeNoteCompare(.Item(lbxNotes.SelectedIndices(ii)), nc)
                 End If
              End With
             Next
@@ -291,7 +291,7 @@ Partial Public Class GraphProp
                 End If
                 If .commonvisible Then
                     ckbNoteVisible.Checked = .visible
-                    setThreeStateCheckboxValue(ckbNoteVisible)
+                    uncheckbox(ckbNoteVisible)
                 Else
                     ckbNoteVisible.CheckState = CheckState.Indeterminate
                 End If
@@ -345,25 +345,25 @@ Partial Public Class GraphProp
                 End If
                 If .commonusecoordinates Then
                     ckbNoteUseCoordinates.Checked = .usecoordinates
-                    setThreeStateCheckboxValue(ckbNoteUseCoordinates)
+                    uncheckbox(ckbNoteUseCoordinates)
                 Else
                     ckbNoteUseCoordinates.CheckState = CheckState.Indeterminate
                 End If
                 If .commontransparent Then
                     ckbNoteTransparent.Checked = .transparent
-                    setThreeStateCheckboxValue(ckbNoteTransparent)
+                    uncheckbox(ckbNoteTransparent)
                 Else
                     ckbNoteTransparent.CheckState = CheckState.Indeterminate
                 End If
                 If .commonshowarrow Then
                     ckbNoteShowArrow.Checked = .showarrow
-                    setThreeStateCheckboxValue(ckbNoteShowArrow)
+                    uncheckbox(ckbNoteShowArrow)
                 Else
                     ckbNoteShowArrow.CheckState = CheckState.Indeterminate
                 End If
                 If .commonitalic Then
                     ckbNoteItalic.Checked = .italic
-                    setThreeStateCheckboxValue(ckbNoteItalic)
+                    uncheckbox(ckbNoteItalic)
                 Else
                     ckbNoteItalic.CheckState = CheckState.Indeterminate
                 End If
@@ -436,13 +436,15 @@ Partial Public Class GraphProp
         ' Refresh so the DrawItem handler redraws rows greyed or not after the visibility change.
         lbxNotes.Refresh()
 
-        UpdateGraph()
+        redrawNoPropChange()
     End Sub
     Private Sub lbxNotes_DrawItem(ByVal sender As Object, ByVal e As System.Windows.Forms.DrawItemEventArgs) Handles lbxNotes.DrawItem
         ' Guards skip calls with no item, or with an index past the list, before NoteList is read
         ' at the same index. This relies on list rows matching NoteList positions.
         If e.Index < 0 Then Exit Sub
         If e.Index >= lbxNotes.Items.Count Then Exit Sub
+        If Main.activeXYplot Is Nothing Then Exit Sub
+        If e.Index >= Main.activeXYplot.NoteList.Count Then Exit Sub
         Dim itemText As String = lbxNotes.Items(e.Index).ToString()
         e.DrawBackground()
         Dim vis As Boolean = Main.activeXYplot.NoteList(e.Index).visible
@@ -514,14 +516,14 @@ Partial Public Class GraphProp
             Next
         End If
         lbxNotes.Refresh()
-        UpdateGraph()
+        redrawNoPropChange()
     End Sub
 
 
     Private Sub txtNoteText_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtNoteText.LostFocus
         If Me.suppressEvents Then Exit Sub
         btnDiscard.Enabled = True
-        handleNoteText(False)
+        updateGraphParameters(False)
     End Sub
     Private Sub txtNoteText_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtNoteText.TextChanged
         If Me.suppressEvents Then Exit Sub
@@ -567,7 +569,7 @@ Partial Public Class GraphProp
             Next
         End If
 
-        UpdateGraph()
+        redrawNoPropChange()
     End Sub
     Private Sub nudNoteXloc_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles nudNoteXloc.ValueChanged
         If Me.suppressEvents Then Exit Sub
@@ -580,7 +582,7 @@ Partial Public Class GraphProp
                 End With
             Next
         End If
-        UpdateGraph()
+        redrawNoPropChange()
         ' Rereading is safe here because the spinner already holds the value just written, so
         ' assigning it again raises no further change.
         getNoteParameters() 'to have yco and xco updated
@@ -597,7 +599,7 @@ Partial Public Class GraphProp
                 End With
             Next
         End If
-        UpdateGraph()
+        redrawNoPropChange()
         getNoteParameters() 'to have yco and xco updated
     End Sub
 
@@ -619,7 +621,7 @@ Partial Public Class GraphProp
         txtNoteXco.Enabled = ckbNoteUseCoordinates.Checked
         txtNoteYco.Enabled = ckbNoteUseCoordinates.Checked
 
-        UpdateGraph()
+        redrawNoPropChange()
 
     End Sub
     Private Sub cmbNoteOrientation_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbNoteOrientation.SelectedIndexChanged
@@ -635,7 +637,7 @@ Partial Public Class GraphProp
             Next
         End If
 
-        UpdateGraph()
+        redrawNoPropChange()
     End Sub
     Private Sub tabControlGraphProp_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles tabControlGraphProp.SelectedIndexChanged
         ' Remembers the open tab in Main.LastGraphPropTabOpen.
@@ -657,7 +659,7 @@ Partial Public Class GraphProp
             Next ii
         End If
 
-        UpdateGraph()
+        redrawNoPropChange()
     End Sub
 
     Private Sub ckbNoteTransparent_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ckbNoteTransparent.CheckedChanged
@@ -672,13 +674,13 @@ Partial Public Class GraphProp
             Next ii
         End If
 
-        UpdateGraph()
+        redrawNoPropChange()
     End Sub
 
     Private Sub txtNoteXco_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtNoteXco.LostFocus
         If Me.suppressEvents Then Exit Sub
         handleNoteCoordinates()
-        UpdateGraph()
+        redrawNoPropChange()
         getNoteParameters() 'to have yco and xco updated
     End Sub
 
@@ -708,7 +710,7 @@ Partial Public Class GraphProp
     Private Sub txtNoteYco_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtNoteYco.LostFocus
         If Me.suppressEvents Then Exit Sub
         handleNoteYcoordinates()
-        UpdateGraph()
+        redrawNoPropChange()
         getNoteParameters() 'to have yco and xco updated
     End Sub
 
@@ -812,7 +814,7 @@ Partial Public Class GraphProp
             Next
         End If
 
-        UpdateGraph()
+        redrawNoPropChange()
     End Sub
 
     Private Sub btnDownNote_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnDownNote.Click
@@ -839,7 +841,7 @@ Partial Public Class GraphProp
             Main.activeXYplot.NoteList(niTo + 1) = Main.activeXYplot.NoteList(niTo)
             Main.activeXYplot.NoteList(niTo) = selNote
         Next
-        UpdateNotePositions()
+        updateNoteList()
         getNoteParameters()
         Try
             lbxNotes.SelectedIndex = -1
@@ -850,7 +852,7 @@ Partial Public Class GraphProp
         End Try
         btnDiscard.Enabled = True
 
-        handleNoteText(False)
+        updateGraphParameters(False)
     End Sub
 
 #End Region

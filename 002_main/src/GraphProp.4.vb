@@ -2,11 +2,6 @@ Partial Public Class GraphProp
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
-    ''' While set, the change handlers below return early, so controls being filled from the plot
-    ''' are not taken as edits and do not reapply parameters.
-    ''' </summary>
-    Private updating As Boolean
-    ''' <summary>
     ''' Set on every keystroke. The window is renamed on focus loss only while this is set.
     ''' </summary>
     Private txtWindowNameChanged As Boolean
@@ -48,7 +43,7 @@ Partial Public Class GraphProp
             Main.activeXYplot.NoteList.Item(swap_pos - 1) = Main.activeXYplot.NoteList.Item(swap_pos)
             Main.activeXYplot.NoteList.Item(swap_pos) = tmpNote
         Next
-        updateNoteListBox()
+        updateNoteList()
         getNoteParameters()
         Try
             ' Clears the old selection so only the moved notes, each one index higher up, end up
@@ -60,11 +55,11 @@ Partial Public Class GraphProp
         Catch ex As Exception
         End Try
         btnDiscard.Enabled = True
-        set_graphparams(False)
+        updateGraphParameters(False)
     End Sub
 
     Private Sub btnLoadCurve_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnLoadCurve.Click
-        loadcurveAndUpdate()
+        LoadCurve2FirstCol()
     End Sub
 
     ''' <summary>
@@ -83,9 +78,9 @@ Partial Public Class GraphProp
     End Sub
 
     Private Sub ckbVerticalYlabel_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ckbVerticalYlabel.CheckedChanged
-        If updating Then Exit Sub
+        If suppressEvents Then Exit Sub
         btnDiscard.Enabled = True
-        set_graphparams(False)
+        updateGraphParameters(False)
     End Sub
 
     Private Sub btnSelectBitmapGraphicsFile_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnSelectBitmapGraphicsFile.Click
@@ -96,9 +91,9 @@ Partial Public Class GraphProp
     End Sub
 
     Private Sub ckbInvertBackground_CheckStateChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ckbInvertBackground.CheckStateChanged
-        If updating Then Exit Sub
+        If suppressEvents Then Exit Sub
         btnDiscard.Enabled = True
-        set_graphparams(False)
+        updateGraphParameters(False)
     End Sub
 
     Private Sub txtYlabel_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtYlabel.TextChanged
@@ -127,12 +122,12 @@ Partial Public Class GraphProp
     End Sub
 
     Private Sub txtHeadline_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtHeadline.LostFocus
-        If updating Then Exit Sub
+        If suppressEvents Then Exit Sub
         ' Discard is enabled on any focus loss, but the headline is applied only if its text
         ' changed.
         btnDiscard.Enabled = True
         If txtHeadlineChangedAfterLoad Then
-            set_graphparams(False)
+            updateGraphParameters(False)
             txtHeadlineChangedAfterLoad = False
         End If
     End Sub
@@ -142,22 +137,22 @@ Partial Public Class GraphProp
     End Sub
 
     Private Sub cmbHeadFontSize_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmbHeadFontSize.SelectedIndexChanged
-        If updating Then Exit Sub
+        If suppressEvents Then Exit Sub
         btnDiscard.Enabled = True
-        ' This is the only handler here that passes True to set_graphparams.
-        set_graphparams(True)
+        ' This is the only handler here that passes True to updateGraphParameters.
+        updateGraphParameters(True)
     End Sub
 
     Private Sub ckbLabelsAtAxisEnds_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ckbLabelsAtAxisEnds.CheckedChanged
-        If updating Then Exit Sub
+        If suppressEvents Then Exit Sub
         btnDiscard.Enabled = True
-        set_graphparams(False)
+        updateGraphParameters(False)
     End Sub
 
     Private Sub ckbForwardTrace_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ckbForwardTrace.CheckedChanged
-        If updating Then Exit Sub
+        If suppressEvents Then Exit Sub
         ' Per-curve settings are written directly into every selected curve. With nothing
-        ' selected, no curve changes, but the list is still refreshed.
+        ' selected, no curve changes, but the graph is still redrawn.
         If lbxCurves.SelectedIndex >= 0 Then
             btnDiscard.Enabled = True
             For idx As Integer = 0 To lbxCurves.SelectedIndices.Count - 1
@@ -166,11 +161,11 @@ Partial Public Class GraphProp
                 End With
             Next
         End If
-        updateCurveListBox()
+        redrawNoPropChange()
     End Sub
 
     Private Sub ckbVerticalTrace_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ckbVerticalTrace.CheckedChanged
-        If updating Then Exit Sub
+        If suppressEvents Then Exit Sub
         If lbxCurves.SelectedIndex >= 0 Then
             btnDiscard.Enabled = True
             For idx As Integer = 0 To lbxCurves.SelectedIndices.Count - 1
@@ -179,7 +174,7 @@ Partial Public Class GraphProp
                 End With
             Next
         End If
-        updateCurveListBox()
+        redrawNoPropChange()
     End Sub
 
     Private Sub btnBrowseCurveDataFile_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnBrowseCurveDataFile.Click
@@ -193,17 +188,17 @@ Partial Public Class GraphProp
         Main.ofdLoadCurve.Filter = "Data files (*." & Options.txtDefaultDataExt.Text & ")|*." & Options.txtDefaultDataExt.Text & "|All files(*.*)|*.*"
         If Main.ofdLoadCurve.ShowDialog = Windows.Forms.DialogResult.OK Then
             txtCurveFile.Text = Main.ofdLoadCurve.FileName
-            loadCurveFileAndUpdate()
+            ReloadCurves()
         End If
     End Sub
 
     Private Sub cmbGraphType_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmbGraphType.SelectedIndexChanged
-        ' The analog/digital tab follows the graph type index. This runs before the updating
+        ' The analog/digital tab follows the graph type index. This runs before the suppressEvents
         ' check, so loading a plot also switches the tab.
         If Main.activeXYplot IsNot Nothing Then
             tbcCurveAnaDig.SelectedIndex = cmbGraphType.SelectedIndex
         End If
-        If updating Then Exit Sub
+        If suppressEvents Then Exit Sub
         ' Type 1 forces both log scales off and sets legend position index 12.
         If cmbGraphType.SelectedIndex = 1 Then
             ckbLogX.Checked = False
@@ -212,7 +207,7 @@ Partial Public Class GraphProp
         End If
 
         btnDiscard.Enabled = True
-        set_graphparams(False)
+        updateGraphParameters(False)
         getCurveParameters()
         Main.activeXYplot.ResetAreaMem()
         Main.UpdatePrevNextMarkerButtons()
@@ -223,7 +218,7 @@ Partial Public Class GraphProp
     End Sub
 
     Private Sub cmbDigitalDisplayType_SelectedValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmbDigitalDisplayType.SelectedValueChanged
-        If updating Then Exit Sub
+        If suppressEvents Then Exit Sub
         ' Index -1 occurs when the selection is cleared. No curve is changed then.
         If cmbDigitalDisplayType.SelectedIndex < 0 Then Exit Sub
 
@@ -235,7 +230,7 @@ Partial Public Class GraphProp
                 End With
             Next
         End If
-        updateCurveListBox()
+        redrawNoPropChange()
     End Sub
 
     ''' <summary>
@@ -243,7 +238,7 @@ Partial Public Class GraphProp
     ''' curve is selected.
     ''' </summary>
     Private Sub txtDigitalThreshold_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtDigitalThreshold.LostFocus
-        If updating Then Exit Sub
+        If suppressEvents Then Exit Sub
         Dim threshold As Double
         ' Text that does not parse is marked light yellow and not stored, so the curves keep the
         ' last valid threshold.
@@ -264,7 +259,7 @@ Partial Public Class GraphProp
         End If
 
         btnDiscard.Enabled = True
-        set_graphparams(False)
+        updateGraphParameters(False)
     End Sub
 
     ''' <summary>
@@ -272,7 +267,7 @@ Partial Public Class GraphProp
     ''' list.
     ''' </summary>
     Private Sub txtDigitalThreshold_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtDigitalThreshold.TextChanged
-        If updating Then Exit Sub
+        If suppressEvents Then Exit Sub
         Dim threshold As Double
         If IO.parseEng(txtDigitalThreshold.Text, threshold) Then
             txtDigitalThreshold.BackColor = System.Drawing.SystemColors.Window
@@ -289,83 +284,83 @@ Partial Public Class GraphProp
             Next
         End If
 
-        updateCurveListBox()
+        redrawNoPropChange()
     End Sub
 
     Private Sub cmbColor_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmbColor.SelectedIndexChanged
     End Sub
 
     Private Sub ckbMajorHgrid_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ckbMajorHgrid.CheckedChanged
-        If updating Then Exit Sub
+        If suppressEvents Then Exit Sub
         btnDiscard.Enabled = True
-        set_graphparams(False)
+        updateGraphParameters(False)
     End Sub
 
     Private Sub ckbMajorVgrid_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ckbMajorVgrid.CheckedChanged
-        If updating Then Exit Sub
+        If suppressEvents Then Exit Sub
         btnDiscard.Enabled = True
-        set_graphparams(False)
+        updateGraphParameters(False)
     End Sub
 
     Private Sub ckbMinorHgrid_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ckbMinorHgrid.CheckedChanged
-        If updating Then Exit Sub
+        If suppressEvents Then Exit Sub
         btnDiscard.Enabled = True
-        set_graphparams(False)
+        updateGraphParameters(False)
     End Sub
 
     Private Sub ckbMinorVgrid_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ckbMinorVgrid.CheckedChanged
-        If updating Then Exit Sub
+        If suppressEvents Then Exit Sub
         btnDiscard.Enabled = True
-        set_graphparams(False)
+        updateGraphParameters(False)
     End Sub
 
     Private Sub ckbGridDashed_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ckbGridDashed.CheckedChanged
-        If updating Then Exit Sub
+        If suppressEvents Then Exit Sub
         btnDiscard.Enabled = True
-        set_graphparams(False)
+        updateGraphParameters(False)
     End Sub
 
     Private Sub ckbInvertBackground_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ckbInvertBackground.CheckedChanged
     End Sub
 
     Private Sub ckbFrameGraph_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ckbFrameGraph.CheckedChanged
-        If updating Then Exit Sub
+        If suppressEvents Then Exit Sub
         btnDiscard.Enabled = True
-        set_graphparams(False)
+        updateGraphParameters(False)
     End Sub
 
     Private Sub cmbXaxisScale_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmbXaxisScale.SelectedIndexChanged
-        If updating Then Exit Sub
+        If suppressEvents Then Exit Sub
         btnDiscard.Enabled = True
-        set_graphparams(False)
+        updateGraphParameters(False)
     End Sub
 
     Private Sub cmbYaxisScale_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmbYaxisScale.SelectedIndexChanged
-        If updating Then Exit Sub
+        If suppressEvents Then Exit Sub
         btnDiscard.Enabled = True
-        set_graphparams(False)
+        updateGraphParameters(False)
     End Sub
 
     Private Sub ckbUnitsAtAxis_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ckbUnitsAtAxis.CheckedChanged
-        If updating Then Exit Sub
+        If suppressEvents Then Exit Sub
         btnDiscard.Enabled = True
-        set_graphparams(False)
+        updateGraphParameters(False)
     End Sub
 
     Private Sub cmbMajorGridWidth_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmbMajorGridWidth.SelectedIndexChanged
-        If updating Then Exit Sub
+        If suppressEvents Then Exit Sub
         btnDiscard.Enabled = True
-        set_graphparams(False)
+        updateGraphParameters(False)
     End Sub
 
     Private Sub cmbMinorGridWidth_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmbMinorGridWidth.SelectedIndexChanged
-        If updating Then Exit Sub
+        If suppressEvents Then Exit Sub
         btnDiscard.Enabled = True
-        set_graphparams(False)
+        updateGraphParameters(False)
     End Sub
 
     Private Sub ckbTransparentMarkers_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ckbTransparentMarkers.CheckedChanged
-        If updating Then Exit Sub
+        If suppressEvents Then Exit Sub
         If lbxCurves.SelectedIndex >= 0 Then
             btnDiscard.Enabled = True
             For idx As Integer = 0 To lbxCurves.SelectedIndices.Count - 1
@@ -374,7 +369,7 @@ Partial Public Class GraphProp
                 End With
             Next
         End If
-        updateCurveListBox()
+        redrawNoPropChange()
     End Sub
 
     Private Sub HighlightToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles HighlightToolStripMenuItem.Click
@@ -382,7 +377,7 @@ Partial Public Class GraphProp
         ' refreshes do not highlight. With no selection the index is -1.
         Main.activeXYplot.HighlightCurveIdx = lbxCurves.SelectedIndex
         Main.activeXYplot.HighlightMode = 1
-        updateCurveListBox()
+        redrawNoPropChange()
         Main.activeXYplot.HighlightMode = 0
     End Sub
 

@@ -16,13 +16,13 @@ Partial Public Class GraphProp
             Dim ccomp As New CurveCompare
             For i As Integer = 0 To lbxCurves.SelectedIndices.Count - 1
                 c = Main.activeXYplot.CurveList(lbxCurves.SelectedIndices(i))
-                ' The first selected curve goes to CompareFirstCurve and every later one to
-                ' CompareNextCurve. The Common flags read below come from the filled ccomp.
+                ' The first selected curve goes to MainCurveInCompare and every later one to
+                ' initializeCurveCompare. The Common flags read below come from the filled ccomp.
                 If i = 0 Then
                     'First Curve
-                    CompareFirstCurve(c, ccomp)
+                    MainCurveInCompare(c, ccomp)
                 Else
-                    CompareNextCurve(c, ccomp)
+                    initializeCurveCompare(c, ccomp)
                 End If
             Next
             en = True
@@ -39,7 +39,7 @@ Partial Public Class GraphProp
                 End If
                 If .Commonvisible Then
                     ckbCurveVisible.Checked = .visible
-                    RefreshCheckBox(ckbCurveVisible)
+                    uncheckbox(ckbCurveVisible)
                 Else
                     ' Indeterminate marks mixed values. Checked still reads True in this state, so
                     ' a double click on the list turns these curves invisible.
@@ -47,25 +47,25 @@ Partial Public Class GraphProp
                 End If
                 If .Commoninlegend Then
                     ckbShowCurveInLegend.Checked = .inLegend
-                    RefreshCheckBox(ckbShowCurveInLegend)
+                    uncheckbox(ckbShowCurveInLegend)
                 Else
                     ckbShowCurveInLegend.CheckState = CheckState.Indeterminate
                 End If
                 If .Commonbacktrace Then
                     ckbBacktrace.Checked = .backtrace
-                    RefreshCheckBox(ckbBacktrace)
+                    uncheckbox(ckbBacktrace)
                 Else
                     ckbBacktrace.CheckState = CheckState.Indeterminate
                 End If
                 If .Commonforwardtrace Then
                     ckbForwardTrace.Checked = .forwardtrace
-                    RefreshCheckBox(ckbForwardTrace)
+                    uncheckbox(ckbForwardTrace)
                 Else
                     ckbForwardTrace.CheckState = CheckState.Indeterminate
                 End If
                 If .Commonverticaltrace Then
                     ckbVerticalTrace.Checked = .verticaltrace
-                    RefreshCheckBox(ckbVerticalTrace)
+                    uncheckbox(ckbVerticalTrace)
                 Else
                     ckbVerticalTrace.CheckState = CheckState.Indeterminate
                 End If
@@ -86,7 +86,7 @@ Partial Public Class GraphProp
                 End If
                 If .Commontranspmarker Then
                     ckbTransparentMarkers.Checked = .transpmarker
-                    RefreshCheckBox(ckbTransparentMarkers)
+                    uncheckbox(ckbTransparentMarkers)
                 Else
                     ckbTransparentMarkers.CheckState = CheckState.Indeterminate
                 End If
@@ -192,7 +192,7 @@ Partial Public Class GraphProp
         cmbConnect.Enabled = analog
         If Not analog Then
             ' Non-analog graphs always show mark frequency "all". When called from
-            ' lbxCurves_SelectedIndexChanged, suspressCurveChange is set, so this does not write
+            ' lbxCurves_SelectedIndexChanged, suppressEvents is set, so this does not write
             ' to the curves.
             cmbMarkFreq.SelectedIndex = 0 'all
         End If
@@ -302,9 +302,9 @@ Partial Public Class GraphProp
 
     Private Sub lbxCurves_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles lbxCurves.SelectedIndexChanged
         'show curve parameters
-        suspressCurveChange = True
+        suppressEvents = True
         getCurveParameters()
-        suspressCurveChange = False
+        suppressEvents = False
     End Sub
 
     ''' <summary>
@@ -627,8 +627,8 @@ Partial Public Class GraphProp
     'Set curve connection style
     Private Sub cmbConnect_SelectedValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbConnect.SelectedValueChanged
         ' Every curve handler skips while the dialog is filling controls. Otherwise it applies the
-        ' value to all selected curves, enables Discard and calls SetCurAreafromGUI.
-        If suspressCurveChange Then Exit Sub
+        ' value to all selected curves, enables Discard and calls redrawNoPropChange.
+        If suppressEvents Then Exit Sub
         If lbxCurves.SelectedIndex >= 0 Then
             btnDiscard.Enabled = True
             For i As Integer = 0 To lbxCurves.SelectedIndices.Count - 1
@@ -637,13 +637,13 @@ Partial Public Class GraphProp
                 End With
             Next
         End If
-        SetCurAreafromGUI()
+        redrawNoPropChange()
         cmbConnect.Focus()
     End Sub
 
     Private Sub cmbMarkSize_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbMarkSize.TextChanged
-        If suspressCurveChange Then Exit Sub
-        ' Non-numeric size text changes no curve, but SetCurAreafromGUI still runs. CInt rounds
+        If suppressEvents Then Exit Sub
+        ' Non-numeric size text changes no curve, but redrawNoPropChange still runs. CInt rounds
         ' half to even, e.g. "2.5" gives 2.
         If IsNumeric(cmbMarkSize.Text) Then
             If lbxCurves.SelectedIndex >= 0 Then
@@ -655,11 +655,11 @@ Partial Public Class GraphProp
                 Next
             End If
         End If
-        SetCurAreafromGUI()
+        redrawNoPropChange()
     End Sub
 
     Private Sub cmbMarkType_SelectedValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbMarkType.SelectedValueChanged
-        If suspressCurveChange Then Exit Sub
+        If suppressEvents Then Exit Sub
         If lbxCurves.SelectedIndex >= 0 Then
             btnDiscard.Enabled = True
             'Set curmarktype
@@ -670,11 +670,11 @@ Partial Public Class GraphProp
             Next
             Main.activeXYplot.CurveList(lbxCurves.SelectedIndex).marktype = cmbMarkType.SelectedIndex
         End If
-        SetCurAreafromGUI()
+        redrawNoPropChange()
     End Sub
 
     Private Sub cmbMarkFreq_SelectedValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbMarkFreq.SelectedValueChanged
-        If suspressCurveChange Then Exit Sub
+        If suppressEvents Then Exit Sub
         If lbxCurves.SelectedIndex >= 0 Then
             btnDiscard.Enabled = True
             For i As Integer = 0 To lbxCurves.SelectedIndices.Count - 1
@@ -683,10 +683,10 @@ Partial Public Class GraphProp
                 End With
             Next
         End If
-        SetCurAreafromGUI()
+        redrawNoPropChange()
     End Sub
     Private Sub cmbLineWidth_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbLineWidth.TextChanged
-        If suspressCurveChange Then Exit Sub
+        If suppressEvents Then Exit Sub
         Dim lwd As Double
         If parseEng(cmbLineWidth.Text, lwd) Then
             ' Widths from 1 to 100 are accepted. A width outside that range, or text that does not
@@ -711,11 +711,11 @@ Partial Public Class GraphProp
                 End With
             Next
         End If
-        SetCurAreafromGUI()
+        redrawNoPropChange()
     End Sub
     'Set curve visibility
     Private Sub ckbCurveVisible_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ckbCurveVisible.CheckedChanged
-        If suspressCurveChange Then Exit Sub
+        If suppressEvents Then Exit Sub
         If lbxCurves.SelectedIndex >= 0 Then
             btnDiscard.Enabled = True
             For i As Integer = 0 To lbxCurves.SelectedIndices.Count - 1
@@ -726,11 +726,11 @@ Partial Public Class GraphProp
         End If
         ' Repaints the list so hidden curves show grey text and a hollow strip.
         lbxCurves.Refresh()
-        SetCurAreafromGUI()
+        redrawNoPropChange()
     End Sub
     'Set curve backtrace
     Private Sub ckbBacktrace_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ckbBacktrace.CheckedChanged
-        If suspressCurveChange Then Exit Sub
+        If suppressEvents Then Exit Sub
         If lbxCurves.SelectedIndex >= 0 Then
             btnDiscard.Enabled = True
             For i As Integer = 0 To lbxCurves.SelectedIndices.Count - 1
@@ -739,17 +739,17 @@ Partial Public Class GraphProp
                 End With
             Next
         End If
-        SetCurAreafromGUI()
+        redrawNoPropChange()
     End Sub
 
     Private Sub txtCurveTitle_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtCurveTitle.TextChanged
-        If suspressCurveChange Then Exit Sub
+        If suppressEvents Then Exit Sub
         If lbxCurves.SelectedIndex >= 0 Then
             btnDiscard.Enabled = True
             ' Setting Text here raises TextChanged once more. The second pass finds no quotes, and
             ' setting the same text again raises no further event.
             txtCurveTitle.Text = txtCurveTitle.Text.Replace("""", "'")
-            ' No redraw happens on each keystroke. The title is saved through SaveCurveParameters
+            ' No redraw happens on each keystroke. The title is saved through modifySelectedCurves
             ' when the box loses focus.
             For i As Integer = 0 To lbxCurves.SelectedIndices.Count - 1
                 With Main.activeXYplot.CurveList
@@ -761,8 +761,8 @@ Partial Public Class GraphProp
 
     Private Sub txtCurveTitle_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtCurveTitle.LostFocus
         ' Losing focus while the dialog fills controls saves nothing.
-        If suspressCurveChange Then Exit Sub
-        SaveCurveParameters()
+        If suppressEvents Then Exit Sub
+        modifySelectedCurves()
     End Sub
 
 

@@ -21,6 +21,11 @@ Partial Class GraphProp
     Friend WithEvents HighlightToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ToolStripSeparator5 As System.Windows.Forms.ToolStripSeparator
 
+    Private globalBackup As New XYplot      'Discard snapshot of the active plot
+    Private globalDiscard As Boolean
+    Private GotoAlreadyAsked As Boolean
+    Private suspressSchiftUpDownSelectAll As Boolean
+
     Private Sub GraphProp_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         ' Saving the position and setting LastGraphPropLocValid lets the next Load restore this
         ' spot when the remember-position option is on.
@@ -72,7 +77,7 @@ Partial Class GraphProp
     ''' rebuilds both list boxes; when False, the current selections are kept and only the fields
     ''' are reloaded.
     ''' </summary>
-    Public Sub get_all_graphdata(ByVal ResetDiscard As Boolean, ByVal updateLists As Boolean)
+    Public Sub get_all_graphdata(Optional ByVal ResetDiscard As Boolean = False, Optional ByVal updateLists As Boolean = False)
         If ResetDiscard = True Then
             If My.Forms.Main.activeXYplot() Is Nothing Then
                 globalDiscard = False
@@ -84,7 +89,7 @@ Partial Class GraphProp
         End If
         ' Must be set before any control value is written below, or each write would run its
         ' change handler against the plot.
-        initializing = True         'Set to True to disable firing of all form element events
+        suppressEvents = True         'Set to True to disable firing of all form element events
         If My.Forms.Main.ActiveWindow() Is Nothing Then
             txtWindowName.Text = ""
         Else
@@ -114,6 +119,7 @@ Partial Class GraphProp
             ' With no active plot every field is disabled and the routine ends here. The color
             ' combo has already been refilled.
             DisableAll(False)
+            suppressEvents = False
             Exit Sub
         Else
             ' DisableAll clears the curve title and note text and title, so it must run before the
@@ -121,7 +127,8 @@ Partial Class GraphProp
             DisableAll(True)
             getGraphParameters()
             'general parameters
-            If updateLists = True Then
+            ' Lists left from another plot (e.g. a new window while the dialog is open) are rebuilt too.
+            If updateLists = True Or lbxCurves.Items.Count <> My.Forms.Main.activeXYplot().CurveList.Count Or lbxNotes.Items.Count <> My.Forms.Main.activeXYplot().NoteList.Count Then
                 'warning: the following instructions fires the selected change event!!!!
                 updateCurveList()
                 updateNoteList()
@@ -130,7 +137,7 @@ Partial Class GraphProp
                 getNoteParameters()         'idem, for Note parameters.
             End If
         End If
-        initializing = False
+        suppressEvents = False
     End Sub
 
     ''' <summary>
@@ -262,7 +269,7 @@ Partial Class GraphProp
         Me.lbxCurves.EndUpdate()
         If lbxCurves.Items.Count > 0 Then
             ' Setting the index fires SelectedIndexChanged, which loads the first curve's fields
-            ' while initializing is still True.
+            ' while suppressEvents is still True.
             lbxCurves.SelectedIndex = 0
             ctmCurvesSelAll.Enabled = True  'some commands must be enabled only if the there are curves; otherwise an exception will be thrown.
             ctmCurvesInvertSelection.Enabled = True

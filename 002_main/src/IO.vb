@@ -38,13 +38,13 @@ Module IO
 
       Do
          aStr = f1.ReadLine()
-         If IsNothing(aStr) Then Return 0
+         If IsNothing(aStr) Then f1.Close() : Return 0
          If isDataLine(aStr) Then Exit Do
       Loop
+      f1.Close()
 
-      ' Commas are kept here, so a comma-separated line counts as one column unless a column also
-      ' has spaces.
-      SingleSpaceSepCommand(aStr, False)
+      ' Commas separate columns as they do when the curve is loaded.
+      SingleSpaceSepData(aStr, True)
 
       While getNumberInColumn(aStr, col + 1, d)
          col += 1
@@ -296,6 +296,7 @@ Module IO
 
       'do not touch args embraced by ""
       For j As Integer = 0 To subbuff.Length - 1 Step 2
+         lastlen = subbuff(j).Length
          Do
             subbuff(j) = subbuff(j).Replace("  ", " ")
             tmplen = subbuff(j).Length
@@ -517,6 +518,8 @@ Module IO
                Case Else
                   Return "Filetype """ & extension & """ not supported"
             End Select
+         Else
+            Return "Directory """ & fileinf.DirectoryName & """ does not exist"
          End If
       Catch ex As Exception
          Return "Save Operation Failed"

@@ -41,6 +41,7 @@ Public Class LoadMultiple
 
 
         Dim columnsStr As String = txtColumns.Text
+        pFilenamestem = System.IO.Path.GetFileNameWithoutExtension(txtFileName.Text)
         ' The column list is passed through SingleSpaceSepCommand before it is parsed, and
         ' getNumberInColumn counts from 1.
         IO.SingleSpaceSepCommand(columnsStr, True)
@@ -94,7 +95,7 @@ Public Class LoadMultiple
 
                 Exit For
             End If
-            If pCurveheaderList >= columnsF(ii) Then
+            If pCurveheaderList >= columnsF(ii) And columnsF(ii) > 0 Then
                 actcurve.title = pheadings(columnsF(ii) - 1)
             Else
                 ' For file "data.dat" with columns 1 and 3 the title is "data_1:3".

@@ -101,7 +101,7 @@ Partial Public Class Main
         End If
         sfdSnapshot.FileName = SessionFilename
         sfdSnapshot.Filter = "Script files (*.vps)|*.vps|All files(*.*)|*.*"
-        sfdSaveGraph.FilterIndex = 1
+        sfdSnapshot.FilterIndex = 1
         If sfdSnapshot.ShowDialog <> Windows.Forms.DialogResult.OK Then
             Exit Sub
         End If
@@ -115,7 +115,7 @@ Partial Public Class Main
         sfdSnapshot.Title = "Save Active Window to Script"
         sfdSnapshot.InitialDirectory = VPcurdir
         sfdSnapshot.Filter = "Script files (*.vps)|*.vps|All files(*.*)|*.*"
-        sfdSaveGraph.FilterIndex = 1
+        sfdSnapshot.FilterIndex = 1
         If sfdSnapshot.ShowDialog <> Windows.Forms.DialogResult.OK Then
             Exit Sub
         End If
@@ -307,10 +307,10 @@ Partial Public Class Main
             If ActiveTab.ActiveCursor.showSlopeInLabel Then .text = .text & ActiveTab.ActiveCursor.labelTextSlope & vbNewLine
             If ActiveTab.ActiveCursor.showDYDXinLabel Then .text = .text & ActiveTab.ActiveCursor.labelTextDYDX & vbNewLine
             If ActiveTab.ActiveCursor.showDYinLabel Then .text = .text & ActiveTab.ActiveCursor.labelTextDY & vbNewLine
-            If ActiveTab.ActiveCursor.showDXinLabel Then .text = .text & ActiveTab.ActiveCursor.labelTextDY & vbNewLine
+            If ActiveTab.ActiveCursor.showDXinLabel Then .text = .text & ActiveTab.ActiveCursor.labelTextDX & vbNewLine
             If ActiveTab.ActiveCursor.showFrequencyInLabel Then .text = .text & ActiveTab.ActiveCursor.labelTextFrequency & vbNewLine
             If ActiveTab.ActiveCursor.showDistanceInLabel Then .text = .text & ActiveTab.ActiveCursor.labelTextDistance & vbNewLine
-            If .text.Length > 0 Then .text = Mid(.text, 1, .text.Length - 1)
+            If .text <> "" Then .text = Mid(.text, 1, .text.Length - vbNewLine.Length) Else .text = ""
         End With
         'add the note to the list
         activeXYplot.AddNote(oneNote)
@@ -404,6 +404,7 @@ Partial Public Class Main
     ''' called after a window is renamed.
     ''' </summary>
     Friend Sub UpdateWindowList()
+        Dim frozen As Boolean = menuWindowFreeze.Checked
         Dim dummy As New Child
         With dummy
             ' MinimumSize is lowered first so the 1x1 Width and Height set below are not raised to
@@ -416,6 +417,8 @@ Partial Public Class Main
         dummy.Visible = True
         dummy.Visible = False
         dummy.Dispose()
+        ' Disposing the dummy unchecks Freeze (Child_Closed); renaming keeps it.
+        menuWindowFreeze.Checked = frozen
     End Sub
 #End Region
 #Region "Menu View"
@@ -490,7 +493,7 @@ Partial Public Class Main
         If AllTabs.Count = 0 Then Exit Sub
         'auto scale y of all active graphs
         For Each oneTab In AllTabs
-            Dim oneGraph As XYplot = CType(oneTab.xyGraph(), XYplot)
+            Dim oneGraph As XYplot = CType(oneTab.xyGraph, XYplot)
             If Not SynchWindowsEnabled Then
                 'sync all graphs of current window
                 RedrawXYandCursorsOfTab(oneTab, False, True, True, False, False, True, True)
@@ -508,7 +511,7 @@ Partial Public Class Main
         AllTabs = GetAllTabsToChange()
         If AllTabs.Count = 0 Then Exit Sub
         For Each oneTab In AllTabs
-            Dim oneGraph As XYplot = CType(oneTab.xyGraph(), XYplot)
+            Dim oneGraph As XYplot = CType(oneTab.xyGraph, XYplot)
             ' With synchronisation on, the loop does nothing and the single synchronised redraw
             ' below covers all tabs.
             If Not SynchWindowsEnabled Then
@@ -520,10 +523,10 @@ Partial Public Class Main
         If SynchWindowsEnabled Then RedrawSynchActiveXY(False, False, False, False)
     End Sub
     Private Sub menuViewHighlightCurve_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles menuViewHighlightCurve.Click
-        HighlightActiveMarker(False)
+        HighlightCursorCurve(False)
     End Sub
     Private Sub menuViewHighlightSweep_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles menuViewHighlightSweep.Click
-        HighlightActiveMarker(True)
+        HighlightCursorCurve(True)
     End Sub
     Private Sub ChangeToLockYAutoscaleToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Me.menuSessionLockNone.Checked = False
@@ -552,7 +555,7 @@ Partial Public Class Main
         If ActiveTab Is Nothing Or activeXYplot Is Nothing Then Exit Sub
         ' A graph with no curves is left alone.
         If activeXYplot.CurveList.Count < 1 Then Exit Sub
-        ShowCursorOnActiveCurve()
+        toggleCursors()
     End Sub
     Private Sub DeleteGraphTabToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs)
         If ActiveTabControl() Is Nothing Then Exit Sub
@@ -607,7 +610,7 @@ Partial Public Class Main
         LoadAllColumns()
     End Sub
     Private Sub menuGraphReloadAll_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles menuGraphReloadAll.Click
-        ReloadAllChangedDataFiles()
+        ReloadAllCurves()
     End Sub
 
 #End Region

@@ -65,7 +65,7 @@ Partial Public Class Main
         ' and NewColorCount becomes 3.
         Tab.xyGraph.CurveList(i).linecolorno = i
       Next
-      ActiveTab.NewColorCount = LastCurve + 1
+      Tab.NewColorCount = LastCurve + 1
       RedrawXYandCursorsOfTab(Tab, False, False, False, False, False, True, True)
     Next
   End Sub
@@ -303,7 +303,7 @@ Partial Public Class Main
         End If
       End If
     End With
-    B30AA()
+    WindowResizeEnd()
   End Sub
 
   Private Sub menuWindowCascade_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles menuWindowCascade.Click
@@ -471,7 +471,7 @@ Partial Public Class Main
     ElseIf menuWindowFreeze.Checked Then
       'Freeze Enabled
       'Then set window-sizes to appropriate values after toolbar visibility change.
-      ᙅ()
+      SetMinimumSizeFromChildren()
       ' Frozen windows get their sizes applied again for the changed client area; unfrozen windows
       ' are left as they are.
       ApplyFreezeSettingsToChilds()
@@ -490,7 +490,7 @@ Partial Public Class Main
     ElseIf menuWindowFreeze.Checked Then
       'Freeze Enabled
       '--------------
-      ᙅ()
+      SetMinimumSizeFromChildren()
       'Then set window-sizes to appropriate values.
       ApplyFreezeSettingsToChilds()
     End If
@@ -586,7 +586,7 @@ Partial Public Class Main
   Private Sub menuSessionAutoReloadChangedData_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles menuSessionAutoReloadChangedData.Click
     menuSessionAutoReloadChangedData.Checked = Not menuSessionAutoReloadChangedData.Checked
     If menuSessionAutoReloadChangedData.Checked Then
-      td()
+      ActiveFileModified()
     End If
   End Sub
 

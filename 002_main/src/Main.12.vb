@@ -449,7 +449,7 @@ Partial Public Class Main
         Dim wBrush As SolidBrush = New SolidBrush(Color.White)
         n = activeXYplot.CurveList.Count - 1
         If n < 0 Then Exit Sub
-        ' Item i stands for curve i, and Tag holds that index for toggleCurveVisibility.
+        ' Item i stands for curve i, and Tag holds that index for ctmShowCurvesClick.
         For i = 0 To n
             name = activeXYplot.CurveList(i).title
             visible = activeXYplot.CurveList(i).visible
@@ -467,7 +467,7 @@ Partial Public Class Main
                 .Image = colorImage
                 ' The items are recreated on each opening, so handlers are attached to new items
                 ' each time.
-                AddHandler .Click, AddressOf toggleCurveVisibility
+                AddHandler .Click, AddressOf ctmShowCurvesClick
             End With
         Next i
         ' Item n+1 is this separator, which puts the command items at n+2 onward.
@@ -478,17 +478,17 @@ Partial Public Class Main
             ' Negative tags are commands rather than curve indices: -1 None, -2 All, -3 Invert
             ' Visibility.
             .Tag = -1
-            AddHandler .Click, AddressOf toggleCurveVisibility
+            AddHandler .Click, AddressOf ctmShowCurvesClick
         End With
         butShowCurves.DropDownItems.Add("All")
         With CType(butShowCurves.DropDownItems(n + 3), ToolStripMenuItem)
             .Tag = -2
-            AddHandler .Click, AddressOf toggleCurveVisibility
+            AddHandler .Click, AddressOf ctmShowCurvesClick
         End With
         butShowCurves.DropDownItems.Add("Invert Visibility")
         With CType(butShowCurves.DropDownItems(n + 4), ToolStripMenuItem)
             .Tag = -3
-            AddHandler .Click, AddressOf toggleCurveVisibility
+            AddHandler .Click, AddressOf ctmShowCurvesClick
         End With
     End Sub
 
@@ -514,7 +514,7 @@ Partial Public Class Main
                 .Checked = visible
                 ' Tag holds the note index. -1 and -2 below are the None and All commands.
                 .Tag = i
-                AddHandler .Click, AddressOf toggleNoteVisibility
+                AddHandler .Click, AddressOf ctmShowNotesClick
             End With
         Next i
         Dim ts As New ToolStripSeparator
@@ -522,12 +522,12 @@ Partial Public Class Main
         butShowNotes.DropDownItems.Add("None")
         With CType(butShowNotes.DropDownItems(n + 2), ToolStripMenuItem)
             .Tag = -1
-            AddHandler .Click, AddressOf toggleNoteVisibility
+            AddHandler .Click, AddressOf ctmShowNotesClick
         End With
         butShowNotes.DropDownItems.Add("All")
         With CType(butShowNotes.DropDownItems(n + 3), ToolStripMenuItem)
             .Tag = -2
-            AddHandler .Click, AddressOf toggleNoteVisibility
+            AddHandler .Click, AddressOf ctmShowNotesClick
         End With
     End Sub
 

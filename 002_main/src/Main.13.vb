@@ -356,34 +356,34 @@ Partial Public Class Main
   Private Sub butGridLineWidthsolid1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butGridLineWidth1solid.Click
     ' The first argument is the grid line width and the second picks dashed (True) or solid
     ' (False).
-    SetAllGridLines(1, False)
+    setGridLineWidth(1, False)
   End Sub
   '-----------------------------------------------------------------------------
   Private Sub ButGridLineWidthdashed1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butGridLineWidth1dashed.Click
-    SetAllGridLines(1, True)
+    setGridLineWidth(1, True)
   End Sub
   '-----------------------------------------------------------------------------
   Private Sub butGridLineWidth3solid_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butGridLineWidth3solid.Click
-    SetAllGridLines(3, False)
+    setGridLineWidth(3, False)
   End Sub
   '-----------------------------------------------------------------------------
   Private Sub ButGridLineWidth3dashed_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butGridLineWidth3dashed.Click
-    SetAllGridLines(3, True)
+    setGridLineWidth(3, True)
   End Sub
   '-----------------------------------------------------------------------------
   Private Sub butGridLineWidth5solid_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butGridLineWidth5solid.Click
-    SetAllGridLines(5, False)
+    setGridLineWidth(5, False)
   End Sub
   '-----------------------------------------------------------------------------
   Private Sub ButGridLineWidth5dashed_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butGridLineWidth5dashed.Click
-    SetAllGridLines(5, True)
+    setGridLineWidth(5, True)
   End Sub
   '-----------------------------------------------------------------------------
   Private Sub CursorsToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
 
   End Sub
   '-----------------------------------------------------------------------------
-  Private Sub Main_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+  Private Sub Main_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
     Select Case e.KeyCode
       '---vbkeyescape - escape all waiting operations
       Case Keys.Escape
@@ -436,18 +436,18 @@ Partial Public Class Main
         '---G - graph properties
       Case Keys.G
         Me.menuGraphProperties.PerformClick()
-        '---H - next page
+        '---H - highlight curve at cursor
       Case Keys.H
-        SwitchPage(False)
-        '---J - previous page
+        HighlightCursorCurve(False)
+        '---J - highlight sweep at cursor
       Case Keys.J
-        SwitchPage(True)
+        HighlightCursorCurve(True)
         '---K - graph cursor properties
       Case Keys.K
         Me.menuGraphCursorProperties.PerformClick()
-        '---L - change layout
+        '---L - show cursors
       Case Keys.L
-        ChangeLayout()
+        toggleCursors()
         '---M - make note
       Case Keys.M
         Me.menuEditCreateNoteFromCursor.PerformClick()
@@ -766,7 +766,7 @@ Partial Public Class Main
     End If
   End Sub
   '-----------------------------------------------------------------------------
-  Private Sub FrontAllForms(ByVal sender As System.Object, ByVal e As System.EventArgs)
+  Private Sub FrontAllForms(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Activated
     ' Each form has its own Try, so an exception from one form does not stop the forms after it
     ' from being brought forward.
     Try
@@ -813,6 +813,26 @@ Partial Public Class Main
     ' The cursor forms and options are brought forward last, so they end up above the forms
     ' handled above.
     FrontAllCursorFormsAndOptions()
+  End Sub
+
+  Private Sub FrontAllCursorFormsAndOptions()
+    Try
+      If CursorProp.Visible Then CursorProp.BringToFront()
+    Catch ex As Exception
+
+    End Try
+
+    Try
+      If GraphProp.Visible Then GraphProp.BringToFront()
+    Catch ex As Exception
+
+    End Try
+
+    Try
+      If Options.Visible Then Options.BringToFront()
+    Catch ex As Exception
+
+    End Try
   End Sub
 
   '-----------------------------------------------------------------------------

@@ -5,6 +5,14 @@ Partial Public Class Main
     Inherits System.Windows.Forms.Form
 
 #Region "WindowControl"
+    ''' <summary>
+    ''' Coming back to the program (e.g. after editing a data file elsewhere) reloads changed data
+    ''' files when Session > Auto Reload Data is on.
+    ''' </summary>
+    Private Sub Main_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
+        ActiveFileModified()
+    End Sub
+
     Private Sub ActiveFileModified()
         If activeXYplot() Is Nothing Then Exit Sub
         If Not menuSessionAutoReloadChangedData.Checked Then Exit Sub
@@ -27,6 +35,11 @@ Partial Public Class Main
                     ' DelCurve makes to the list.
                     Do While k < plot.CurveList.Count
                         Dim cCurve As curve = CType(plot.CurveList.Item(k), curve)
+                        ' A curve without a data file has nothing to reload.
+                        If cCurve.datafile = "" Then
+                            k += 1
+                            Continue Do
+                        End If
                         Dim fi As New System.IO.FileInfo(cCurve.datafile)
                         Dim newdate As DateTime = fi.LastWriteTime
                         ' Any difference counts, earlier or later. A file that no longer exists
@@ -60,6 +73,8 @@ Partial Public Class Main
                                     If GraphProp.Visible Then
                                         GraphProp.get_all_graphdata(False, True)
                                     End If
+                                    ' The next curve has moved to index k.
+                                    Continue Do
                                 End If
                             Else
                                 filereloaded = True
@@ -237,7 +252,7 @@ Partial Public Class Main
         End If
     End Sub
 
-    Private Sub Main_ResizeEnd(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub Main_ResizeEnd(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.ResizeEnd
         WindowResizeEnd()
     End Sub
 
@@ -300,8 +315,9 @@ Partial Public Class Main
 
     End Sub
 
-    Private Sub Main_Resize(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub Main_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
         'WindowResizeSingle
+        SetMdiFrameSizes()
 
         If ActiveWindow() Is Nothing Then Exit Sub
 
@@ -317,7 +333,7 @@ Partial Public Class Main
             ' Not binds looser than =, so the second part is true only when the window state
             ' differs from the one stored after the last resize.
             If redrawWhileResize Or _
-                Not ControlsInitialized = WindowState Then
+                Not m_LastWindowState = WindowState Then
 
                 ApplyFreezeSettingsToChilds()
                 If SynchWindowsEnabled Then
@@ -332,7 +348,7 @@ Partial Public Class Main
             ' And binds tighter than Or, so this reads as (redrawWhileResize And maximized) Or
             ' (redrawSizeChange And window state changed).
             If redrawWhileResize And ActiveWindow.WindowState = FormWindowState.Maximized Or _
-                redrawSizeChange And Not ControlsInitialized = WindowState Then
+                redrawSizeChange And Not m_LastWindowState = WindowState Then
 
                 'screen.windowstate is also changed with minimizing the parent window,
                 'so respond only on maximizing or changing to normal from maximized
@@ -348,11 +364,11 @@ Partial Public Class Main
         Options.ckbRedrawSizeChange.Checked = redrawSizeChange
 
         'remember the window state for the next resize
-        ControlsInitialized = WindowState
+        m_LastWindowState = WindowState
     End Sub
 
 
-    Private Sub MainClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs)
+    Private Sub MainClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
 
         If Options.ckbAskBeforeExitProgram.Checked Then
             If MessageBox.Show("Do you really want to exit the application?", "Exit application", MessageBoxButtons.OKCancel) = Windows.Forms.DialogResult.Cancel Then
@@ -370,14 +386,21 @@ Partial Public Class Main
         'Unload all windows.
         Do While MdiChildren.Length > 0
             ' Index 0 is closed each pass while the array is read anew, so the loop ends once
-            ' every child has left MdiChildren.
-            MdiChildren(0).Close()
+            ' every child has left MdiChildren. A window that refuses to close stops the exit.
+            Dim firstChild As Form = MdiChildren(0)
+            firstChild.Close()
+            If MdiChildren.Length > 0 AndAlso MdiChildren(0) Is firstChild Then
+                e.Cancel = True
+                Exit Sub
+            End If
         Loop
 
     End Sub
 
-    Private Sub MainLoad(ByVal sender As Object, ByVal e As System.EventArgs)
-        MinimumSize = Minsize
+    Private Sub MainLoad(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        ' kj keeps the designer's minimum size as the floor of the frozen minimum size.
+        kj = MinimumSize
+        MinimumSize = kj
 
         'initialize parsing variables for usage
         parseformat.NumberDecimalSeparator = "."
@@ -524,14 +547,12 @@ Partial Public Class Main
             'load the given files
             'set VPcurdir to former VPcurdir, otherwise file is loaded from the working directory
             VPcurdir = oldvpcurdir
-            ' The upper bound is sPath.Length - 1, so the array has one slot more than there are
-            ' files. For example, 3 arguments give 2 files and an array of 3 whose last entry
-            ' stays Nothing.
-            Dim filenames(sPath.Length - 1) As String
+            ' One slot per file: 3 arguments give 2 files and an array of 2.
+            Dim filenames(sPath.Length - 2) As String
             For i1 As Integer = 1 To sPath.Length - 1
                 filenames(i1 - 1) = sPath(i1)
             Next
-            LoadMultipleXYdataFiles(filenames)
+            OpenDropFiles(filenames)
         Else
             'no file is given by comman line, use initial window settings
             If Options.ckbInitialWindow.Checked Then
@@ -569,12 +590,29 @@ Partial Public Class Main
 
         End Try
         ' Stores the starting window state so the first Resize compares against it.
-        ControlsInitialized = WindowState
+        m_LastWindowState = WindowState
+        SetMdiFrameSizes()
+    End Sub
+
+    ''' <summary>
+    ''' kk and kl are what the main window has around its MDI area: kk the width, kl the height
+    ''' without the toolbar and status bar (mdiAreaHeight subtracts those as they are shown).
+    ''' </summary>
+    Private Sub SetMdiFrameSizes()
+        If WindowState = FormWindowState.Minimized Then Exit Sub
+        For Each c As Control In Controls
+            If TypeOf c Is MdiClient Then
+                kk = Width - c.ClientSize.Width
+                kl = Height - c.ClientSize.Height
+                If menuSessionShowToolbar.Checked Then kl -= ToolStrip1.Height
+                If menuSessionShowStatusbar.Checked Then kl -= StatusStrip1.Height
+            End If
+        Next
     End Sub
 
 
     'CHILD GRAPHWINDOW ACTIVATED
-    Private Sub enterWindow(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub enterWindow(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.MdiChildActivate
         UpdateActiveWindowMenus()
         UpdateActiveGraphMenus()
         UpdateCursors(ActiveTab)
@@ -603,7 +641,9 @@ Partial Public Class Main
 
     'MOUSE WHEEL in XY PICHTUREBOX 
 
-    Private Sub mouseWheel(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    ' The wheel message goes to the focused window and reaches the main form; the graph last
+    ' entered by the mouse (SetHoverValues) is zoomed.
+    Private Sub Main_MouseWheel(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseWheel
 
         ' Mouse zooming is ignored while a script runs.
         If ScriptExecution Then Exit Sub
@@ -668,7 +708,7 @@ Partial Public Class Main
         Dim Yrg As range
         Dim plot As XYplot = activeXYplot()
 
-        Select Case whichMouseButton
+        Select Case m_MouseButton
             Case MouseButtons.Middle
                 With HoverXYplot
                     If Not menuSessionLockX.Checked Then
@@ -711,10 +751,10 @@ Partial Public Class Main
                 Else
                     ' Both sides must exceed 2 pixels, so a plain click or a drag of, say, 10 by 2
                     ' pixels does not zoom.
-                    If Abs(Xb1.X - P1.X) > 2 And Abs(Xb1.Y - P1.Y) > 2 Then
+                    If Abs(m_MousePoint1.X - P1.X) > 2 And Abs(m_MousePoint1.Y - P1.Y) > 2 Then
                         'only zoom if zoom square big enough
 
-                        activeXYplot.ZoomPixelArea(Xb1, P1, Not menuSessionLockX.Checked, Not menuSessionLockY.Checked)
+                        activeXYplot.ZoomPixelArea(m_MousePoint1, P1, Not menuSessionLockX.Checked, Not menuSessionLockY.Checked)
 
                         If menuSessionLockYautoscale.Checked Then
                             RedrawSynchActiveXY(False, True, True, False, False, True)
@@ -728,8 +768,8 @@ Partial Public Class Main
 
         plot = Nothing
 
-        ' whichMouseButton is reset so a later release is not taken for this button.
-        whichMouseButton = MouseButtons.None
+        ' m_MouseButton is reset so a later release is not taken for this button.
+        m_MouseButton = MouseButtons.None
         ' The rubber-band lines are hidden after any button release.
         ActiveXh1Picturebox.Visible = False
         ActiveXv1Picturebox.Visible = False

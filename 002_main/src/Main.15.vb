@@ -7,7 +7,7 @@ Imports System.Runtime.InteropServices
 Partial Public Class Main
     Inherits System.Windows.Forms.Form
 
-    Private Sub XYgraphPicturebox_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub XYgraphPicturebox_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
         ' Clicks are ignored while a script runs.
         If ScriptExecution Then Exit Sub
         If HoverXYplot Is Nothing Then Exit Sub
@@ -43,10 +43,10 @@ Partial Public Class Main
             XYplotPicturebox(ActiveTab(HoverWindow)).ContextMenuStrip = Nothing
             ctmXYgraph.Close()
 
-            ' MouseMove reads C02A0 as the zoom rectangle anchor and kh to choose between dragging
+            ' MouseMove reads m_MousePoint1 as the zoom rectangle anchor and m_MouseButton to choose between dragging
             ' and hover tracking.
-            C02A0 = e.Location
-            kh = e.Button
+            m_MousePoint1 = e.Location
+            m_MouseButton = e.Button
         End If
     End Sub
 
@@ -107,7 +107,7 @@ Partial Public Class Main
         If ActiveTab() Is Nothing Then Exit Sub
 
         'Only dragging cursor in Graph 
-        If kh = MouseButtons.Left Then
+        If m_MouseButton = MouseButtons.Left Then
 
             ' MouseOverCursor is only updated in the hover branch below, while the left button is
             ' not down. It therefore decides between dragging a cursor and drawing a zoom
@@ -214,21 +214,21 @@ Partial Public Class Main
             Else
                 'Zooming with mouse down while moving to final location
                 'resizing with lines -------------------------------------------------------------
-                Dim xp1 As Integer = Min(C02A0.X, e.X)
+                Dim xp1 As Integer = Min(m_MousePoint1.X, e.X)
                 ' Min/Max keep the widths positive when dragging left or up. For example,
-                ' C02A0.X=100 and e.X=40 give xp1=40 and width 60.
-                Dim xp2 As Integer = Max(C02A0.X, e.X)
+                ' m_MousePoint1.X=100 and e.X=40 give xp1=40 and width 60.
+                Dim xp2 As Integer = Max(m_MousePoint1.X, e.X)
 
-                ActiveXh1Picturebox().Location = New Point(xp1, C02A0.Y)
+                ActiveXh1Picturebox().Location = New Point(xp1, m_MousePoint1.Y)
                 ActiveXh1Picturebox().Size = New Size(xp2 - xp1, 1)
                 ActiveXh1Picturebox().Visible = True
 
-                Dim yp1 As Integer = Min(C02A0.Y, e.Y)
-                Dim yp2 As Integer = Max(C02A0.Y, e.Y)
+                Dim yp1 As Integer = Min(m_MousePoint1.Y, e.Y)
+                Dim yp2 As Integer = Max(m_MousePoint1.Y, e.Y)
 
                 ' One vertical edge stays at the anchor X and the other follows the pointer. The
                 ' two horizontal edges do the same with Y.
-                ActiveXv1Picturebox().Location = New Point(C02A0.X, yp1)
+                ActiveXv1Picturebox().Location = New Point(m_MousePoint1.X, yp1)
                 ActiveXv1Picturebox().Size = New Size(1, yp2 - yp1)
                 ActiveXv1Picturebox().Visible = True
 
@@ -349,7 +349,7 @@ Partial Public Class Main
 
     End Sub
 
-    Private Sub Main_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs)
+    Private Sub Main_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles Me.DragDrop
         If e.Data.GetDataPresent(DataFormats.FileDrop) Then
             Dim MyFiles() As String
             ' Assign the files to an array.
@@ -385,7 +385,8 @@ Partial Public Class Main
 
                 ' The current directory is set to the script's folder before the script is loaded.
                 VPcurdir = Path.GetDirectoryName(MyFiles(0))
-                Call LoadScriptFromFile(MyFiles(0), False, False, False)
+                ScriptExecutionDialog.ScriptFile = MyFiles(0)
+                ScriptExecutionDialog.Show(Me)
 
             Else
                 ' Data files are loaded into one new window created here.
@@ -427,7 +428,7 @@ Partial Public Class Main
 
     End Sub
 
-    Private Sub Main_DragEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs)
+    Private Sub Main_DragEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles Me.DragEnter
         ' Text drops are accepted here as well, while DragDrop acts only on FileDrop.
         If _
             e.Data.GetDataPresent(DataFormats.Text) Or
@@ -679,11 +680,11 @@ Partial Public Class Main
 
         fontmem = activeXYplot().LabelFontSize
 
-        ' A size is ticked only when Label, Legend and Grid sizes are equal and ko(fontmem) equals
+        ' A size is ticked only when Label, Legend and Grid sizes are equal and axissize(fontmem) equals
         ' HeadFontSize.
         If fontmem <> activeXYplot().LegendFontSize Then fontmem = -1
         If fontmem <> activeXYplot().GridFontSize Then fontmem = -1
-        If ko(fontmem) <> activeXYplot().HeadFontSize Then fontmem = -1
+        If axissize(fontmem) <> activeXYplot().HeadFontSize Then fontmem = -1
 
 
         ' Sizes not listed here, such as 13, tick nothing.

@@ -9,6 +9,19 @@ Imports RepeatButtonLib
 Partial Public Class Main
     Inherits System.Windows.Forms.Form
 
+    ' Mono raises DropDownOpening only for items that already have sub-items, so the curve and
+    ' note lists are also built when the context menu opens.
+    Private Sub ctmXYgraph_Opening(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles ctmXYgraph.Opening
+        uj(ctmShowCurves, e)
+        un(ctmHighlightCurve, e)
+        uu(ctmShowNotes, e)
+        C70A0(ctmStatisticsCurve, e)
+        uw(ctmCopyCurve, e)
+        uz(ctmCutCurve, e)
+        vb(ctmYscaleToCurve, e)
+        ctmXscaleToCurve_DropDownOpening(ctmXscaleToCurve, e)
+    End Sub
+
     Private Sub tz(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butGraphAppearance.DropDownOpening
         Dim iic As Integer, ddi As ToolStripMenuItem
         'reset all to unchecked
@@ -332,7 +345,7 @@ fastfinished:       Exit Try
     End Sub
 
     Private Sub us(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ctmReloadAllCurves.Click
-        menuFileRefresh_Click()
+        ReloadAllCurves()
     End Sub
 
     Private Sub ut(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ctmLoadCurveAllCol.Click
@@ -506,6 +519,8 @@ fastfinished:       Exit Try
                 End With
             Catch ex As Exception
             End Try
+            ' Paste Curve is enabled from CopyCurves.
+            UpdateActiveGraphMenus()
         End If
     End Sub
 
@@ -522,7 +537,7 @@ fastfinished:       Exit Try
             justadded = (noc = 0)
             ic2 = noc
             ' An empty clipboard inserts nothing but still redraws.
-            For Each c As ExtendedContainers.curve In Me.CopyCurves
+            For Each c As curve In Me.CopyCurves
                 newc = New curve
                 c.copyMe(newc)
                 ' Curves are appended in clipboard order. For example, with 3 curves and 2 copied,

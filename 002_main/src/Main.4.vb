@@ -75,9 +75,9 @@ Partial Public Class Main
         End Get
         Set(ByVal newfilename As String)
             m_SessionFilename = newfilename
-            ' the field is assigned first so menuHeader sees the new name; the header is refreshed
+            ' the field is assigned first so UpdateMainWindowTitle sees the new name; the header is refreshed
             ' on every set, also when the name is unchanged
-            menuHeader()
+            UpdateMainWindowTitle()
         End Set
     End Property
 

@@ -129,7 +129,7 @@ Partial Public Class Main
 
 
             .LogX = Options.ckbLogX.Checked
-            .LogY = Options.ckbLogX.Checked
+            .LogY = Options.ckbLogY.Checked
 
         End With
 
@@ -395,6 +395,13 @@ Partial Public Class Main
         ' Adding a window always leaves freeze unchecked.
         menuWindowFreeze.Checked = False
         Return wi1
+    End Function
+
+    ''' <summary>
+    ''' A new window with its first graph, as File > New Window makes it.
+    ''' </summary>
+    Public Function addInitWindow() As Child
+        Return AddWindow(True)
     End Function
 
     Friend Sub ArrangeWindowsInColumns(ByVal columns As Integer)

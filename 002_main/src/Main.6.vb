@@ -13,7 +13,7 @@ Partial Public Class Main
         If tabcontrol1 Is Nothing Then Exit Sub
 
         Dim newtab As New xyPlotTab
-        genGraph(newtab.xyGraph)
+        setXYplotDefaultsFromOptions(newtab.xyGraph)
         ' The area memory is cleared before the first draw, so the new graph does not inherit
         ' stored zoom areas.
         newtab.xyGraph.ResetAreaMem()
@@ -61,11 +61,11 @@ Partial Public Class Main
         window1.AdjustTabControl()
         ' The handlers look up the picture box by the name "grpic". Renaming the box above would
         ' make this lookup fail.
-        AddHandler DirectCast(newtab.Controls("grpic"), PictureBox).MouseDoubleClick, AddressOf grpic_MouseDoubleClick
-        AddHandler DirectCast(newtab.Controls("grpic"), PictureBox).MouseMove, AddressOf grpic_MouseMove
-        AddHandler DirectCast(newtab.Controls("grpic"), PictureBox).MouseDown, AddressOf grpic_MouseDown
-        AddHandler DirectCast(newtab.Controls("grpic"), PictureBox).MouseUp, AddressOf grpic_MouseUp
-        AddHandler DirectCast(newtab.Controls("grpic"), PictureBox).MouseEnter, AddressOf grpic_MouseEnter
+        AddHandler DirectCast(newtab.Controls("grpic"), PictureBox).MouseDoubleClick, AddressOf XYgraphPicturebox_MouseDoubleClick
+        AddHandler DirectCast(newtab.Controls("grpic"), PictureBox).MouseMove, AddressOf XYgraphPicturebox_MouseMove
+        AddHandler DirectCast(newtab.Controls("grpic"), PictureBox).MouseDown, AddressOf XYgraphPicturebox_MouseDown
+        AddHandler DirectCast(newtab.Controls("grpic"), PictureBox).MouseUp, AddressOf XyMouseUp
+        AddHandler DirectCast(newtab.Controls("grpic"), PictureBox).MouseEnter, AddressOf SetHoverValues
         AddHandler DirectCast(newtab.Controls("grpic"), PictureBox).DragEnter, AddressOf grpic_DragEnter
         AddHandler DirectCast(newtab.Controls("grpic"), PictureBox).DragDrop, AddressOf grpic_DragDrop
 
@@ -98,11 +98,13 @@ Partial Public Class Main
             Next
         End If
         If GraphProp.Visible = True Then
-            GraphProp.get_all_graphdata()
+            GraphProp.get_all_graphdata(False, True)
         End If
     End Sub
 
     Private Sub grpic_DragEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs)
+        ' A drag raises no MouseEnter, so the graph under the drag becomes the hovered one here.
+        SetHoverValues(sender, e)
         ' check to see if the data is a file
         If e.Data.GetDataPresent(DataFormats.Text) Or e.Data.GetDataPresent(DataFormats.FileDrop) Then
 
@@ -469,7 +471,7 @@ Partial Public Class Main
         If RefreshCursors Then UpdateCursors(tab1)
 
         If updateGraphProp = True And tab1 Is ActiveTab() And GraphProp.Visible = True Then
-            GraphProp.get_all_graphdata()
+            GraphProp.get_all_graphdata(False, False)
         End If
     End Sub
     Friend Sub RedrawAllGraphs()
@@ -631,6 +633,9 @@ Partial Public Class Main
         CommonXrange.max = activeXYplot.Xrange.max
         CommonYrange.min = activeXYplot.Yrange.min
         CommonYrange.max = activeXYplot.Yrange.max
+        ' New graphs take the synchronised ranges (setXYplotDefaultsFromOptions).
+        NewGraphXrange = CommonXrange
+        If Ysync Then NewGraphYrange = CommonYrange
 
         For n = 0 To MdiChildren.Length - 1
             currentwindow = DirectCast(MdiChildren(n), Child)

@@ -191,7 +191,6 @@ Partial Public Class Main
 #End Region
 
 
-    Private n As System.Windows.Forms.ToolStripMenuItem
     Private f As System.Windows.Forms.ToolStripMenuItem
 #Region "Next/Previous Marker Update buttons"
 

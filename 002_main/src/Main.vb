@@ -360,10 +360,7 @@ Partial Public Class Main
     ''' reaches beyond this form.
     ''' </summary>
     Friend WindowCounter As Integer
-    ''' <summary>
-    ''' ColorList is Nothing until a list is assigned, since nothing here creates it.
-    ''' </summary>
-    Friend ColorList As List(Of CurveColor)
+    Friend ColorList As New List(Of CurveColor)
     ''' <summary>
     ''' HoverXYplot, HoverTabControl and HoverWindow start as Nothing, and HoverX and HoverY start
     ''' at 0.0.
@@ -376,11 +373,8 @@ Partial Public Class Main
     ''' All three flags start False.
     ''' </summary>
     Friend SynchTabs, EscapeKeyPressed, ScriptExecution As Boolean
-    ''' <summary>
-    ''' No New is given, so CopyCurves, CopyNotes and CopyGraph are Nothing until assigned.
-    ''' </summary>
-    Friend CopyCurves As List(Of curve), CopyNotes As List(Of Note), CopyGraph As XYplot
-    Friend CopyCursor1, CopyCursor2 As cursorXYproperties
+    Friend CopyCurves As New List(Of curve), CopyNotes As New List(Of Note), CopyGraph As New XYplot
+    Friend CopyCursor1 As New cursorXYproperties, CopyCursor2 As New cursorXYproperties
     Friend CopyCursor1Visible, CopyCursor2Visible As Boolean
     Friend CopyGraphTitle As String
     ''' <summary>

@@ -6,8 +6,9 @@ Partial Public Class Options
     '''''''''''''''''''''''''''''''''''''''''
     'Creates the default ini file
     Private Sub saveOptionsToDisk(ByVal file As String)
-        ' This constructor creates the file or overwrites an existing one, and writes UTF-8 text.
-        Dim sw As New StreamWriter(file)
+        ' This constructor creates the file or overwrites an existing one, and writes code page
+        ' 1252, the encoding scripts are read with.
+        Dim sw As New StreamWriter(file, False, System.Text.Encoding.GetEncoding(1252))
         Dim i As Integer
 
         ' The first line has no leading line break, and every later group starts with vbNewLine,
@@ -272,7 +273,7 @@ Partial Public Class Options
         'note default
         sw.Write(vbNewLine & "notedefault")
         sw.Write(" visible=" & IIf(ckbNoteVisible.Checked, "yes", "no"))
-        sw.Write(" italic=" & IIf(ckbNoteVisible.Checked, "yes", "no"))
+        sw.Write(" italic=" & IIf(ckbNoteItalic.Checked, "yes", "no"))
         sw.Write(" transparent=" & IIf(ckbNoteTransparent.Checked, "yes", "no"))
         sw.Write(" arrow=" & IIf(ckbNoteShowArrow.Checked, "yes", "no"))
         sw.Write(" useco=" & IIf(ckbNoteUseCoordinates.Checked, "yes", "no"))
@@ -346,7 +347,7 @@ Partial Public Class Options
         sw.Write(" headsize=" & cmbHeadFontSize.Text)
         sw.Write(" legendsize=" & cmbLegendFontSize.Text)
         sw.Write(" labelsize=" & cmbLabelFontSize.Text)
-        sw.Write(" axissize=" & cmbLabelFontSize.Text)
+        sw.Write(" axissize=" & cmbGridFontSize.Text)
 
         'window defaults
         sw.Write(vbNewLine & "windowdefault")

@@ -4,7 +4,7 @@ Partial Module Script
     'the "prefix" for command lines
     'same, but for iterated lines (only inside existing loop)
 
-    Friend Sub saveGraphToScript(ByVal xygraph As XYplot, ByVal title As String, ByVal sw As System.IO.StreamWriter)
+    Friend Sub saveGraphToScript(ByVal xygraph As XYplot, ByVal title As String, ByVal sw As System.IO.StreamWriter, Optional ByVal path As String = "")
         'a graph of windowX in windowY
         Dim curveIDX As Integer
         Dim curvefile As String
@@ -13,10 +13,12 @@ Partial Module Script
         Dim notetext As String
         Dim ex As Exception
         ' Invariant culture makes the decimal point always '.', e.g. 0.5 is written "0.5" and not
-        ' "0,5" under a German locale; only the ranges and note positions use it, the other
-        ' numbers follow the current culture.
+        ' "0,5" under a German locale, as the reader parses numbers with the invariant parseformat.
         Dim ci As System.Globalization.CultureInfo = System.Globalization.CultureInfo.InvariantCulture
         'invariant culture for numbers
+        ' Relative paths are made against the script's folder, which is the folder the reader
+        ' resolves them against; without a folder the current directory is used.
+        If path = "" Then path = Main.VPcurdir
 
         sw.Write(C0AA0 & "addgraph ti=""" & title & """")
         sw.Write(" type=" & IIf(xygraph.gType = graphtype.analog, "analog", "digital"))
@@ -29,7 +31,7 @@ Partial Module Script
             ' is written as gfxfile="".
             Try
                 If Options.ckbRelPathCurves.Checked Then
-                    curvefile = IO.RelativePath(System.IO.Path.GetFullPath(.GraphicsFile), Main.VPcurdir)
+                    curvefile = IO.RelativePath(System.IO.Path.GetFullPath(.GraphicsFile), path)
                 Else
                     curvefile = System.IO.Path.GetFullPath(.GraphicsFile)
                 End If
@@ -80,13 +82,13 @@ Partial Module Script
             If .AutoXaxisScale Then
                 sw.Write("auto")
             Else
-                sw.Write(.AxisScaleX.ToString)
+                sw.Write(.AxisScaleX.ToString(ci))
             End If
             sw.Write(" yscale=")
             If .AutoYaxisScale Then
                 sw.Write("auto")
             Else
-                sw.Write(.AxisScaleY.ToString)
+                sw.Write(.AxisScaleY.ToString(ci))
             End If
             'FONTS
             sw.Write(vbCrLf & C0AA0 & "setgraph")
@@ -101,7 +103,7 @@ Partial Module Script
                 curvefile = .CurveList.Item(curveIDX).datafile
                 Try
                     If Options.ckbRelPathCurves.Checked Then
-                        curvefile = IO.RelativePath(System.IO.Path.GetFullPath(curvefile), Main.VPcurdir)
+                        curvefile = IO.RelativePath(System.IO.Path.GetFullPath(curvefile), path)
                     Else
                         curvefile = System.IO.Path.GetFullPath(curvefile)
                     End If
@@ -148,7 +150,7 @@ Partial Module Script
                     ' Same one-based shift as the colour: digiDisplayType 0 is written as
                     ' digidisplay=1.
                     sw.Write(" digidisplay=" & (.CurveList.Item(curveIDX).digiDisplayType + 1).ToString)
-                    sw.Write(" digithresh=" & (.CurveList.Item(curveIDX).digiThreshold).ToString)
+                    sw.Write(" digithresh=" & (.CurveList.Item(curveIDX).digiThreshold).ToString(ci))
                 End If
             Next
             'NOTES
@@ -189,11 +191,11 @@ Partial Module Script
         sw.Write("setwindow")
         ' Location and size are written only in the normal state; the maximize flag is always
         ' written.
-        If Main.ActiveWindow.WindowState = FormWindowState.Normal Then
+        If window.WindowState = FormWindowState.Normal Then
             sw.Write(" location=" & window.Location.X.ToString & ":" & window.Location.Y.ToString)
             sw.Write(" size=" & window.Width.ToString & ":" & window.Height.ToString)
         End If
-        sw.Write(" maximize=" & IIf(Main.ActiveWindow.WindowState = FormWindowState.Maximized, "yes", "no"))
+        sw.Write(" maximize=" & IIf(window.WindowState = FormWindowState.Maximized, "yes", "no"))
         ' A window without a tab control writes only its addwindow and setwindow lines.
         If Main.TabControl(window) IsNot Nothing Then
             With Main.TabControl(window).TabPages
@@ -205,7 +207,7 @@ Partial Module Script
                     ' Ends the setwindow line, because saveGraphToScript starts its first line
                     ' without a leading line break.
                     sw.WriteLine()
-                    saveGraphToScript(xygraph, tab.Text, sw)
+                    saveGraphToScript(xygraph, tab.Text, sw, path)
 
                     'saving of cursors
                     If Options.ckbSaveCursors.Checked And xygraph.CurveList.Count > 0 Then
@@ -246,7 +248,7 @@ Partial Module Script
         sw.Write(" relative=" & IIf(cursor.relativeStatusBar, "yes", "no"))
         sw.Write(" snaptosamples=" & IIf(cursor.snaptosamples, "yes", "no"))
         sw.Write(" lockcurve=" & IIf(cursor.lockToCurve, "yes", "no"))
-        sw.Write(" locksweep=" & IIf(cursor.lockToCurve, "yes", "no"))
+        sw.Write(" locksweep=" & IIf(cursor.lockToSweep, "yes", "no"))
         sw.Write(" track=" & IIf(cursor.trackCursors, "yes", "no"))
         sw.Write(" autolabelloc=" & IIf(cursor.autoLabelLocation, "yes", "no"))
         sw.Write(" showlabel=" & IIf(cursor.showlabel, "yes", "no"))
@@ -280,7 +282,7 @@ Partial Module Script
         sw.Write(" labelfontsize=" & cursor.labelFontSize.ToString)
         sw.Write(" labeldigits=" & cursor.labelDigits.ToString)
         sw.Write(" sweep=" & cursor.sweep.ToString)
-        sw.Write(" x=" & cursor.x.ToString)
+        sw.Write(" x=" & cursor.x.ToString(System.Globalization.CultureInfo.InvariantCulture))
     End Sub
 End Module
 

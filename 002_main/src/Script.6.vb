@@ -130,8 +130,8 @@ Partial Module Script
         If (blue < 0) Or (blue > 255) Then
             Return "B value out of range in colordef"
         End If
-        If n < 0 Then
-            Return "Color number <0 in colordef"
+        If n < 1 Then
+            Return "Color number <1 in colordef"
         End If
         ' Numbers past the end always append, so the new entry gets Count+1 and not n. For
         ' example, with 10 colours and n = 15 it becomes colour 11.
@@ -193,8 +193,8 @@ Partial Module Script
                 Case "forwardtrace", "ft" : If Not setCheckBoxOption(My.Forms.Options.ckbCurveForwardtrace, v) Then Return "Wrong value """ & v & """ for parameter """ & _val & """"
                 Case "verticaltrace", "vt" : If Not setCheckBoxOption(My.Forms.Options.ckbCurveVerticaltrace, v) Then Return "Wrong value """ & v & """ for parameter """ & _val & """"
                 Case "connect", "cn"
-                    ' connect accepts 0..4 and clip accepts 0..2 as direct indexes.
-                    If Not IsNumeric(v) OrElse Integer.Parse(v) < 0 OrElse Integer.Parse(v) > 4 Then Return "Wrong value """ & v & """ for parameter """ & _val & """"
+                    ' connect accepts the indexes of cmbConnect and clip accepts 0..2 as direct indexes.
+                    If Not IsNumeric(v) OrElse Integer.Parse(v) < 0 OrElse Integer.Parse(v) > My.Forms.Options.cmbConnect.Items.Count - 1 Then Return "Wrong value """ & v & """ for parameter """ & _val & """"
                     My.Forms.Options.cmbConnect.SelectedIndex = Integer.Parse(v)
                 Case "clip", "cp"
                     If Not IsNumeric(v) OrElse Integer.Parse(v) < 0 OrElse Integer.Parse(v) > 2 Then Return "Wrong value """ & v & """ for parameter """ & _val & """"

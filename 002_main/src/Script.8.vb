@@ -141,9 +141,9 @@ Partial Module Script
                     End If
 
                     ' -------------------------------------------------------------
-                    ' label axis ends --> labelaxisends (le)
+                    ' label axis ends --> labelaxisends (lae)
                     ' -------------------------------------------------------------
-                Case "labelaxisends", "le"
+                Case "labelaxisends", "lae"
                     If Not parseBool(Main.activeXYplot.LabelsAtAxisEnds, val) Then
                         Return "Wrong value """ + val + """ for parameter """ + value + """"
                     End If
@@ -307,10 +307,9 @@ Partial Module Script
                     ' area extension --> areaext (ae)
                     ' -------------------------------------------------------------
                 Case "areaext", "ae"
-                    ' The accepted values run from 0 up to and including the number of entries
-                    ' in the area extension list.
+                    ' The accepted values are the indexes of the area extension list.
                     If Not IsNumeric(val) OrElse Integer.Parse(val) < 0 OrElse _
-                       Integer.Parse(val) > GraphProp.cmbAreaExtension.Items.Count Then
+                       Integer.Parse(val) > GraphProp.cmbAreaExtension.Items.Count - 1 Then
                         Return "Wrong value """ + val + """ for parameter """ + value + """"
                     Else
                         Main.activeXYplot.AutogridExtension = Integer.Parse(val)

@@ -226,12 +226,12 @@ Partial Module Script
                         End If
 
 
-                        ' The curve is added before its options are parsed by buildCurve. If that fails,
+                        ' The curve is added before its options (from word 4 on) are parsed by buildCurve. If that fails,
                         ' addcurve marks it, and the retry path deletes the last curve in
                         ' CurveList, which is this one.
                         Main.activeXYplot.AddCurve(selectedcurve)
                         redrawsynch = True 'synchronize redraw of all graphs after the script
-                        returnerror = buildCurve(line, 3, selectedcurve)
+                        returnerror = buildCurve(line, 2, selectedcurve)
 
                         If returnerror <> "" Then addcurve = True 'remove the curve in the error handling procedure if error
 
@@ -350,6 +350,11 @@ Partial Module Script
                         GoTo 901
                     End If
 
+                    ' The curves and settings given so far are drawn before the picture is saved.
+                    If redrawsynch = True Then
+                        Main.RedrawSynchActiveXY(addgraph, True, True, False)
+                        redrawsynch = False
+                    End If
                     returnerror = IO.SaveActiveGraphToBitmap(Main.activeXYplot.GraphicsFile)
                     If returnerror <> "" Then returnerror &= " (graphics filename is """ & Main.activeXYplot.GraphicsFile & """)"
 
@@ -533,9 +538,8 @@ Partial Module Script
                 Return True
             End If
 
-            ' StreamWriter writes UTF-8 by default, while the script was read as code page 1252,
-            ' so characters outside ASCII are stored with different bytes.
-            Dim filewriter As StreamWriter = New StreamWriter(Main.sfdScript.FileName)
+            ' Written in code page 1252, the encoding the script is read with.
+            Dim filewriter As StreamWriter = New StreamWriter(Main.sfdScript.FileName, False, fileEncoding)
             filewriter.Write(filecontent)
             filewriter.Close()
 

@@ -98,7 +98,7 @@ Partial Public Class WindowManager
                 Case 1
                     Dim tc As TabControl
                     tc = CType(.SelectedNode.Parent.Tag, Child).TabControl1
-                    Main.swapTabPages(.SelectedNode.Index, .SelectedNode.PrevNode.Index)
+                    Main.swapTabPages(.SelectedNode.Index, .SelectedNode.PrevNode.Index, tc)
                     ' The neighbour node is moved rather than the selected one, so SelectedNode
                     ' stays the same. The new node is inserted before the old one is removed, so
                     ' indices read from SelectedNode are still correct. Example: selected at 2,
@@ -130,7 +130,7 @@ Partial Public Class WindowManager
                 Case 1
                     Dim tc As TabControl
                     tc = CType(.SelectedNode.Parent.Tag, Child).TabControl1
-                    Main.swapTabPages(.SelectedNode.Index, .SelectedNode.NextNode.Index)
+                    Main.swapTabPages(.SelectedNode.Index, .SelectedNode.NextNode.Index, tc)
                     ' The mirror of btnUp: the copy of the next node goes to the selected index,
                     ' then the original is removed. Example: selected 1, next 2; insert at 1
                     ' shifts selected to 2, and removing the old next (now 3) leaves selected at
@@ -199,7 +199,7 @@ Partial Public Class WindowManager
         Dim theNode As TreeNode
 
         Dim theChild As Child
-        theChild = Main.addInitWindow
+        theChild = Main.addInitWindow()
         theNode = TreeView1.Nodes.Add(theChild.Text)
 
         Dim theTabPage As xyPlotTab

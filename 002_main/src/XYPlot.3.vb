@@ -1,21 +1,6 @@
 Option Strict On
 
 Partial Public Class XYplot
-   Dim curves As List(Of curve)    'curves in this plot
-   Dim notes As List(Of Note)      'notes in this plot
-   Dim bm As System.Drawing.Graphics   'drawing area
-   Dim xAxisStart As Double      'x value at one end of the x-axis
-   Dim xAxisEnd As Double        'x value at the other end of the x-axis
-   Dim yAxisStart As Double      'y value at one end of the y-axis
-   Dim yAxisEnd As Double        'y value at the other end of the y-axis
-   Dim topMargin As Integer      'pixels above the plot area
-   Dim bottomMargin As Integer   'pixels below the plot area
-   Dim leftMargin As Integer     'pixels beside the plot area
-   Dim rightMargin As Integer    'pixels beside the plot area
-   Dim digiVspacing As Integer   'vertical spacing between each of the digi levels in pixels
-   Dim digiYvoffset As Integer   'offset for the digi area in pixels
-   Dim digiScale As Double       'ratio of actual y data range and pixels
-   Dim digiMaxLevels As Integer  'max digi chans to display
 
    '=============================================================
    ' returns the Y range of a curve where the x-values are within the specified x-range
@@ -27,7 +12,7 @@ Partial Public Class XYplot
       With curve1
          Dim xt, yt As Double
          For I = 0 To .samples - 1
-            If xinrange(Xrange, .data(I).x) Then
+            If valueIsInRange(Xrange, .data(I).x) Then
                If .data(I).y > 0 Or Not posonly Then
                   If first Then
                      yt = .data(I).y
@@ -65,7 +50,7 @@ Partial Public Class XYplot
       Dim firstyrange As Boolean = True
       Dim onerange As range
       Dim newYrange = New range
-      For Each curve1 As curve In curves
+      For Each curve1 As curve In CV
          'don't autoscale ranges of invisible curves
          If curve1.samples < 1 Or Not curve1.visible Then Continue For
          If LogY Then
@@ -129,7 +114,7 @@ Partial Public Class XYplot
       Dim firstxrage As Boolean = True
       Dim onerange As range
       Dim newXrange = New range
-      For Each curve1 As curve In curves
+      For Each curve1 As curve In CV
          'don't autoscale ranges of invisible curves
          If curve1.samples < 1 Or Not curve1.visible Then Continue For
          If LogX Then
@@ -156,7 +141,7 @@ Partial Public Class XYplot
             'expand the X range to include half a sample on either side
             If curve1.connect = connectstyles.histogramHalf And curve1.samples > 1 Then
                ' This is the mean sample spacing. histogramHalf adds a quarter of it on each
-               ' side, matching the 0.25 that DrawCurve passes to DrawHistogram. For x from 0
+               ' side, matching the 0.25 that DrawCurve passes to CurveImpulses. For x from 0
                ' to 10 over 11 samples the spacing is 1, giving -0.25 to 10.25.
                Dim pxToAdd As Double = (curve1.xrange.max - curve1.xrange.min) / (curve1.samples - 1)
                newXrange.min = Math.Min(newXrange.min, curve1.xrange.min - pxToAdd / 4)
@@ -195,10 +180,34 @@ Partial Public Class XYplot
       If LogX Then forcegreatervisdecadeX()  'ensure the range is at least one decade
    End Sub
    '----------------------------------------------------------------------------------------
+   'widens a log range to at least one decade around its geometric centre: 20 to 50 gives 10 to 100
+   Private Sub forcegreatervisdecadeX()
+      Dim r As range = Xrange
+      If r.min <= 0 Or r.max <= 0 Or Math.Abs(Math.Log10(r.max / r.min)) >= 1 Then Return
+      Dim centre As Double = Math.Sqrt(r.min * r.max)
+      r.min = centre / Math.Sqrt(10)
+      r.max = centre * Math.Sqrt(10)
+      Xrange = r
+   End Sub
+   Private Sub forcegreatervisdecadeY()
+      Dim r As range = Yrange
+      If r.min <= 0 Or r.max <= 0 Or Math.Abs(Math.Log10(r.max / r.min)) >= 1 Then Return
+      Dim centre As Double = Math.Sqrt(r.min * r.max)
+      r.min = centre / Math.Sqrt(10)
+      r.max = centre * Math.Sqrt(10)
+      Yrange = r
+   End Sub
+   '----------------------------------------------------------------------------------------
+   'major X grid value at or above x (up), or the one strictly below x
+   Private Function RoundToTick(ByVal x As Double, ByVal up As Boolean) As Double
+      If up Then Return nextHigherXgrid(x, True)
+      Return nextLowerXgrid(x, False)
+   End Function
+   '----------------------------------------------------------------------------------------
    'recalculates the data properties of all curves
    Public Sub SetAllCurvesMinMax()
-      For i As Integer = 0 To curves.Count - 1
-         curves(i).CalcDataProperties()
+      For i As Integer = 0 To CV.Count - 1
+         CV(i).CalcDataProperties()
       Next
    End Sub
    '----------------------------------------------------------------------------------------------
@@ -549,48 +558,48 @@ Partial Public Class XYplot
    End Function
    '---------------------------------------------------------------------------
    Public Sub AddCurve(ByVal newcurve As curve)
-      curves.Add(newcurve)
+      CV.Add(newcurve)
    End Sub
    '---------------------------------------------------------------------------
    Public Sub InsertCurve(ByVal newcurve As curve, ByVal index As Integer)
-      curves.Insert(index, newcurve)
+      CV.Insert(index, newcurve)
    End Sub
    '---------------------------------------------------------------------------
    Public Sub InsertNote(ByVal newnote As Note, ByVal index As Integer)
-      notes.Insert(index, newnote)
+      Ntes.Insert(index, newnote)
    End Sub
    '---------------------------------------------------------------------------
    Public Sub DelCurve(ByVal index As Integer)
       ' Indexes at or past Count are ignored.
-      If index < curves.Count Then
-         curves.RemoveAt(index)
+      If index < CV.Count Then
+         CV.RemoveAt(index)
       End If
    End Sub
    '---------------------------------------------------------------------------
    'draws one curve with its connectors and markers
    Private Sub DrawCurve(ByRef curve1 As curve, ByVal markPhase As Double, ByVal highlight As Boolean, ByVal lineOption As Boolean)
       ' If the margins leave no plot area of positive size, nothing is drawn.
-      If bottomMargin + topMargin >= YpixCount Then Return
-      If leftMargin + rightMargin >= XpixCount Then Return
+      If mbottom + mtop >= YpixCount Then Return
+      If mlow + mright >= XpixCount Then Return
       If Not curve1.visible Or curve1.samples < 1 Then Return
       If gType = graphtype.analog Then
          Select Case curve1.connect
             ' This style has no connector, but markers below are still drawn.
             Case connectstyles.none
             Case connectstyles.linear
-               DrawLinear(curve1, highlight, lineOption)
+               Lineplot(curve1, highlight, lineOption)
             Case connectstyles.stepFirst
-               DrawStepFirst(curve1, highlight)
+               Stepplot(curve1, highlight)
             Case connectstyles.stepMiddle
-               DrawStepMiddle(curve1, highlight)
+               Stairplot(curve1, highlight)
             Case connectstyles.stepSecond
-               DrawStepSecond(curve1, highlight)
+               CurveSpline(curve1, highlight)
             Case connectstyles.histogramLine
-               DrawHistogramLine(curve1, highlight)
+               CurveNormLine(curve1, highlight)
             Case connectstyles.histogramHalf
-               DrawHistogram(curve1, 0.25, highlight)
+               CurveImpulses(curve1, 0.25, highlight)
             Case connectstyles.histogramFull
-               DrawHistogram(curve1, 0.5, highlight)
+               CurveImpulses(curve1, 0.5, highlight)
          End Select
          If curve1.marksize > 0 Then
             DrawAnalogMarkers(curve1, markPhase, highlight)
@@ -599,7 +608,7 @@ Partial Public Class XYplot
          If curve1.digiDisplayType = 0 Then
             DrawDigitalLevels(curve1, highlight)
          Else
-            DrawDigitalBus(curve1, highlight)
+            Digitalplot(curve1, highlight)
          End If
          If curve1.marksize > 0 Then
             DrawDigitalMarkers(curve1, markPhase, highlight)
@@ -616,18 +625,18 @@ Partial Public Class XYplot
       Dim xIn As Boolean
       Dim xmax As Double
       ' The axis ends may be in either order, so the visible bounds are put into min and max.
-      Dim xmin As Double = Math.Min(xAxisStart, xAxisEnd)
-      xmax = Math.Max(xAxisStart, xAxisEnd)
+      Dim xmin As Double = Math.Min(x_min, x_max)
+      xmax = Math.Max(x_min, x_max)
       Dim yval As Double
       Dim yIn As Boolean
       Dim ymax As Double
-      Dim ymin As Double = Math.Min(yAxisStart, yAxisEnd)
-      ymax = Math.Max(yAxisStart, yAxisEnd)
+      Dim ymin As Double = Math.Min(Me.ymin, Me.ymax)
+      ymax = Math.Max(Me.ymin, Me.ymax)
       marker = New Bitmap(1, 1)
       Dim hiPen, pen1 As Pen
       If highlight Then
          hiPen = New Pen(HighlightColor(My.Forms.Main.ColorFromNo(curve1.linecolorno).color))
-         hiPen.Width = CSng(HighlightWidth(curve1.linewidth))
+         hiPen.Width = CSng(CurveWidth(curve1.linewidth))
          If curve1.marksize > 0 Then
             marker = markerBmp(CInt(curve1.marktype), curve1.marksize, hiPen, curve1.transpmarker)
          End If
@@ -646,12 +655,12 @@ Partial Public Class XYplot
          For i = 0 To curve1.samples - 1
             xval = curve1.data(i).x
             yval = curve1.data(i).y
-            xIn = valinrange(xval, xmin, xmax)
-            yIn = valinrange(yval, ymin, ymax)
+            xIn = valueIsInRange(xval, xmin, xmax)
+            yIn = valueIsInRange(yval, ymin, ymax)
             pt.X = x2pix(xval)
             pt.Y = y2pix(yval)
             If xIn And yIn Then
-               DrawMarker(pt, marker)
+               DrawMarkerBmp(pt, marker)
             End If
          Next
       Else
@@ -686,10 +695,10 @@ Partial Public Class XYplot
                   If xPixel > x2pix(curve1.data(lastIdx).x) Then Continue For
                   pt.X = CInt(xPixel)
                   yval = ipolY(Pix2xFloat(xPixel), curve1, sweepNo)
-                  yIn = valinrange(yval, ymin, ymax)
+                  yIn = valueIsInRange(yval, ymin, ymax)
                   If yIn Then
                      pt.Y = y2pix(yval)
-                     DrawMarker(pt, marker)
+                     DrawMarkerBmp(pt, marker)
                   End If
                Next
             End If
@@ -702,10 +711,10 @@ Partial Public Class XYplot
                   If xPixel < x2pix(curve1.data(lastIdx).x) Then Continue For
                   pt.X = CInt(xPixel)
                   yval = ipolY(Pix2xFloat(xPixel), curve1, -sweepNo)
-                  yIn = valinrange(yval, ymin, ymax)
+                  yIn = valueIsInRange(yval, ymin, ymax)
                   If yIn Then
                      pt.Y = y2pix(yval)
-                     DrawMarker(pt, marker)
+                     DrawMarkerBmp(pt, marker)
                   End If
                Next
             End If
@@ -716,27 +725,27 @@ Partial Public Class XYplot
    'draws the markers of a digital curve at its high or low level
    Private Sub DrawDigitalMarkers(ByRef curve1 As curve, ByVal markPhase As Double, ByVal highlight As Boolean)
       If curve1.samples < 2 Then Return
-      ' Channels beyond digiMaxLevels have no row and are not drawn.
-      If curve1.digiYindex > digiMaxLevels Then Return
+      ' Channels beyond NumberOfFitCurves have no row and are not drawn.
+      If curve1.digiYindex > NumberOfFitCurves Then Return
       Dim i, yHigh, yLow As Integer
       Dim marker As Bitmap
       Dim pt As Point
       Dim xval As Double
       Dim xIn As Boolean
       Dim xmax, xmin, yval, ymax, ymin As Double
-      Dim levelHeight As Integer = CInt(digiVspacing * digiScale)
-      ' digiYindex counts from 1. With topMargin 20, digiYvoffset 10, digiVspacing 30 and index
-      ' 3, yHigh is 90. With digiScale 0.5 the level height is 15, so yLow is 105.
-      yHigh = topMargin + digiYvoffset + digiVspacing * (curve1.digiYindex - 1)
+      Dim levelHeight As Integer = CInt(digiheight * digifrac)
+      ' digiYindex counts from 1. With mtop 20, digitopmargin 10, digiheight 30 and index
+      ' 3, yHigh is 90. With digifrac 0.5 the level height is 15, so yLow is 105.
+      yHigh = mtop + digitopmargin + digiheight * (curve1.digiYindex - 1)
       yLow = yHigh + levelHeight
-      xmin = Math.Min(xAxisStart, xAxisEnd)
-      xmax = Math.Max(xAxisStart, xAxisEnd)
-      ymin = Math.Min(yAxisStart, yAxisEnd)
-      ymax = Math.Max(yAxisStart, yAxisEnd)
+      xmin = Math.Min(x_min, x_max)
+      xmax = Math.Max(x_min, x_max)
+      ymin = Math.Min(Me.ymin, Me.ymax)
+      ymax = Math.Max(Me.ymin, Me.ymax)
       marker = New Bitmap(1, 1)
       If highlight Then
          Dim hiPen As New Pen(HighlightColor(My.Forms.Main.ColorFromNo(curve1.linecolorno).color))
-         hiPen.Width = CSng(HighlightWidth(curve1.linewidth))
+         hiPen.Width = CSng(CurveWidth(curve1.linewidth))
          If curve1.marksize > 0 Then
             marker = markerBmp(CInt(curve1.marktype), curve1.marksize, hiPen, curve1.transpmarker)
          End If
@@ -750,7 +759,7 @@ Partial Public Class XYplot
       For i = 0 To curve1.samples - 1
          xval = curve1.data(i).x
          yval = curve1.data(i).y
-         xIn = valinrange(xval, xmin, xmax)
+         xIn = valueIsInRange(xval, xmin, xmax)
          pt.X = x2pix(xval)
          ' A bus display puts every marker on the high row. Otherwise a sample equal to
          ' digiThreshold counts as low.
@@ -760,7 +769,7 @@ Partial Public Class XYplot
             pt.Y = yLow
          End If
          If xIn Then
-            DrawMarker(pt, marker)
+            DrawMarkerBmp(pt, marker)
          End If
       Next
    End Sub
@@ -769,7 +778,7 @@ Partial Public Class XYplot
    Private Sub DrawDigitalLevels(ByVal curve1 As curve, ByVal highlight As Boolean)
       ' At least two samples are needed, because holding the last sample reads data(i - 1).
       If curve1.samples < 2 Then Return
-      If curve1.digiYindex > digiMaxLevels Then Return
+      If curve1.digiYindex > NumberOfFitCurves Then Return
       Dim i As Integer
       Dim highPen As Pen
       Dim yHigh As Integer
@@ -782,20 +791,20 @@ Partial Public Class XYplot
       Dim x2 As Double
       Dim x2In As Boolean
       Dim xmax As Double
-      Dim xmin As Double = Math.Min(xAxisStart, xAxisEnd)
-      xmax = Math.Max(xAxisStart, xAxisEnd)
+      Dim xmin As Double = Math.Min(x_min, x_max)
+      xmax = Math.Max(x_min, x_max)
       Dim y1, y2, ymax As Double
-      Dim ymin As Double = Math.Min(yAxisStart, yAxisEnd)
-      ymax = Math.Max(yAxisStart, yAxisEnd)
+      Dim ymin As Double = Math.Min(Me.ymin, Me.ymax)
+      ymax = Math.Max(Me.ymin, Me.ymax)
       If highlight Then
          highPen = New Pen(HighlightColor(My.Forms.Main.ColorFromNo(curve1.linecolorno).color))
-         highPen.Width = CSng(HighlightWidth(curve1.linewidth))
+         highPen.Width = CSng(CurveWidth(curve1.linewidth))
          lowPen = New Pen(HighlightColor(My.Forms.Main.ColorFromNo(curve1.linecolorno).color))
          ' The low level can be drawn at double width to tell it apart from high.
          If My.Forms.Options.ckbDigiBoldLow.Checked Then
-            lowPen.Width = CSng(HighlightWidth(2 * curve1.linewidth))
+            lowPen.Width = CSng(CurveWidth(2 * curve1.linewidth))
          Else
-            lowPen.Width = CSng(HighlightWidth(curve1.linewidth))
+            lowPen.Width = CSng(CurveWidth(curve1.linewidth))
          End If
       Else
          highPen = New Pen(My.Forms.Main.ColorFromNo(curve1.linecolorno).color)
@@ -817,7 +826,7 @@ Partial Public Class XYplot
          ' Here a sample equal to digiThreshold counts as high.
          pt1.Y = CInt(IIf(y1 < curve1.digiThreshold, yLow, yHigh))
          x1 = curve1.data(i).x
-         x1In = valinrange(x1, xmin, xmax)
+         x1In = valueIsInRange(x1, xmin, xmax)
          If i < curve1.samples - 1 Then
             y2 = curve1.data(i + 1).y
             pt2.Y = CInt(IIf(y2 < curve1.digiThreshold, yLow, yHigh))
@@ -830,7 +839,7 @@ Partial Public Class XYplot
             pt2.Y = pt1.Y
             x2 = 2 * x1 - curve1.data(i - 1).x
          End If
-         x2In = valinrange(x2, xmin, xmax)
+         x2In = valueIsInRange(x2, xmin, xmax)
          ' Clamping to the visible x range keeps lines inside the plot. A segment wholly
          ' outside shrinks to a point on the border.
          x1 = Math.Min(xmax, x1)
@@ -844,9 +853,9 @@ Partial Public Class XYplot
             pt2.X = x2pix(x2)
             pt2.Y = pt1.Y
             If pt1.Y = yLow Then
-               bm.DrawLine(lowPen, pt1, pt2)
+               g.DrawLine(lowPen, pt1, pt2)
             Else
-               bm.DrawLine(highPen, pt1, pt2)
+               g.DrawLine(highPen, pt1, pt2)
             End If
          Else
             ' A level change inside the view is drawn as a line at the old level to the next
@@ -856,11 +865,11 @@ Partial Public Class XYplot
             ptCorner.X = pt2.X
             ptCorner.Y = pt1.Y
             If pt1.Y = yLow Then
-               bm.DrawLine(lowPen, pt1, ptCorner)
+               g.DrawLine(lowPen, pt1, ptCorner)
             Else
-               bm.DrawLine(highPen, pt1, ptCorner)
+               g.DrawLine(highPen, pt1, ptCorner)
             End If
-            bm.DrawLine(highPen, ptCorner, pt2)
+            g.DrawLine(highPen, ptCorner, pt2)
          End If
       Next
       highPen.Dispose()

@@ -5,49 +5,12 @@ Imports System.Drawing.Drawing2D
 
 Partial Public Class XYplot
 
-    Private mCurveList As List(Of curve)
-    Private mGraphics As System.Drawing.Graphics
-
-    Private MinBeforeReduce As Double
-    Private MaxBeforeReduce As Double
-    Private MinXBeforeReduce As Double
-    Private MaxXBeforeReduce As Double
-
-    Private ForegroundColor As System.Drawing.Color
-    Private BackgroundColor As System.Drawing.Color
-
-    'Legend
-    Private LegendVisible As Boolean
-    Private LegendLocation As Int32
-    Private GraphWidth As Int32
-    Private GraphHeight As Int32
-    Private mMarginTop As Int32
-    Private mMarginBottom As Int32
-    Private DigiLabelWidth As Int32
-
-    'area memory
-    Private AreaList() As area
-    Private LastStoredArea As Int32     'latest area in list
-
-    Private LegendWidth As Int32
-    Private LegendHeight As Int32
-    Private LegendItemCount As Int32
-    Private LegendColPixCount() As Int32
-    Private LegendColCount As Int32
-    Private LegendRowHeight As Int32
-    Private LegendMarkXpix As Int32
-    Private LegendFirstRowYpix As Int32
-    Private DigiRowHeight As Int32
-    Private DigiFirstRowYpix As Int32
-    Private DigiYlimit As Int32
-
-
     '---------------------------------------------------------
     '----- legend --------------------------------------------
     '---------------------------------------------------------
 
     Private Sub CalcLegendSize()
-        If Not LegendVisible Then Exit Sub
+        If Not lgdenable Then Exit Sub
 
         Dim col, cols As Int32
         Dim c As curve
@@ -74,7 +37,7 @@ Partial Public Class XYplot
         maxMark = 0
         Dim row, height As Int32
 
-        For Each c In mCurveList
+        For Each c In CV
             If c.visible And c.inLegend Then
                 itemCount += 1
                 maxMark = Math.Max(maxMark, c.marksize)
@@ -82,9 +45,9 @@ Partial Public Class XYplot
         Next
         ' With no listed curve the legend gets zero size and the margins are left unchanged.
         If itemCount = 0 Then
-            LegendWidth = 0
-            LegendHeight = 0
-            LegendItemCount = 0
+            ly1 = 0
+            ly2 = 0
+            llN = 0
             Exit Sub
         End If
         ' Large markers widen rows: maxMark 10 gives rowHeight max(22, 16) = 22.
@@ -112,7 +75,7 @@ Partial Public Class XYplot
                     Next
                     col = 0
                     row = 0
-                    For Each c In mCurveList
+                    For Each c In CV
                         If Not c.visible Or Not c.inLegend Then Continue For
                         colWidth(col) = Math.Max(colWidth(col), CInt(Graphics.MeasureString(c.title, legendFont).Width))
                         row += 1
@@ -125,7 +88,7 @@ Partial Public Class XYplot
                     For Each w As Int32 In colWidth
                         If w <> 0 Then width += w + markX + lineLength + textGap
                     Next
-                    If width > GraphWidth - MarginLeft - MarginRight - 1 Then
+                    If width > xn - MarginLeft - MarginRight - 1 Then
                         cols -= 1
                         If cols < 1 Then cols = 1
                         Exit For
@@ -142,7 +105,7 @@ Partial Public Class XYplot
                         rowsPerCol = CInt(Math.Ceiling(itemCount / cols))
                         ' Example: firstRowY 9, rowHeight 16, 3 rows give 18 - 16 + 48 = 50 px.
                         height = 2 * firstRowY - rowHeight + rowsPerCol * rowHeight
-                        If height < GraphHeight - mMarginTop - mMarginBottom - 1 Then Exit For
+                        If height < yn - mtop - mbottom - 1 Then Exit For
                     Next
                 End If
             Case Else
@@ -156,7 +119,7 @@ Partial Public Class XYplot
         Next
         col = 0
         row = 0
-        For Each c In mCurveList
+        For Each c In CV
             If Not c.visible Or Not c.inLegend Then Continue For
             colWidth(col) = Math.Max(colWidth(col), CInt(Graphics.MeasureString(c.title, legendFont).Width))
             row += 1
@@ -172,40 +135,40 @@ Partial Public Class XYplot
 
         Select Case LegendPosition
             Case 10
-                width = Math.Max(width, GraphWidth - MarginLeft - MarginRight - 1)
+                width = Math.Max(width, xn - MarginLeft - MarginRight - 1)
                 ' Margins are grown with +=, so they must be reset before each call or they build
                 ' up.
-                mMarginTop += height + 4
+                mtop += height + 4
             Case 11
                 MarginRight = Math.Max(width + 8, MarginRight)
-                height = GraphHeight - mMarginTop - mMarginBottom - 1
+                height = yn - mtop - mbottom - 1
             Case 12
-                width = Math.Max(width, GraphWidth - MarginLeft - MarginRight - 1)
-                mMarginBottom += height + CInt(LabelFontSize * 0.5)
+                width = Math.Max(width, xn - MarginLeft - MarginRight - 1)
+                mbottom += height + CInt(LabelFontSize * 0.5)
             Case 13
                 MarginLeft += Math.Max(width + 8, MarginRight)
-                height = GraphHeight - mMarginTop - mMarginBottom - 1
+                height = yn - mtop - mbottom - 1
         End Select
         If gType = graphtype.digital And LegendPosition = 13 Then
-            width = Math.Max(width, DigiLabelWidth - 8)
+            width = Math.Max(width, mlow - 8)
         End If
 
-        LegendWidth = width
-        LegendHeight = height
-        LegendItemCount = itemCount
-        LegendColCount = cols
-        LegendRowHeight = rowHeight
-        LegendMarkXpix = markX
-        LegendFirstRowYpix = firstRowY
+        ly1 = width
+        ly2 = height
+        llN = itemCount
+        lioff = cols
+        lixoff = rowHeight
+        liyoff = markX
+        lineW = firstRowY
         ' New Int32(n) {} has n + 1 elements. The last stays 0.
-        LegendColPixCount = New Int32(colWidth.Length) {}
+        lieachcurve = New Int32(colWidth.Length) {}
         For col = 0 To colWidth.Length - 1
-            LegendColPixCount(col) = colWidth(col)
+            lieachcurve(col) = colWidth(col)
         Next
     End Sub
 
     Public Sub DrawLegend()
-        If Not LegendVisible Then Exit Sub
+        If Not lgdenable Then Exit Sub
 
         Dim backBrush As SolidBrush
         Dim col As Int32
@@ -224,82 +187,82 @@ Partial Public Class XYplot
 
         bmp = New Bitmap(1, 1)
         ' Locations 1 to 9 lie inside the plot area: corners, edge middles and center. Locations
-        ' 10 to 13 lie in the margin space reserved by CalcLegendSize. LegendWidth and
-        ' LegendHeight must be current.
-        Select Case LegendLocation
+        ' 10 to 13 lie in the margin space reserved by CalcLegendSize. ly1 and
+        ' ly2 must be current.
+        Select Case llposition
             Case 1
                 xLeft = MarginLeft + border
-                yTop = mMarginTop + border
+                yTop = mtop + border
             Case 2
-                xLeft = CInt(MarginLeft + (GraphWidth - MarginLeft - MarginRight - LegendWidth) / 2)
-                yTop = mMarginTop + border
+                xLeft = CInt(MarginLeft + (xn - MarginLeft - MarginRight - ly1) / 2)
+                yTop = mtop + border
             Case 3
-                xLeft = GraphWidth - MarginRight - LegendWidth - border
-                yTop = mMarginTop + border
+                xLeft = xn - MarginRight - ly1 - border
+                yTop = mtop + border
             Case 4
-                xLeft = GraphWidth - MarginRight - LegendWidth - border
-                yTop = CInt((GraphHeight + mMarginTop - mMarginBottom) / 2 - LegendHeight / 2)
+                xLeft = xn - MarginRight - ly1 - border
+                yTop = CInt((yn + mtop - mbottom) / 2 - ly2 / 2)
             Case 5
-                xLeft = GraphWidth - MarginRight - LegendWidth - border
-                yTop = YpixCount - mMarginBottom - LegendHeight - border
+                xLeft = xn - MarginRight - ly1 - border
+                yTop = YpixCount - mbottom - ly2 - border
             Case 6
-                xLeft = CInt(MarginLeft + (GraphWidth - MarginLeft - MarginRight - LegendWidth) / 2)
-                yTop = YpixCount - mMarginBottom - LegendHeight - border
+                xLeft = CInt(MarginLeft + (xn - MarginLeft - MarginRight - ly1) / 2)
+                yTop = YpixCount - mbottom - ly2 - border
             Case 7
                 xLeft = MarginLeft + border
-                yTop = YpixCount - mMarginBottom - LegendHeight - border
+                yTop = YpixCount - mbottom - ly2 - border
             Case 8
                 xLeft = MarginLeft + border
-                yTop = CInt((GraphHeight + mMarginTop - mMarginBottom) / 2 - LegendHeight / 2)
+                yTop = CInt((yn + mtop - mbottom) / 2 - ly2 / 2)
             Case 9
-                xLeft = CInt(MarginLeft + (GraphWidth - MarginLeft - MarginRight - LegendWidth) / 2)
-                yTop = CInt((GraphHeight + mMarginTop - mMarginBottom) / 2 - LegendHeight / 2)
+                xLeft = CInt(MarginLeft + (xn - MarginLeft - MarginRight - ly1) / 2)
+                yTop = CInt((yn + mtop - mbottom) / 2 - ly2 / 2)
             Case 10
                 xLeft = MarginLeft
-                yTop = mMarginTop - 4 - LegendHeight
+                yTop = mtop - 4 - ly2
             Case 11
-                xLeft = GraphWidth - MarginRight + 4
-                yTop = mMarginTop
+                xLeft = xn - MarginRight + 4
+                yTop = mtop
             Case 12
                 xLeft = MarginLeft
-                yTop = YpixCount - 4 - LegendHeight
+                yTop = YpixCount - 4 - ly2
             Case 13
                 xLeft = 4
-                yTop = mMarginTop
+                yTop = mtop
         End Select
 
-        backBrush = New SolidBrush(BackgroundColor)
-        framePen = New Pen(ForegroundColor)
-        textBrush = New SolidBrush(ForegroundColor)
-        mGraphics.FillRectangle(backBrush, xLeft, yTop, LegendWidth, LegendHeight)
-        mGraphics.DrawRectangle(framePen, xLeft, yTop, LegendWidth, LegendHeight)
+        backBrush = New SolidBrush(bcol)
+        framePen = New Pen(fcol)
+        textBrush = New SolidBrush(fcol)
+        g.FillRectangle(backBrush, xLeft, yTop, ly1, ly2)
+        g.DrawRectangle(framePen, xLeft, yTop, ly1, ly2)
         col = 0
         Dim row As Int32 = 0
         legendFont = New Font("Arial", LegendFontSize, FontStyle.Regular)
-        markX = LegendMarkXpix
-        yOffset = LegendFirstRowYpix
+        markX = liyoff
+        yOffset = lineW
         Dim xPos As Int32 = xLeft + markX
         If gType = graphtype.digital And (LegendPosition = 11 Or LegendPosition = 13) Then
-            rowHeight = DigiRowHeight
+            rowHeight = digiheight
             lineLength = 0
             textGap = 0
             ' A digital side legend uses the digital trace row grid instead of its own, shifted
             ' 0.3 row down, so each title lines up with its trace.
-            yOffset = CInt(DigiFirstRowYpix + 0.3 * DigiRowHeight)
+            yOffset = CInt(digitopmargin + 0.3 * digiheight)
         Else
-            rowHeight = LegendRowHeight
+            rowHeight = lixoff
             lineLength = 20
             textGap = 5
         End If
         sf = New StringFormat
         sf.Alignment = StringAlignment.Near
         sf.LineAlignment = StringAlignment.Center
-        rowsPerCol = CInt(Math.Ceiling(LegendItemCount / LegendColCount))
+        rowsPerCol = CInt(Math.Ceiling(llN / lioff))
         curvePen = New Pen(Color.Black)
 
         Dim yPos, arrowHalf, arrowX, arrowY, arrowEnd As Int32
         Dim arrow As Point()
-        For Each c In mCurveList
+        For Each c In CV
             curvePen.Width = CSng(c.linewidth)
             curvePen.Color = My.Forms.Main.ColorFromNo(c.linecolorno).color
             If Not c.visible Or Not c.inLegend Then
@@ -313,32 +276,32 @@ Partial Public Class XYplot
                 Continue For
             End If
             yPos = yTop + yOffset + row * rowHeight
-            ' A digital curve whose row lies past DigiYlimit does not fit. Gray down-pointing
+            ' A digital curve whose row lies past NumberOfFitCurves does not fit. Gray down-pointing
             ' triangles are drawn along the bottom and drawing stops, so no later titles are
             ' drawn.
-            If gType = graphtype.digital And (LegendPosition = 11 Or LegendPosition = 13) And c.digiYindex > DigiYlimit Then
+            If gType = graphtype.digital And (LegendPosition = 11 Or LegendPosition = 13) And c.digiYindex > NumberOfFitCurves Then
                 'more curves below: draw arrows
                 arrowHalf = CInt(0.5 * LegendFontSize)
-                arrowY = GraphHeight - mMarginBottom + 2
+                arrowY = yn - mbottom + 2
                 If LegendPosition = 11 Then
-                    arrowEnd = CInt(XpixCount - LegendWidth * 0.2)
+                    arrowEnd = CInt(XpixCount - ly1 * 0.2)
                 Else
-                    arrowEnd = LegendWidth - arrowHalf
+                    arrowEnd = ly1 - arrowHalf
                 End If
-                ' Example: LegendWidth 100, LegendFontSize 10 gives arrowHalf 5, a first triangle
+                ' Example: ly1 100, LegendFontSize 10 gives arrowHalf 5, a first triangle
                 ' at xLeft + 25, a step of 40, and triangles 10 px wide and 5 px tall.
-                For arrowX = xLeft + CInt(LegendWidth / 4) To arrowEnd Step CInt(LegendWidth / 2) - 2 * arrowHalf
+                For arrowX = xLeft + CInt(ly1 / 4) To arrowEnd Step CInt(ly1 / 2) - 2 * arrowHalf
                     arrow = {New Point(arrowX, arrowY), New Point(arrowX + 2 * arrowHalf, arrowY), New Point(arrowX + arrowHalf, arrowY + arrowHalf)}
                     If InvertBackground Then
-                        mGraphics.FillPolygon(New SolidBrush(Color.LightGray), arrow)
+                        g.FillPolygon(New SolidBrush(Color.LightGray), arrow)
                     Else
-                        mGraphics.FillPolygon(New SolidBrush(Color.Gray), arrow)
+                        g.FillPolygon(New SolidBrush(Color.Gray), arrow)
                     End If
                 Next
                 Exit Sub
             End If
             If c.connect <> connectstyles.none Then
-                mGraphics.DrawLine(curvePen, xPos, yPos, xPos + lineLength, yPos)
+                g.DrawLine(curvePen, xPos, yPos, xPos + lineLength, yPos)
             End If
             ' And binds before Or: markers are drawn for analog graphs, and for digital graphs
             ' except with the side legends 11 and 13.
@@ -346,21 +309,21 @@ Partial Public Class XYplot
                 curvePen.StartCap = LineCap.Round
                 curvePen.EndCap = LineCap.Round
                 bmp = markerBmp(c.marktype, c.marksize, curvePen, c.transpmarker)
-                DrawMarkerBitmap(New Point(CInt(xPos + lineLength / 2), yPos), bmp)
+                DrawMarkerBmp(New Point(CInt(xPos + lineLength / 2), yPos), bmp)
             End If
             If gType = graphtype.digital And LegendPosition = 13 Then
                 sf.Alignment = StringAlignment.Far
-                ' A left digital legend right-aligns titles at LegendWidth - 2 so they end next to
+                ' A left digital legend right-aligns titles at ly1 - 2 so they end next to
                 ' the traces. The Far alignment stays set for the rest of the loop.
-                mGraphics.DrawString(c.title, legendFont, textBrush, LegendWidth - 2, yPos, sf)
+                g.DrawString(c.title, legendFont, textBrush, ly1 - 2, yPos, sf)
             Else
-                mGraphics.DrawString(c.title, legendFont, textBrush, xPos + lineLength + textGap, yPos, sf)
+                g.DrawString(c.title, legendFont, textBrush, xPos + lineLength + textGap, yPos, sf)
             End If
             row += 1
             If row >= rowsPerCol Then
                 ' The next column starts after the mark offset, line, gap and the widest title of
                 ' this column.
-                xPos += markX + lineLength + textGap + LegendColPixCount(col)
+                xPos += markX + lineLength + textGap + lieachcurve(col)
                 col += 1
                 row = 0
             End If
@@ -433,19 +396,19 @@ Partial Public Class XYplot
         sy = Pix2yFloat(syb)
     End Sub
 
-    Private Sub ReduceMinMax()
+    Private Sub ReduceMinMaxX()
         ' Keeps min within 1e-100 to 1e99 and max at least 0.1% above min and at most 1e100.
         ' Example: min = max = 0 gives 1e-100 and 1.001e-100.
-        MinBeforeReduce = Math.Max(MinBeforeReduce, 1.0E-100)
-        MinBeforeReduce = Math.Min(MinBeforeReduce, 1.0E+99)
-        MaxBeforeReduce = Math.Max(MinBeforeReduce * 1.001, MaxBeforeReduce)
-        MaxBeforeReduce = Math.Min(MaxBeforeReduce, 1.0E+100)
+        x_min = Math.Max(x_min, 1.0E-100)
+        x_min = Math.Min(x_min, 1.0E+99)
+        x_max = Math.Max(x_min * 1.001, x_max)
+        x_max = Math.Min(x_max, 1.0E+100)
     End Sub
-    Private Sub ReduceMinMaxX()
-        MinXBeforeReduce = Math.Max(MinXBeforeReduce, 1.0E-100)
-        MinXBeforeReduce = Math.Min(MinXBeforeReduce, 1.0E+99)
-        MaxXBeforeReduce = Math.Max(MinXBeforeReduce * 1.001, MaxXBeforeReduce)
-        MaxXBeforeReduce = Math.Min(MaxXBeforeReduce, 1.0E+100)
+    Private Sub ReduceMinMaxY()
+        ymin = Math.Max(ymin, 1.0E-100)
+        ymin = Math.Min(ymin, 1.0E+99)
+        ymax = Math.Max(ymin * 1.001, ymax)
+        ymax = Math.Min(ymax, 1.0E+100)
     End Sub
 
     '---get closest curve and its sweeps from mouse click position--
@@ -480,9 +443,9 @@ Partial Public Class XYplot
         ys = Pix2y(ypix0)
         For j = j0 To j1
             With CurveList.Item(j)
-                ' The search ends at the first curve whose digital row is past DigiYlimit. Later
+                ' The search ends at the first curve whose digital row is past NumberOfFitCurves. Later
                 ' curves are not checked.
-                If .digiYindex > DigiYlimit Then Exit For
+                If .digiYindex > NumberOfFitCurves Then Exit For
                 If Not .visible Then Continue For
                 'forward trace
                 If .forwardtrace Then
@@ -553,34 +516,34 @@ Partial Public Class XYplot
     Public Sub StoreArea()
         ' Nothing is stored when the current ranges already match the current entry. AndAlso keeps
         ' a negative CurrentArea from being used as an index.
-        If CurrentArea >= 0 AndAlso (SameRange(AreaList(CurrentArea).X, Xrange) And SameRange(AreaList(CurrentArea).Y, Yrange)) Then Exit Sub
+        If CurrentArea >= 0 AndAlso (rangesAreEqual(area(CurrentArea).X, Xrange) And rangesAreEqual(area(CurrentArea).Y, Yrange)) Then Exit Sub
         ' The list is full: drop the oldest entry by shifting all down one, and overwrite the
         ' last. Example with 3 slots: A,B,C becomes B,C,D.
-        If CurrentArea = AreaCount - 1 Then
+        If CurrentArea = areaMax Then
             Dim i As Int32
             For i = 0 To CurrentArea - 1
-                AreaList(i) = AreaList(i + 1)
+                area(i) = area(i + 1)
             Next
         Else
             CurrentArea += 1
         End If
         ' Storing after stepping back discards the forward entries.
-        LastStoredArea = CurrentArea
-        AreaList(CurrentArea).X = Xrange
-        AreaList(CurrentArea).Y = Yrange
+        areaCount = CurrentArea
+        area(CurrentArea).X = Xrange
+        area(CurrentArea).Y = Yrange
     End Sub
 
     Public Sub NextArea()
-        If CurrentArea < LastStoredArea Then
+        If CurrentArea < areaCount Then
             CurrentArea += 1
-            Xrange = AreaList(CurrentArea).X
-            Yrange = AreaList(CurrentArea).Y
+            Xrange = area(CurrentArea).X
+            Yrange = area(CurrentArea).Y
         End If
     End Sub
 
     Public Function AvailableNext() As Int32
         ' The result is the number of steps available with NextArea.
-        Return LastStoredArea - CurrentArea
+        Return areaCount - CurrentArea
     End Function
 
     Public Function AvailablePrevious() As Int32
@@ -591,20 +554,20 @@ Partial Public Class XYplot
     Public Sub LastArea()
         If CurrentArea > 0 Then
             CurrentArea -= 1
-            Xrange = AreaList(CurrentArea).X
-            Yrange = AreaList(CurrentArea).Y
+            Xrange = area(CurrentArea).X
+            Yrange = area(CurrentArea).Y
         End If
     End Sub
 
     Public Sub ResetAreaMem()
         ' The shown area becomes the only stored entry.
-        AreaList(0) = AreaList(CurrentArea)
+        area(0) = area(CurrentArea)
         CurrentArea = 0
-        LastStoredArea = 0
+        areaCount = 0
     End Sub
 
     Public Sub Clearcurves()
-        mCurveList.Clear()
+        CV.Clear()
     End Sub
 
     '---------------------------------------------------------
@@ -619,20 +582,20 @@ Partial Public Class XYplot
         Dim curveNo As Int32 = 0
         Dim reduced, highlighted As curve
 
-        For i = 0 To mCurveList.Count - 1
-            If Not mCurveList(i).visible Then Continue For
-            If My.Forms.Options.ckbFastCurveDraw.Checked And mCurveList(i).samples > XpixCount * 0 Then
+        For i = 0 To CV.Count - 1
+            If Not CV(i).visible Then Continue For
+            If My.Forms.Options.ckbFastCurveDraw.Checked And CV(i).samples > XpixCount * 0 Then
                 reduced = New curve
-                mCurveList(i).copyMyProperties(reduced)
-                ReduceCurve(mCurveList(i), reduced)
+                CV(i).copyMyProperties(reduced)
+                ReduceCurve(CV(i), reduced)
                 ' A digital curve reduced to fewer than two samples is drawn from its full data.
                 If gType = graphtype.digital And reduced.samples < 2 Then
-                    DrawCurve(mCurveList(i), curveNo / NumberVisibleCurves, False, False)
+                    DrawCurve(CV(i), curveNo / NumberVisibleCurves, False, False)
                 Else
                     DrawCurve(reduced, curveNo / NumberVisibleCurves, False, False)
                 End If
             Else
-                DrawCurve(mCurveList(i), curveNo / NumberVisibleCurves, False, False)
+                DrawCurve(CV(i), curveNo / NumberVisibleCurves, False, False)
             End If
             ' highlightNo is the highlighted curve's rank among visible curves. Example: third of
             ' 4 visible curves gives a fraction of 2 / 4 = 0.5 on the redraw.
@@ -644,32 +607,32 @@ Partial Public Class XYplot
         ' runs with smoothing reset to default.
         If HighlightMode > 0 Then
             ' A stale or negative HighlightCurveIdx skips the highlight.
-            If HighlightCurveIdx < 0 Or HighlightCurveIdx > mCurveList.Count - 1 Then Exit Sub
-            If My.Forms.Options.ckbFastCurveDraw.Checked And mCurveList(HighlightCurveIdx).samples > XpixCount * 0 Then
+            If HighlightCurveIdx < 0 Or HighlightCurveIdx > CV.Count - 1 Then Exit Sub
+            If My.Forms.Options.ckbFastCurveDraw.Checked And CV(HighlightCurveIdx).samples > XpixCount * 0 Then
                 highlighted = New curve
-                mCurveList(HighlightCurveIdx).copyMyProperties(highlighted)
-                ReduceCurve(mCurveList(HighlightCurveIdx), highlighted)
+                CV(HighlightCurveIdx).copyMyProperties(highlighted)
+                ReduceCurve(CV(HighlightCurveIdx), highlighted)
                 If gType = graphtype.digital And highlighted.samples < 2 Then
-                    DrawCurve(mCurveList(HighlightCurveIdx), highlightNo / NumberVisibleCurves, True, True)
-                    DrawCurve(mCurveList(HighlightCurveIdx), highlightNo / NumberVisibleCurves, False, True)
+                    DrawCurve(CV(HighlightCurveIdx), highlightNo / NumberVisibleCurves, True, True)
+                    DrawCurve(CV(HighlightCurveIdx), highlightNo / NumberVisibleCurves, False, True)
                 ElseIf HighlightMode = 2 Then
                     highlighted.CalcDataProperties()
                     DrawCurve(highlighted, 0, True, True)
-                    mGraphics.SmoothingMode = SmoothingMode.Default
+                    g.SmoothingMode = SmoothingMode.Default
                     DrawCurve(highlighted, 0, False, True)
                 Else
                     DrawCurve(highlighted, 0, True, False)
-                    mGraphics.SmoothingMode = SmoothingMode.Default
+                    g.SmoothingMode = SmoothingMode.Default
                     DrawCurve(highlighted, 0, False, False)
                 End If
             ElseIf HighlightMode = 2 Then
-                DrawCurve(mCurveList(HighlightCurveIdx), highlightNo / NumberVisibleCurves, True, True)
-                mGraphics.SmoothingMode = SmoothingMode.Default
-                DrawCurve(mCurveList(HighlightCurveIdx), highlightNo / NumberVisibleCurves, False, True)
+                DrawCurve(CV(HighlightCurveIdx), highlightNo / NumberVisibleCurves, True, True)
+                g.SmoothingMode = SmoothingMode.Default
+                DrawCurve(CV(HighlightCurveIdx), highlightNo / NumberVisibleCurves, False, True)
             Else
-                DrawCurve(mCurveList(HighlightCurveIdx), highlightNo / NumberVisibleCurves, True, False)
-                mGraphics.SmoothingMode = SmoothingMode.Default
-                DrawCurve(mCurveList(HighlightCurveIdx), highlightNo / NumberVisibleCurves, False, False)
+                DrawCurve(CV(HighlightCurveIdx), highlightNo / NumberVisibleCurves, True, False)
+                g.SmoothingMode = SmoothingMode.Default
+                DrawCurve(CV(HighlightCurveIdx), highlightNo / NumberVisibleCurves, False, False)
             End If
         End If
     End Sub
@@ -679,7 +642,7 @@ Partial Public Class XYplot
         Dim n As Int32 = 0
         Dim i As Int32
         For i = 0 To c.samples - 1
-            If InRange(c.data(i).x, MinBeforeReduce, MaxBeforeReduce) Then
+            If valueIsInRange(c.data(i).x, x_min, x_max) Then
                 n += 1
             End If
         Next
@@ -703,16 +666,16 @@ Partial Public Class XYplot
         Dim colStart As Double = 0
         Dim colEnd As Double = 0
         Dim xMax As Double
-        ' Bounds are sorted, so MinBeforeReduce and MaxBeforeReduce may come in either order.
-        Dim xMin As Double = Math.Min(MinBeforeReduce, MaxBeforeReduce)
-        xMax = Math.Max(MinBeforeReduce, MaxBeforeReduce)
+        ' Bounds are sorted, so x_min and x_max may come in either order.
+        Dim xMin As Double = Math.Min(x_min, x_max)
+        xMax = Math.Max(x_min, x_max)
         Dim pix As Int32
 
         lastAdded = -1
         inColumn = False
         For i = 0 To src.samples - 1
             xv = src.data(i).x
-            inside = InRange(xv, xMin, xMax)
+            inside = valueIsInRange(xv, xMin, xMax)
             If inside Then
                 If i = 0 Then
                     inColumn = True
@@ -739,7 +702,7 @@ Partial Public Class XYplot
                     iMin = i
                     iMax = i
                     last = i
-                ElseIf InRange(xv, colStart, colEnd) Then
+                ElseIf valueIsInRange(xv, colStart, colEnd) Then
                     If src.data(i).y < src.data(iMin).y Then iMin = i
                     If src.data(i).y > src.data(iMax).y Then iMax = i
                     last = i

@@ -1,19 +1,5 @@
 Partial Public Class XYplot
 
-    Private bhm As Drawing.Graphics
-    Private bhp As Double
-    Private bhq As Double
-    Private B5AAA As Double
-    Private C5AA0 As Double
-    Private bhr As Color
-    Private bhv As Color
-    Private big As Integer
-    Private bix As Integer
-    Private bjs As Integer
-    Private bjt As Integer
-    Private bju As Double
-    Private bjv As Integer
-
     ''' <summary>
     ''' Plot data of binary signals (Digital)
     ''' </summary>
@@ -21,8 +7,8 @@ Partial Public Class XYplot
         ' Two samples are needed because the last interval is used to extrapolate one step past
         ' the end.
         If c1.samples < 2 Then Exit Sub
-        ' Lanes with an index above bjv are not drawn.
-        If c1.digiYindex > bjv Then Exit Sub
+        ' Lanes with an index above NumberOfFitCurves are not drawn.
+        If c1.digiYindex > NumberOfFitCurves Then Exit Sub
 
         Dim j As Integer
         Dim level1 As Integer
@@ -37,13 +23,13 @@ Partial Public Class XYplot
         Dim left, right As Double
         Dim minVar, maxVar As Integer
 
-        left = Math.Min(bhp, bhq)
-        right = Math.Max(bhp, bhq)
+        left = Math.Min(x_min, x_max)
+        right = Math.Max(x_min, x_max)
         Dim leftX, rightX As Integer
 
         Dim lowY, highY As Double
-        lowY = Math.Min(B5AAA, C5AA0)
-        highY = Math.Max(B5AAA, C5AA0)
+        lowY = Math.Min(ymin, ymax)
+        highY = Math.Max(ymin, ymax)
 
         Dim lastlevelX As Long
         Dim v1 As Double
@@ -76,7 +62,7 @@ Partial Public Class XYplot
             ' it. The value 0 is never shown.
             If j = 0 Then
                 'use the first datapoint also if its value is before the left side of the viewport
-                If bmc(Xrange, v1) Then
+                If valueIsInRange(Xrange, v1) Then
                     ' If the first sample is in Xrange, its edge may be clamped up to rightX.
                     ' Otherwise the clamp range collapses to one point.
                     Plotstep(level1, Math.Max(level1, leftX), rightX, c1, LastLevelPix, 0, highlight)
@@ -111,7 +97,7 @@ Partial Public Class XYplot
                     ' Outside it, rightX + 1000 pushes both edge ends onto rightX, so the level
                     ' runs to the right limit with no visible edge, as long as a slope half-width
                     ' stays under 1000 pixels.
-                    If bmc(Xrange, v1) Then
+                    If valueIsInRange(Xrange, v1) Then
                         Plotstep(level1, Math.Max(leftX, minVar), Math.Min(rightX, level1), c1, LastLevelPix, lastlevelX, highlight)
                     Else
                         Plotstep(rightX + 1000, Math.Max(leftX, minVar), Math.Min(rightX, level1), c1, LastLevelPix, lastlevelX, highlight)
@@ -137,10 +123,10 @@ Partial Public Class XYplot
         Dim x4 As Integer
         Dim ypeak As Integer
         Dim xpeak As Integer
-        ' Lanes are bjs * bju pixels high and stacked bjs pixels apart, counting from index 1.
-        ' Example: big 10, bjt 20, bjs 30 and index 3 give top = 90.
-        Dim SignalYsize As Integer = CInt(bjs * bju)
-        top = big + bjt + bjs * (c1.digiYindex - 1)
+        ' Lanes are digiheight * digifrac pixels high and stacked digiheight pixels apart, counting from index 1.
+        ' Example: mtop 10, digitopmargin 20, digiheight 30 and index 3 give top = 90.
+        Dim SignalYsize As Integer = CInt(digiheight * digifrac)
+        top = mtop + digitopmargin + digiheight * (c1.digiYindex - 1)
         bottom = top + SignalYsize
         Dim deltaTop As Integer = top - bottom
 
@@ -205,8 +191,8 @@ Partial Public Class XYplot
             p2.Y = xpeak
             p3.Y = LowPix
             p4.Y = HighPix
-            bhm.DrawLine(pen1, p1, p3)
-            bhm.DrawLine(pen1, p2, p4)
+            g.DrawLine(pen1, p1, p3)
+            g.DrawLine(pen1, p2, p4)
         Else
             p3.Y = bottom
             p4.Y = top
@@ -221,8 +207,8 @@ Partial Public Class XYplot
             If p1.X <> p3.X Then
                 p1.Y = p3.Y
                 p2.Y = p4.Y
-                bhm.DrawLine(pen1, p1, p3)
-                bhm.DrawLine(pen1, p2, p4)
+                g.DrawLine(pen1, p1, p3)
+                g.DrawLine(pen1, p2, p4)
 
                 'Display values digital signals ===============================================
                 If c1.digiDisplayType > 1 Then
@@ -237,9 +223,9 @@ Partial Public Class XYplot
                     sf.LineAlignment = StringAlignment.Center
                     Dim brush1 As SolidBrush
                     Dim bgBrush As SolidBrush
-                    brush1 = New SolidBrush(bhv)
+                    brush1 = New SolidBrush(fcol)
 
-                    bgBrush = New SolidBrush(bhr)
+                    bgBrush = New SolidBrush(bcol)
 
                     e = Drawing.Graphics.FromImage(WordmeasureBmp)
                     Dim digitalstring As String = c1.ConvertDigtialValueToString(LastLevelValue, False)
@@ -259,7 +245,7 @@ Partial Public Class XYplot
 
                     Dim maxTextWidth As Integer
                     Dim fontSize As Integer
-                    fontSize = bix
+                    fontSize = LegendFontSz
                     Do
                         Dim myFont As New Font("Arial", fontSize, FontStyle.Italic)
                         maxTextWidth = CInt(e.MeasureString(digitalstring, myFont).Width)
@@ -268,8 +254,8 @@ Partial Public Class XYplot
                         If maxTextWidth + 1 <= x4 - LastLevelPix + Math.Abs(CInt(deltaTop / Steep)) Then
                             ' The background box is as wide as the measured text and as high as
                             ' the font size in points.
-                            bhm.FillRectangle(bgBrush, CInt(x0 - maxTextWidth / 2), CInt(y0 - myFont.Size / 2 - 1), maxTextWidth, myFont.Size)
-                            bhm.DrawString(digitalstring, myFont, brush1, x0, y0, sf)
+                            g.FillRectangle(bgBrush, CInt(x0 - maxTextWidth / 2), CInt(y0 - myFont.Size / 2 - 1), maxTextWidth, myFont.Size)
+                            g.DrawString(digitalstring, myFont, brush1, x0, y0, sf)
                             Exit Do
                         Else
                             fontSize -= 1
@@ -289,8 +275,8 @@ Partial Public Class XYplot
             p2.Y = top
             p3.Y = top
             p4.Y = bottom
-            bhm.DrawLine(pen1, p1, p3)
-            bhm.DrawLine(pen1, p2, p4)
+            g.DrawLine(pen1, p1, p3)
+            g.DrawLine(pen1, p2, p4)
         End If
         ' The next level's rails start where this edge ends at x3. The caller carries this value
         ' between calls through the ByRef argument.
@@ -362,13 +348,13 @@ Partial Public Class XYplot
         Dim Cx As Double
         Dim Cy As Double
 
-        left = Math.Min(bhp, bhq)
-        right = Math.Max(bhp, bhq)
+        left = Math.Min(x_min, x_max)
+        right = Math.Max(x_min, x_max)
         Dim leftVisible1, rightvisible2 As Boolean
 
         Dim lowY, highY As Double
-        lowY = Math.Min(B5AAA, C5AA0)
-        highY = Math.Max(B5AAA, C5AA0)
+        lowY = Math.Min(ymin, ymax)
+        highY = Math.Max(ymin, ymax)
 
         If highlight Then
             pen1 = New Pen(HighlightColor(Main.ColorFromNo(c1.linecolorno).color))
@@ -395,8 +381,8 @@ Partial Public Class XYplot
         For i = FirstSweepIndex To LastSweepIndex
             Dim X1 As Double = c1.data(i).X
             Dim Y1 As Double = c1.data(i).Y
-            leftVisible1 = bmc(X1, left, right)
-            leftvisible2 = bmc(Y1, lowY, highY)
+            leftVisible1 = valueIsInRange(X1, left, right)
+            leftvisible2 = valueIsInRange(Y1, lowY, highY)
             p1.X = x2pix(X1)
             p1.Y = y2pix(Y1)
             Dim X2 As Double = c1.data(i + 1).X
@@ -409,44 +395,44 @@ Partial Public Class XYplot
             ' Log axes cannot show values <= 0, so such segments are dropped.
             If LogX And ((X1 <= 0) Or (X2 <= 0)) Then Continue For
             If LogY And ((Y1 <= 0) Or (Y2 <= 0)) Then Continue For
-            rightvisible1 = bmc(X2, left, right)
-            rightvisible2 = bmc(Y2, lowY, highY)
+            rightvisible1 = valueIsInRange(X2, left, right)
+            rightvisible2 = valueIsInRange(Y2, lowY, highY)
 
             If (leftVisible1 And leftvisible2 And rightvisible1 And rightvisible2) Then
                 p2.X = x2pix(X2)
                 p2.Y = y2pix(Y2)
-                bhm.DrawLine(pen1, p1, p2)
+                g.DrawLine(pen1, p1, p2)
             ElseIf rightvisible1 And rightvisible2 Then
                 If c1.clip <> clipstyles.ClipWithOneMissing Then
                     p2.X = x2pix(X2)
                     p2.Y = y2pix(Y2)
-                    bkd(X2, Y2, X1, Y1, left, right, lowY, highY, A, B)
+                    DefineClipRectangleLine(X2, Y2, X1, Y1, left, right, lowY, highY, A, B)
                     Dim pA As New Point
                     pA.X = x2pix(A)
                     pA.Y = y2pix(B)
-                    bhm.DrawLine(pen1, pA, p2)
+                    g.DrawLine(pen1, pA, p2)
                 End If
             ElseIf leftVisible1 And leftvisible2 Then
                 If c1.clip <> clipstyles.ClipWithOneMissing Then
-                    bkd(X1, Y1, X2, Y2, left, right, lowY, highY, Cx, Cy)
+                    DefineClipRectangleLine(X1, Y1, X2, Y2, left, right, lowY, highY, Cx, Cy)
                     Dim pC As New Point
                     pC.X = x2pix(Cx)
                     pC.Y = y2pix(Cy)
-                    bhm.DrawLine(pen1, p1, pC)
+                    g.DrawLine(pen1, p1, pC)
                 End If
             Else
                 ' With both ends outside, ClipWithOneMissing and ClipWithTwoMissing drop the
-                ' segment. Otherwise two bkd calls give the crossing points, and the line is drawn
+                ' segment. Otherwise two DefineClipRectangleLine calls give the crossing points, and the line is drawn
                 ' only if both lie in the view.
                 If (c1.clip = clipstyles.ClipWithOneMissing) Or (c1.clip = clipstyles.ClipWithTwoMissing) Then Continue For
-                bkd(X2, Y2, X1, Y1, left, right, lowY, highY, A, B)
-                bkd(A, B, X2, Y2, left, right, lowY, highY, Cx, Cy)
-                If bmc(A, left, right) And bmc(B, lowY, highY) And bmc(Cx, left, right) And bmc(Cy, lowY, highY) Then
+                DefineClipRectangleLine(X2, Y2, X1, Y1, left, right, lowY, highY, A, B)
+                DefineClipRectangleLine(A, B, X2, Y2, left, right, lowY, highY, Cx, Cy)
+                If valueIsInRange(A, left, right) And valueIsInRange(B, lowY, highY) And valueIsInRange(Cx, left, right) And valueIsInRange(Cy, lowY, highY) Then
                     p1.X = x2pix(A)
                     p1.Y = y2pix(B)
                     p2.X = x2pix(Cx)
                     p2.Y = y2pix(Cy)
-                    bhm.DrawLine(pen1, p1, p2)
+                    g.DrawLine(pen1, p1, p2)
                 End If
             End If
 
@@ -470,12 +456,12 @@ Partial Public Class XYplot
         Dim rightvisible1, rightvisible2 As Boolean
         Dim left, right As Double
 
-        left = Math.Min(bhp, bhq)
-        right = Math.Max(bhp, bhq)
+        left = Math.Min(x_min, x_max)
+        right = Math.Max(x_min, x_max)
 
         Dim lowY, highY As Double
-        lowY = Math.Min(B5AAA, C5AA0)
-        highY = Math.Max(B5AAA, C5AA0)
+        lowY = Math.Min(ymin, ymax)
+        highY = Math.Max(ymin, ymax)
 
         If highlight Then
             pen1 = New Pen(HighlightColor(Main.ColorFromNo(c1.linecolorno).color))
@@ -491,8 +477,8 @@ Partial Public Class XYplot
         For i = 0 To c1.samples - 2
             x0 = c1.data(i).X
             y0 = c1.data(i).Y
-            leftVisible1 = bmc(x0, left, right)
-            leftVisible2 = bmc(y0, lowY, highY)
+            leftVisible1 = valueIsInRange(x0, left, right)
+            leftVisible2 = valueIsInRange(y0, lowY, highY)
             p1.X = x2pix(x0)
             p1.Y = y2pix(y0)
             x = c1.data(i + 1).X
@@ -502,13 +488,13 @@ Partial Public Class XYplot
             If Not c1.verticaltrace And (x = x0) Then Continue For
             If LogX And ((x0 <= 0) Or (x <= 0)) Then Continue For
             If LogY And ((y0 <= 0) Or (y <= 0)) Then Continue For
-            rightvisible1 = bmc(x, left, right)
-            rightvisible2 = bmc(y, lowY, highY)
+            rightvisible1 = valueIsInRange(x, left, right)
+            rightvisible2 = valueIsInRange(y, lowY, highY)
             If (leftVisible1 And leftVisible2 And rightvisible1 And rightvisible2) Then
                 p2.X = x2pix(x)
                 p2.Y = y2pix(y)
-                bhm.DrawLine(pen1, p1.X, p1.Y, p1.X, p2.Y)
-                bhm.DrawLine(pen1, p1.X, p2.Y, p2.X, p2.Y)
+                g.DrawLine(pen1, p1.X, p1.Y, p1.X, p2.Y)
+                g.DrawLine(pen1, p1.X, p2.Y, p2.X, p2.Y)
             ElseIf rightvisible1 And rightvisible2 Then
                 If c1.clip <> clipstyles.ClipWithOneMissing Then
                     p2.X = x2pix(x)
@@ -518,12 +504,12 @@ Partial Public Class XYplot
                     If leftVisible1 Then
                         p1.X = x2pix(x0)
                         p1.Y = CInt(IIf(y0 > highY, y2pix(highY), y2pix(lowY)))
-                        bhm.DrawLine(pen1, p1.X, p1.Y, p1.X, p2.Y)
-                        bhm.DrawLine(pen1, p1.X, p2.Y, p2.X, p2.Y)
+                        g.DrawLine(pen1, p1.X, p1.Y, p1.X, p2.Y)
+                        g.DrawLine(pen1, p1.X, p2.Y, p2.X, p2.Y)
                     Else
                         p1.X = CInt(IIf(x0 > right, x2pix(right), x2pix(left)))
                         p1.Y = y2pix(y)
-                        bhm.DrawLine(pen1, p1, p2)
+                        g.DrawLine(pen1, p1, p2)
                     End If
                 End If
             ElseIf leftVisible1 And leftVisible2 Then
@@ -532,12 +518,12 @@ Partial Public Class XYplot
                     If rightvisible2 Then
                         p2.X = CInt(IIf(x > right, x2pix(right), x2pix(left)))
                         p2.Y = y2pix(y)
-                        bhm.DrawLine(pen1, p1.X, p1.Y, p1.X, p2.Y)
-                        bhm.DrawLine(pen1, p1.X, p2.Y, p2.X, p2.Y)
+                        g.DrawLine(pen1, p1.X, p1.Y, p1.X, p2.Y)
+                        g.DrawLine(pen1, p1.X, p2.Y, p2.X, p2.Y)
                     Else
                         p2.X = x2pix(x0)
                         p2.Y = CInt(IIf(y > highY, y2pix(highY), y2pix(lowY)))
-                        bhm.DrawLine(pen1, p1, p2)
+                        g.DrawLine(pen1, p1, p2)
                     End If
                 End If
             Else
@@ -547,21 +533,21 @@ Partial Public Class XYplot
                         p1.Y = CInt(IIf(y0 > highY, y2pix(highY), y2pix(lowY)))
                         p2.X = CInt(IIf(x > right, x2pix(right), x2pix(left)))
                         p2.Y = y2pix(y)
-                        bhm.DrawLine(pen1, p1.X, p1.Y, p1.X, p2.Y)
-                        bhm.DrawLine(pen1, p1.X, p2.Y, p2.X, p2.Y)
+                        g.DrawLine(pen1, p1.X, p1.Y, p1.X, p2.Y)
+                        g.DrawLine(pen1, p1.X, p2.Y, p2.X, p2.Y)
                     ElseIf y0 < lowY Xor y < lowY Then
                         p1.X = x2pix(x0)
                         p1.Y = y2pix(lowY)
                         p2.X = p1.X
                         p2.Y = y2pix(highY)
-                        bhm.DrawLine(pen1, p1, p2)
+                        g.DrawLine(pen1, p1, p2)
                     End If
                 ElseIf rightvisible2 And (x0 < left Xor x < left) Then
                     p1.X = x2pix(left)
                     p1.Y = y2pix(y)
                     p2.X = x2pix(right)
                     p2.Y = p1.Y
-                    bhm.DrawLine(pen1, p1, p2)
+                    g.DrawLine(pen1, p1, p2)
                 End If
             End If
         Next i
@@ -587,16 +573,16 @@ Partial Public Class XYplot
         Dim left, right As Double
 
 
-        left = Math.Min(bhp, bhq)
-        right = Math.Max(bhp, bhq)
+        left = Math.Min(x_min, x_max)
+        right = Math.Max(x_min, x_max)
         Dim xm As Integer
 
 
         Dim lowY, highY As Double
         Dim rightvisible2 As Boolean
 
-        lowY = Math.Min(B5AAA, C5AA0)
-        highY = Math.Max(B5AAA, C5AA0)
+        lowY = Math.Min(ymin, ymax)
+        highY = Math.Max(ymin, ymax)
 
         If highlight Then
             pen1 = New Pen(HighlightColor(Main.ColorFromNo(c1.linecolorno).color))
@@ -613,8 +599,8 @@ Partial Public Class XYplot
         For i = 0 To c1.samples - 2
             x0 = c1.data(i).X
             y0 = c1.data(i).Y
-            leftvisible1 = bmc(x0, left, right)
-            leftVisible2 = bmc(y0, lowY, highY)
+            leftvisible1 = valueIsInRange(x0, left, right)
+            leftVisible2 = valueIsInRange(y0, lowY, highY)
             p1.X = x2pix(x0)
             p1.Y = y2pix(y0)
             x = c1.data(i + 1).X
@@ -624,19 +610,19 @@ Partial Public Class XYplot
             If Not c1.verticaltrace And (x = x0) Then Continue For
             If LogX And ((x0 <= 0) Or (x <= 0)) Then Continue For
             If LogY And ((y0 <= 0) Or (y <= 0)) Then Continue For
-            rightvisible1 = bmc(x, left, right)
-            rightvisible2 = bmc(y, lowY, highY)
+            rightvisible1 = valueIsInRange(x, left, right)
+            rightvisible2 = valueIsInRange(y, lowY, highY)
             ' The midpoint is taken halfway in pixels, not data units, then turned back into an x
             ' value for the visibility test.
             Dim xmFloat As Double = Pix2xFloat(0.5 * (x2pixFloat(x0) + x2pixFloat(x)))
-            Dim mvisible As Boolean = bmc(xmFloat, left, right)
+            Dim mvisible As Boolean = valueIsInRange(xmFloat, left, right)
             If (leftvisible1 And leftVisible2 And rightvisible1 And rightvisible2) Then
                 p2.X = x2pix(x)
                 p2.Y = y2pix(y)
                 xm = x2pix(xmFloat)
-                bhm.DrawLine(pen1, p1.X, p1.Y, xm, p1.Y)
-                bhm.DrawLine(pen1, xm, p1.Y, xm, p2.Y)
-                bhm.DrawLine(pen1, xm, p2.Y, p2.X, p2.Y)
+                g.DrawLine(pen1, p1.X, p1.Y, xm, p1.Y)
+                g.DrawLine(pen1, xm, p1.Y, xm, p2.Y)
+                g.DrawLine(pen1, xm, p2.Y, p2.X, p2.Y)
             ElseIf rightvisible1 And rightvisible2 Then
                 If c1.clip <> clipstyles.ClipWithOneMissing Then
                     p2.X = x2pix(x)
@@ -646,43 +632,43 @@ Partial Public Class XYplot
                     ' at the Y limit instead.
                     If mvisible Then
                         xm = x2pix(xmFloat)
-                        bhm.DrawLine(pen1, xm, p2.Y, p2.X, p2.Y)
+                        g.DrawLine(pen1, xm, p2.Y, p2.X, p2.Y)
                         If leftVisible2 Then
                             p1.X = CInt(IIf(x0 > right, x2pix(right), x2pix(left)))
                             p1.Y = y2pix(y0)
-                            bhm.DrawLine(pen1, xm, p1.Y, p1.X, p1.Y)
+                            g.DrawLine(pen1, xm, p1.Y, p1.X, p1.Y)
                         Else
                             p1.Y = CInt(IIf(y0 > highY, y2pix(highY), y2pix(lowY)))
 
                         End If
-                        bhm.DrawLine(pen1, xm, p1.Y, xm, p2.Y)
+                        g.DrawLine(pen1, xm, p1.Y, xm, p2.Y)
                     Else
                         p1.X = CInt(IIf(x0 > right, x2pix(right), x2pix(left)))
 
                         p1.Y = p2.Y
-                        bhm.DrawLine(pen1, p1, p2)
+                        g.DrawLine(pen1, p1, p2)
                     End If
                 End If
             ElseIf leftvisible1 And leftVisible2 Then
                 If c1.clip <> clipstyles.ClipWithOneMissing Then
                     If mvisible Then
                         xm = x2pix(xmFloat)
-                        bhm.DrawLine(pen1, p1.X, p1.Y, xm, p1.Y)
+                        g.DrawLine(pen1, p1.X, p1.Y, xm, p1.Y)
                         If rightvisible2 Then
                             p2.X = CInt(IIf(x > right, x2pix(right), x2pix(left)))
                             p2.Y = y2pix(y)
-                            bhm.DrawLine(pen1, xm, p2.Y, p2.X, p2.Y)
+                            g.DrawLine(pen1, xm, p2.Y, p2.X, p2.Y)
                         Else
                             p2.Y = CInt(IIf(y > highY, y2pix(highY), y2pix(lowY)))
 
                         End If
-                        bhm.DrawLine(pen1, xm, p1.Y, xm, p2.Y)
+                        g.DrawLine(pen1, xm, p1.Y, xm, p2.Y)
                     Else
                         ' With the midpoint out of view, only the first tread shows, from x0 to
                         ' the X limit.
                         p2.X = CInt(IIf(x > right, x2pix(right), x2pix(left)))
                         p2.Y = p1.Y
-                        bhm.DrawLine(pen1, p1, p2)
+                        g.DrawLine(pen1, p1, p2)
                     End If
                 End If
 
@@ -698,9 +684,9 @@ Partial Public Class XYplot
                             p1.Y = y2pix(y0)
                             p2.X = x2pix(right)
                             p2.Y = y2pix(y)
-                            bhm.DrawLine(pen1, p1.X, p1.Y, xm, p1.Y)
-                            bhm.DrawLine(pen1, xm, p1.Y, xm, p2.Y)
-                            bhm.DrawLine(pen1, xm, p2.Y, p2.X, p2.Y)
+                            g.DrawLine(pen1, p1.X, p1.Y, xm, p1.Y)
+                            g.DrawLine(pen1, xm, p1.Y, xm, p2.Y)
+                            g.DrawLine(pen1, xm, p2.Y, p2.X, p2.Y)
 
                         End If
                         If x0 > right And x < left Then
@@ -708,9 +694,9 @@ Partial Public Class XYplot
                             p1.Y = y2pix(y0)
                             p2.X = x2pix(left)
                             p2.Y = y2pix(y)
-                            bhm.DrawLine(pen1, p1.X, p1.Y, xm, p1.Y)
-                            bhm.DrawLine(pen1, xm, p1.Y, xm, p2.Y)
-                            bhm.DrawLine(pen1, xm, p2.Y, p2.X, p2.Y)
+                            g.DrawLine(pen1, p1.X, p1.Y, xm, p1.Y)
+                            g.DrawLine(pen1, xm, p1.Y, xm, p2.Y)
+                            g.DrawLine(pen1, xm, p2.Y, p2.X, p2.Y)
 
                         End If
                     ElseIf leftVisible2 Then
@@ -718,23 +704,23 @@ Partial Public Class XYplot
                         p1.Y = y2pix(y0)
                         p2.X = xm
                         p2.Y = CInt(IIf(y > highY, y2pix(highY), y2pix(lowY)))
-                        bhm.DrawLine(pen1, p1.X, p1.Y, p2.X, p1.Y)
-                        bhm.DrawLine(pen1, p2.X, p1.Y, p2.X, p2.Y)
+                        g.DrawLine(pen1, p1.X, p1.Y, p2.X, p1.Y)
+                        g.DrawLine(pen1, p2.X, p1.Y, p2.X, p2.Y)
 
                     ElseIf rightvisible2 Then
                         p1.X = xm
                         p1.Y = CInt(IIf(y0 > highY, y2pix(highY), y2pix(lowY)))
                         p2.X = CInt(IIf(x > right, x2pix(right), x2pix(left)))
                         p2.Y = y2pix(y)
-                        bhm.DrawLine(pen1, xm, p1.Y, xm, p2.Y)
-                        bhm.DrawLine(pen1, xm, p2.Y, p2.X, p2.Y)
+                        g.DrawLine(pen1, xm, p1.Y, xm, p2.Y)
+                        g.DrawLine(pen1, xm, p2.Y, p2.X, p2.Y)
 
                     ElseIf y0 < lowY Xor y < lowY Then
                         p1.X = xm
                         p1.Y = y2pix(lowY)
                         p2.X = p1.X
                         p2.Y = y2pix(highY)
-                        bhm.DrawLine(pen1, p1, p2)
+                        g.DrawLine(pen1, p1, p2)
 
                     End If
                 ElseIf leftVisible2 And (x0 < left Xor xmFloat < left) Then
@@ -742,13 +728,13 @@ Partial Public Class XYplot
                     p1.Y = y2pix(y0)
                     p2.X = x2pix(right)
                     p2.Y = p1.Y
-                    bhm.DrawLine(pen1, p1, p2)
+                    g.DrawLine(pen1, p1, p2)
                 ElseIf rightvisible2 And (x < left Xor xmFloat < left) Then
                     p1.X = x2pix(left)
                     p1.Y = y2pix(y)
                     p2.X = x2pix(right)
                     p2.Y = p1.Y
-                    bhm.DrawLine(pen1, p1, p2)
+                    g.DrawLine(pen1, p1, p2)
                 End If
             End If
         Next i

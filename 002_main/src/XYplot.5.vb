@@ -1,22 +1,4 @@
 Partial Public Class XYplot
-    Private LXV As Double
-    Private RXV As Double
-    Private LYV As Double
-    Private RYV As Double
-    Private CXU As Double
-    Private CYU As Double
-    Private NXG As Integer
-    Private NYG As Integer
-    Private SXG As Integer
-    Private SYG As Integer
-    Private Ymargin As Integer
-    Private GYD As Integer
-    Private AutoExtension As Integer
-    Private XFactor As Double
-    Private YFactor As Double
-    Private DSyC As Boolean
-    Private FSC As Integer
-    Private FSM As Integer
 
     Private Sub CurveSpline(ByVal CVE As curve, ByVal HLC As Boolean)
         Dim N As Integer
@@ -38,14 +20,14 @@ Partial Public Class XYplot
 
 
         ' Min and Max give the visible range regardless of axis direction.
-        L1 = Math.Min(LXV, RXV)
-        R1 = Math.Max(LXV, RXV)
-        L2 = Math.Min(LYV, RYV)
-        R2 = Math.Max(LYV, RYV)
+        L1 = Math.Min(x_min, x_max)
+        R1 = Math.Max(x_min, x_max)
+        L2 = Math.Min(ymin, ymax)
+        R2 = Math.Max(ymin, ymax)
 
         If HLC Then
             DP1 = New Pen(HighlightColor(Main.ColorFromNo(CVE.linecolorno).color))
-            DP1.Width = Highlightwidth(CVE.linewidth)
+            DP1.Width = CurveWidth(CVE.linewidth)
         Else
             DP1 = New Pen(Main.ColorFromNo(CVE.linecolorno).color)
             DP1.Width = CVE.linewidth
@@ -58,8 +40,8 @@ Partial Public Class XYplot
         For N = 0 To CVE.samples - 2
             X = CVE.data(N).x
             Y = CVE.data(N).y
-            Lx = InResolution(X, L1, R1)
-            Rx = InResolution(Y, L2, R2)
+            Lx = valueIsInRange(X, L1, R1)
+            Rx = valueIsInRange(Y, L2, R2)
             TP1.X = x2pix(X)
             TP1.Y = y2pix(Y)
             X2 = CVE.data(N + 1).x
@@ -75,8 +57,8 @@ Partial Public Class XYplot
             If LogX And (X <= 0 Or X2 <= 0) Then Continue For
             If LogY And (Y <= 0 Or Y2 <= 0) Then Continue For
 
-            Lxx2 = InResolution(X2, L1, R1)
-            Rxx2 = InResolution(Y2, L2, R2)
+            Lxx2 = valueIsInRange(X2, L1, R1)
+            Rxx2 = valueIsInRange(Y2, L2, R2)
             ' Both ends are inside: horizontal at Y out to X2, then vertical to Y2.
             If Lx And Rx And Lxx2 And Rxx2 Then
                 TP2.X = x2pix(X2)
@@ -165,14 +147,14 @@ Partial Public Class XYplot
 
         If Not CVE.visible Or CVE.samples < 1 Then Exit Sub
 
-        L1 = Math.Min(LXV, RXV)
-        R1 = Math.Max(LXV, RXV)
-        Cliptop = Math.Min(LYV, RYV)
-        Clipbottom = Math.Max(LYV, RYV)
+        L1 = Math.Min(x_min, x_max)
+        R1 = Math.Max(x_min, x_max)
+        Cliptop = Math.Min(ymin, ymax)
+        Clipbottom = Math.Max(ymin, ymax)
 
         If HLC Then
             DP1 = New Pen(HighlightColor(Main.ColorFromNo(CVE.linecolorno).color))
-            DP1.Width = Highlightwidth(CVE.linewidth)
+            DP1.Width = CurveWidth(CVE.linewidth)
         Else
             DP1 = New Pen(Main.ColorFromNo(CVE.linecolorno).color)
             DP1.Width = CVE.linewidth
@@ -184,15 +166,15 @@ Partial Public Class XYplot
         For N = 0 To CVE.samples - 1
             X = CVE.data(N).x
             Y = CVE.data(N).y
-            Lx = InResolution(X, L1, R1)
-            Rx = InResolution(Y, Cliptop, Clipbottom)
+            Lx = valueIsInRange(X, L1, R1)
+            Rx = valueIsInRange(Y, Cliptop, Clipbottom)
             TP1.X = x2pix(X)
             TP1.Y = y2pix(Y)
 
             If LogX And X <= 0 Then Continue For
             If LogY And Y <= 0 Then Continue For
             ' Whether y = 0 is inside the y range; the same for every sample.
-            Lxx2 = InResolution(0, Cliptop, Clipbottom) ' zero line within the y range
+            Lxx2 = valueIsInRange(0, Cliptop, Clipbottom) ' zero line within the y range
 
             If Lx Then
                 If Rx Then
@@ -249,17 +231,17 @@ Partial Public Class XYplot
         ' At least two samples are needed, because every bar width is taken from the spacing to a
         ' neighbour.
         If CVE.samples < 2 Then Exit Sub
-        L1 = Math.Min(LXV, RXV)
-        R1 = Math.Max(LXV, RXV)
-        Cliptop = Math.Min(LYV, RYV)
-        Clipbottom = Math.Max(LYV, RYV)
+        L1 = Math.Min(x_min, x_max)
+        R1 = Math.Max(x_min, x_max)
+        Cliptop = Math.Min(ymin, ymax)
+        Clipbottom = Math.Max(ymin, ymax)
         ' Smoothing is turned off so the bar edges fall on whole pixels. The caller's mode is
         ' restored after the loop.
         SMT = G.SmoothingMode
         G.SmoothingMode = Drawing2D.SmoothingMode.None
         If HLC Then
             DP1 = New Pen(HighlightColor(Main.ColorFromNo(CVE.linecolorno).color))
-            DP1.Width = Highlightwidth(CVE.linewidth)
+            DP1.Width = CurveWidth(CVE.linewidth)
         Else
             DP1 = New Pen(Main.ColorFromNo(CVE.linecolorno).color)
             DP1.Width = CVE.linewidth
@@ -271,8 +253,8 @@ Partial Public Class XYplot
         For N = 0 To CVE.samples - 1
             LX1 = CVE.data(N).x
             RY = CVE.data(N).y
-            Ly = InResolution(RY, Cliptop, Clipbottom)
-            Rx0 = InResolution(0, Cliptop, Clipbottom)
+            Ly = valueIsInRange(RY, Cliptop, Clipbottom)
+            Rx0 = valueIsInRange(0, Cliptop, Clipbottom)
 
             If LogX And LX1 <= 0 Then Continue For
             If LogY And RY <= 0 Then Continue For
@@ -291,8 +273,8 @@ Partial Public Class XYplot
                 LX02 = LX1 + barwidthratio * (CVE.data(N + 1).x - LX1)
             End If
 
-            Lx = InResolution(LX01, L1, R1)
-            Rx = InResolution(LX02, L1, R1)
+            Lx = valueIsInRange(LX01, L1, R1)
+            Rx = valueIsInRange(LX02, L1, R1)
 
             ' A bar edge outside the x range is clamped to the nearer x edge.
             If Lx Then
@@ -480,69 +462,69 @@ Partial Public Class XYplot
             If EnablePrefix Then
                 ' Spacing is at least the estimated label width. With 700 usable pixels, a font of
                 ' 10 and a one-letter unit, 700 / max(40, 60) floors to 11, plus 1 is 12.
-                NXG = CInt(Math.Floor((XpixCount - MarginLeft - MarginRight) / CDbl(Math.Max(xgridpixextension, (5 + Xunit.Length) * GridFontSize))) + 1) ' width for 1 digit=gridfontsize /2 + pix for sign and unit
+                _maxGridCountX = CInt(Math.Floor((XpixCount - MarginLeft - MarginRight) / CDbl(Math.Max(xgridpixextension, (5 + Xunit.Length) * GridFontSize))) + 1) ' width for 1 digit=gridfontsize /2 + pix for sign and unit
             Else
-                NXG = CInt(Math.Floor((XpixCount - MarginLeft - MarginRight) / CDbl(Math.Max(xgridpixextension, (8 + Xunit.Length) * GridFontSize))) + 1) ' width for 1 digit=gridfontsize /2 + pix for sign and unit
+                _maxGridCountX = CInt(Math.Floor((XpixCount - MarginLeft - MarginRight) / CDbl(Math.Max(xgridpixextension, (8 + Xunit.Length) * GridFontSize))) + 1) ' width for 1 digit=gridfontsize /2 + pix for sign and unit
             End If
         Else
-            NXG = CInt(Math.Floor((XpixCount - MarginLeft - MarginRight) / CDbl(Math.Max(xgridpixextension, 3 * GridFontSize))) + 1)
+            _maxGridCountX = CInt(Math.Floor((XpixCount - MarginLeft - MarginRight) / CDbl(Math.Max(xgridpixextension, 3 * GridFontSize))) + 1)
         End If
         ' At least one, even when the plot is narrower than one spacing or the margins exceed the
         ' width.
-        NXG = Math.Max(NXG, 1)
+        _maxGridCountX = Math.Max(_maxGridCountX, 1)
 
-        ' Reads GYD and Ymargin, which DefineHP sets, so DefineHP has to run before this for
+        ' Reads mbottom and mtop, which DefineHP sets, so DefineHP has to run before this for
         ' current margins.
-        NYG = CInt(Math.Floor((YpixCount - GYD - Ymargin) / Math.Max(CDbl(ygridpixextension), 1.5 * GridFontSize)) + 1)
-        NYG = Math.Max(NYG, 1)
+        _maxGridCountY = CInt(Math.Floor((YpixCount - mbottom - mtop) / Math.Max(CDbl(ygridpixextension), 1.5 * GridFontSize)) + 1)
+        _maxGridCountY = Math.Max(_maxGridCountY, 1)
     End Sub
 
     Private Sub DefineHP()
-        ' VB's And binds tighter than Or, so this reads: analog And Not DSyC And (a y label, Or (a
+        ' VB's And binds tighter than Or, so this reads: analog And Not VYlabel And (a y label, Or (a
         ' unit or prefix And units not at the axis), Or the no-labels option unchecked).
-        If gType = graphtype.analog And Not DSyC And (YLabel.Length > 0 Or (Yunit.Length > 0 Or FactorPrefix(YFactor).Length > 0) And Not UnitsAtAxis _
+        If gType = graphtype.analog And Not VYlabel And (YLabel.Length > 0 Or (Yunit.Length > 0 Or unitPrefix(amyd).Length > 0) And Not UnitsAtAxis _
                         Or Not Options.ckbMaxGraphAreaNoLabels.Checked) Then
-            ' With FSC 10 this is 8 + 18 = 26 pixels.
-            Ymargin = CInt(8 + FSC * 1.8)
+            ' With XYFontSz 10 this is 8 + 18 = 26 pixels.
+            mtop = CInt(8 + XYFontSz * 1.8)
         Else
-            Ymargin = CInt(FSC * 0.2) + 2
+            mtop = CInt(XYFontSz * 0.2) + 2
         End If
-        Ymargin = Math.Max(Ymargin, CInt(2 + 0.6 * FSM))
+        mtop = Math.Max(mtop, CInt(2 + 0.6 * GridFontSz))
 
         If Headline.Length > 0 Then
-            Ymargin += CInt(HeadFontSize * 1.2) + 4
+            mtop += CInt(HeadFontSize * 1.2) + 4
         End If
 
-        ' With FSM 10 this is 12 + 13 = 25 pixels.
-        GYD = CInt(12 + FSM * 1.3)
-        If XLabel.Length > 0 Or (Xunit.Length > 0 Or FactorPrefix(XFactor).Length > 0) And Not UnitsAtAxis _
+        ' With GridFontSz 10 this is 12 + 13 = 25 pixels.
+        mbottom = CInt(12 + GridFontSz * 1.3)
+        If XLabel.Length > 0 Or (Xunit.Length > 0 Or unitPrefix(amxd).Length > 0) And Not UnitsAtAxis _
                         Or Not Options.ckbMaxGraphAreaNoLabels.Checked Then
-            GYD += CInt(FSC * 1.5)
+            mbottom += CInt(XYFontSz * 1.5)
         End If
 
-        MarginRight = CInt(4 + FSM * 1.3) : Dim w As Integer = 0
+        MarginRight = CInt(4 + GridFontSz * 1.3) : Dim w As Integer = 0
         If AutoMargin Then
 
             ' The left margin is zero only for a non-analog graph with the legend enabled at
             ' position 13.
             If gType = graphtype.analog Or Not (LegendPosition = 13 And EnableLegend) Then
-                If LogY Then w = YLogLabelWidth() Else w = YLinLabelWidth()
+                If LogY Then w = longestIntegerYLabelLength_log() Else w = longestIntegerYLabelLength()
                 If LogX Then
-                    w = Math.Max(w, XLogLabelWidth())
+                    w = Math.Max(w, longestIntegerXLabelLength_log())
                 Else
-                    w = Math.Max(w, XLinLabelWidth())
+                    w = Math.Max(w, longestIntegerXLabelLength())
                 End If
-                ' Widest tick label, but at least 3.75 * FSM, plus a quarter of FSM.
-                MarginLeft = CInt(Math.Max(w, CInt(FSM * 3.75)) + FSM / 4)
+                ' Widest tick label, but at least 3.75 * GridFontSz, plus a quarter of GridFontSz.
+                MarginLeft = CInt(Math.Max(w, CInt(GridFontSz * 3.75)) + GridFontSz / 4)
             Else
                 MarginLeft = 0
             End If
 
-            If gType = graphtype.analog And DSyC And (YLabel.Length > 0 Or (Yunit.Length > 0 Or FactorPrefix(YFactor).Length > 0) And Not UnitsAtAxis _
+            If gType = graphtype.analog And VYlabel And (YLabel.Length > 0 Or (Yunit.Length > 0 Or unitPrefix(amyd).Length > 0) And Not UnitsAtAxis _
                                             Or Not Options.ckbMaxGraphAreaNoLabels.Checked) Then
-                ' Same label condition as the Ymargin case, but with DSyC the room goes to the
+                ' Same label condition as the mtop case, but with VYlabel the room goes to the
                 ' left margin instead of the top.
-                MarginLeft += 2 * FSC
+                MarginLeft += 2 * XYFontSz
             End If
         End If
     End Sub
@@ -552,17 +534,17 @@ Partial Public Class XYplot
         ' run.
         For N As Integer = 1 To 2 ' XY, double run
             ' Log grid spacing depends on the ratio of the ends, not on their difference.
-            Dim dXYv As Double = Math.Abs(RXV / LXV)
-            CXU = LogGridUnit(dXYv, NXG, SXG)
-            XFactor = 1
+            Dim dXYv As Double = Math.Abs(x_max / x_min)
+            xt = niceLogIncrement(dXYv, _maxGridCountX, xMint)
+            amxd = 1
             Select Case AutogridExtension
                 Case 0
                 Case 1
-                    LXV = nextLowerXmgrid(LXV, True)
-                    RXV = nextHigherXmgrid(RXV, True)
+                    x_min = nextLowerXmgrid(x_min, True)
+                    x_max = nextHigherXmgrid(x_max, True)
                 Case 2 'log
-                    LXV = nextLowerXlgrid(LXV, True)
-                    RXV = nextHigherXlgrid(RXV, True)
+                    x_min = nextLowerXgrid(x_min, True)
+                    x_max = nextHigherXgrid(x_max, True)
             End Select
         Next
     End Sub
@@ -575,42 +557,42 @@ Partial Public Class XYplot
         For N As Integer = 0 To 1 ' XY, double run
             ' Two runs are made because extending the range changes the grid unit, and the second
             ' run snaps to the recomputed unit.
-            BLXV = LXV : BRXV = RXV
-            dXv = Math.Abs(RXV - LXV)
-            CXU = LinGridUnit(dXv, NXG, SXG)
+            BLXV = x_min : BRXV = x_max
+            dXv = Math.Abs(x_max - x_min)
+            xt = niceIncrement(dXv, _maxGridCountX, xMint)
             If AutoXaxisScale Then
                 If Options.ckbAutoAxisScalingAbsolute.Checked Then
-                    XFactor = LowerBound125(Math.Max(Math.Abs(LXV), Math.Abs(RXV)) * AutoAxisScaleDecimalFactor)
+                    amxd = stepEngineering(Math.Max(Math.Abs(x_min), Math.Abs(x_max)) * AutoAxisScaleDecimalFactor)
                 Else
-                    XFactor = LowerBound125(CXU * AutoAxisScaleDecimalFactor)
+                    amxd = stepEngineering(xt * AutoAxisScaleDecimalFactor)
                 End If
             End If
-            If AutoExtension > 0 Then
+            If gridCount > 0 Then
                 Dim XStep As Double
                 Dim lx As Double
                 Dim rx As Double
-                If AutoExtension = 1 Then
-                    ' AutoExtension 1 snaps to the minor step, otherwise to the major one. With
-                    ' CXU 10, SXG 5 and range 3.2 to 47, step 2 gives 2 to 48, and step 10 gives 0
+                If gridCount = 1 Then
+                    ' gridCount 1 snaps to the minor step, otherwise to the major one. With
+                    ' xt 10, xMint 5 and range 3.2 to 47, step 2 gives 2 to 48, and step 10 gives 0
                     ' to 50.
-                    XStep = CXU / SXG
+                    XStep = xt / xMint
                 Else
-                    XStep = CXU
+                    XStep = xt
                 End If
                 ' The floor and ceiling below use a 1e-9 relative tolerance, so an end that is
                 ' already on a step but carries rounding noise stays put. For example,
                 ' 40.0000000001 with step 10 stays 40 instead of growing to 50.
-                lx = Math.Min(LXV, RXV)
-                rx = Math.Max(LXV, RXV)
+                lx = Math.Min(x_min, x_max)
+                rx = Math.Max(x_min, x_max)
                 'Startpunkt x nach unten auf Mess korrigieren
                 lx = XStep * Math.Floor((lx + 0.000000001 * Math.Abs(lx)) / XStep)
                 'Endpunkt x nach oben auf Mess erweitern
                 rx = XStep * Math.Ceiling((rx - 0.000000001 * Math.Abs(rx)) / XStep)
                 ' Keeps the axis direction: a reversed axis gets the extended ends swapped back.
-                If LXV < RXV Then
-                    LXV = lx : RXV = rx
+                If x_min < x_max Then
+                    x_min = lx : x_max = rx
                 Else
-                    RXV = lx : LXV = rx
+                    x_max = lx : x_min = rx
                 End If
             End If
         Next
@@ -618,17 +600,17 @@ Partial Public Class XYplot
 
     Private Sub yGridAutoExtension()
         For N As Integer = 1 To 2 'XY, double run
-            Dim dYv As Double = Math.Abs(RYV / LYV)
-            CYU = LogGridUnit(dYv, NYG, SYG)
-            YFactor = 1
-            Select Case AutoExtension
+            Dim dYv As Double = Math.Abs(ymax / ymin)
+            yt = niceLogIncrement(dYv, _maxGridCountY, yMint)
+            amyd = 1
+            Select Case gridCount
                 Case 0
                 Case 1
-                    LYV = nextLowerYmgrid(LYV, True)
-                    RYV = nextHigherYmgrid(RYV, True)
+                    ymin = nextLowerYmgrid(ymin, True)
+                    ymax = nextHigherYmgrid(ymax, True)
                 Case 2 'log
-                    LYV = nextLowerYlgrid(LYV, True)
-                    RYV = nextHigherYlgrid(RYV, True)
+                    ymin = nextLowerYgrid(ymin, True)
+                    ymax = nextHigherYgrid(ymax, True)
             End Select
         Next
     End Sub

@@ -5,31 +5,9 @@ Imports System.Math
 
 Partial Public Class XYplot
 
-    Private bhs As System.Drawing.Color
-    Private bht As System.Drawing.Color
-    Private bhu As System.Drawing.Color
-    Private bhw As System.Drawing.Color
-    Private bia As Double
-    Private B6AAA As Double
-    Private bib As Integer
-    Private bic As Integer
-    Private bid As Integer
-    Private bif As Integer
-    Private bih As Integer
-    Private bim As Integer
-    Private bin As Double
-    Private bio As Double
-    Private bir As String
-    Private bit As String
-    Private biw As Integer
-    Private biy As Boolean
-    Private biz As Boolean
-    Private bjj As Boolean
-    Private bjw As Single()
-
     ''' <summary>
-    ''' Snaps the linear Y limits outward to whole grid steps and sets the major spacing B6AAA and
-    ''' the label divisor bio for them.
+    ''' Snaps the linear Y limits outward to whole grid steps and sets the major spacing yt and
+    ''' the label divisor amyd for them.
     ''' </summary>
     Private Sub CalculateAxisGrid_y()
 
@@ -37,51 +15,51 @@ Partial Public Class XYplot
         Dim dmax As Double
         Dim dmin As Double
         ' Two passes are needed because snapping widens the range, which can change the spacing
-        ' setSeparation_linear picks; the second pass recomputes the spacing and snaps again to
+        ' niceIncrement picks; the second pass recomputes the spacing and snaps again to
         ' it. loop1 is only a counter.
         For loop1 = 0 To 1
-            dmin = B5AAA
-            dmax = C5AA0
-            Dim yrange_abs As Double = Abs(C5AA0 - B5AAA)
-            ' B6AAA must come out positive: every linear grid walk below steps by it and would
+            dmin = ymin
+            dmax = ymax
+            Dim yrange_abs As Double = Abs(ymax - ymin)
+            ' yt must come out positive: every linear grid walk below steps by it and would
             ' never end on zero.
-            B6AAA = setSeparation_linear(yrange_abs, bib, bid)
+            yt = niceIncrement(yrange_abs, _maxGridCountY, yMint)
 
             If AutoYaxisScale Then
                 If My.Forms.Options.ckbAutoAxisScalingAbsolute.Checked Then
                     ' The absolute option derives the divisor from the largest limit magnitude;
                     ' otherwise it comes from the major spacing.
-                    bio = getDataDecimalFactor(Max(Abs(C5AA0), Abs(B5AAA)) * AutoAxisScaleDecimalFactor)
+                    amyd = stepEngineering(Max(Abs(ymax), Abs(ymin)) * AutoAxisScaleDecimalFactor)
                 Else
-                    bio = getDataDecimalFactor(B6AAA * AutoAxisScaleDecimalFactor)
+                    amyd = stepEngineering(yt * AutoAxisScaleDecimalFactor)
                 End If
             End If
 
-            ' bim selects snapping: 0 leaves the limits as they are, 1 snaps to the minor step
-            ' B6AAA / bid, any other positive value snaps to the major step.
-            If bim > 0 Then
+            ' gridCount selects snapping: 0 leaves the limits as they are, 1 snaps to the minor step
+            ' yt / yMint, any other positive value snaps to the major step.
+            If gridCount > 0 Then
                 Dim grid_max As Double
                 Dim grid_min As Double
                 Dim grid_step As Double
-                If bim = 1 Then
-                    grid_step = B6AAA / bid
+                If gridCount = 1 Then
+                    grid_step = yt / yMint
                 Else
-                    grid_step = B6AAA
+                    grid_step = yt
                 End If
-                grid_min = Min(B5AAA, C5AA0)
-                grid_max = Max(B5AAA, C5AA0)
+                grid_min = Min(ymin, ymax)
+                grid_max = Max(ymin, ymax)
                 ' The 1e-9 relative nudge keeps a limit already sitting on a grid line, such as
                 ' 9.9999999999 for 10, from being pushed a whole step out. For limits 0.3 to 9.7
                 ' with step 2, the limits become 0 and 10.
                 grid_min = grid_step * Floor((grid_min + 0.000000001 * Abs(grid_min)) / grid_step)
                 grid_max = grid_step * Ceiling((grid_max - 0.000000001 * Abs(grid_max)) / grid_step)
-                ' Keeps the axis direction: on a reversed axis B5AAA stays the larger limit.
-                If B5AAA < C5AA0 Then
-                    B5AAA = grid_min
-                    C5AA0 = grid_max
+                ' Keeps the axis direction: on a reversed axis ymin stays the larger limit.
+                If ymin < ymax Then
+                    ymin = grid_min
+                    ymax = grid_max
                 Else
-                    C5AA0 = grid_min
-                    B5AAA = grid_max
+                    ymax = grid_min
+                    ymin = grid_max
                 End If
             End If
 
@@ -91,13 +69,13 @@ Partial Public Class XYplot
 
     Private Sub CalculateAxisGrid()
         If LogX Then
-            CalculateAxisGrid_log_x()
+            GridAutoExtension()
         Else
-            CalculateAxisGrid_x()
+            AxisAutoExtension()
         End If
 
         If LogY Then
-            CalculateAxisGrid_log_y()
+            yGridAutoExtension()
         Else
             CalculateAxisGrid_y()
         End If
@@ -115,32 +93,32 @@ Partial Public Class XYplot
         Dim lengthMax As Integer
         lengthMax = 0
 
-        mfont = New Font("Arial", biw, FontStyle.Regular)
+        mfont = New Font("Arial", GridFontSz, FontStyle.Regular)
 
         Dim size_text As Integer
         Dim s_units As String
         Dim sub_loop As Double
-        ' Grid positions start at a multiple of B6AAA at or below the lower limit, so labels fall
+        ' Grid positions start at a multiple of yt at or below the lower limit, so labels fall
         ' on the same values the painter uses.
-        Dim grid_min As Double = Floor(Min(B5AAA, C5AA0) / B6AAA) * B6AAA
+        Dim grid_min As Double = Floor(Min(ymin, ymax) / yt) * yt
 
         i = 0
         ' The relative 1e-9 tolerance on both ends keeps ticks on the limits included despite
-        ' rounding in grid_min + i * B6AAA.
-        Do While grid_min + i * B6AAA <= Max(C5AA0, B5AAA) + 0.000000001 * Abs(Max(C5AA0, B5AAA))
-            sub_loop = grid_min + i * B6AAA
+        ' rounding in grid_min + i * yt.
+        Do While grid_min + i * yt <= Max(ymax, ymin) + 0.000000001 * Abs(Max(ymax, ymin))
+            sub_loop = grid_min + i * yt
 
-            If sub_loop >= Min(B5AAA, C5AA0) - 0.000000001 * Abs(Min(B5AAA, C5AA0)) Then
-                s = Round(sub_loop / bio, 6).ToString
-                lengthMax = Max(CInt(bhm.MeasureString(s, mfont).Width), lengthMax)
+            If sub_loop >= Min(ymin, ymax) - 0.000000001 * Abs(Min(ymin, ymax)) Then
+                s = Round(sub_loop / amyd, 6).ToString
+                lengthMax = Max(CInt(g.MeasureString(s, mfont).Width), lengthMax)
             End If
             i = i + 1
         Loop
 
         ' The suffix is appended to every label, so its width is added once to the widest label.
         If UnitsAtAxis Then
-            s_units = Simplify(bio) & bir
-            size_text = CInt(bhm.MeasureString(s_units, mfont).Width)
+            s_units = unitPrefix(amyd) & us
+            size_text = CInt(g.MeasureString(s_units, mfont).Width)
             lengthMax = lengthMax + size_text
         End If
         Return lengthMax
@@ -156,24 +134,24 @@ Partial Public Class XYplot
         Dim lengthMax As Integer
         lengthMax = 0
 
-        mfont = New Font("Arial", biw, FontStyle.Regular)
+        mfont = New Font("Arial", GridFontSz, FontStyle.Regular)
 
         Dim size_text As Integer
         Dim s_units As String
-        ' Starting just below B5AAA lets a limit that lies exactly on a grid line count, since
+        ' Starting just below ymin lets a limit that lies exactly on a grid line count, since
         ' nextHigherYgrid is called with allowEqual False.
-        Dim y_loop As Double = B5AAA * 0.999999
+        Dim y_loop As Double = ymin * 0.999999
         y_loop = nextHigherYgrid(y_loop, False)
 
-        Do While y_loop <= C5AA0
+        Do While y_loop <= ymax
             s = ygrid2string(y_loop, 0)
-            lengthMax = Max(CInt(bhm.MeasureString(s, mfont).Width), lengthMax)
+            lengthMax = Max(CInt(g.MeasureString(s, mfont).Width), lengthMax)
             y_loop = nextHigherYgrid(y_loop, False)
         Loop
 
         If UnitsAtAxis Then
-            s_units = Simplify(bio) & bir
-            size_text = CInt(bhm.MeasureString(s_units, mfont).Width)
+            s_units = unitPrefix(amyd) & us
+            size_text = CInt(g.MeasureString(s_units, mfont).Width)
             lengthMax = lengthMax + size_text
         End If
         Return lengthMax
@@ -190,27 +168,27 @@ Partial Public Class XYplot
         Dim lengthMax As Integer
         lengthMax = 0
 
-        mfont = New Font("Arial", biw, FontStyle.Regular)
+        mfont = New Font("Arial", GridFontSz, FontStyle.Regular)
 
         Dim size_text As Integer
         Dim s_units As String
         Dim sub_loop As Double
-        Dim grid_min As Double = Floor(Min(bhp, bhq) / bia) * bia
+        Dim grid_min As Double = Floor(Min(x_min, x_max) / xt) * xt
 
         i = 0
-        Do While grid_min + i * bia <= Max(bhq, bhp) + 0.000000001 * Abs(Max(bhq, bhp))
-            sub_loop = grid_min + i * bia
-            If sub_loop >= Min(bhp, bhq) - 0.000000001 * Abs(Min(bhp, bhq)) Then
-                s = Round(sub_loop / bin, 6).ToString
-                lengthMax = CInt(Max(bhm.MeasureString(s, mfont).Width / 2, lengthMax))
+        Do While grid_min + i * xt <= Max(x_max, x_min) + 0.000000001 * Abs(Max(x_max, x_min))
+            sub_loop = grid_min + i * xt
+            If sub_loop >= Min(x_min, x_max) - 0.000000001 * Abs(Min(x_min, x_max)) Then
+                s = Round(sub_loop / amxd, 6).ToString
+                lengthMax = CInt(Max(g.MeasureString(s, mfont).Width / 2, lengthMax))
                 Exit Do
             End If
             i = i + 1
         Loop
 
         If UnitsAtAxis Then
-            s_units = Simplify(bin) & bit
-            size_text = CInt(bhm.MeasureString(s_units, mfont).Width)
+            s_units = unitPrefix(amxd) & hus
+            size_text = CInt(g.MeasureString(s_units, mfont).Width)
             ' Half the suffix width, matching the centred placement.
             lengthMax = lengthMax + CInt(size_text / 2)
         End If
@@ -223,24 +201,24 @@ Partial Public Class XYplot
         Dim lengthMax As Integer
         lengthMax = 0
 
-        mfont = New Font("Arial", biw, FontStyle.Regular)
+        mfont = New Font("Arial", GridFontSz, FontStyle.Regular)
 
         Dim size_text As Integer
         Dim s_units As String
         ' Same start as the Y log version, so a lower limit on a grid line is included.
-        Dim x_loop As Double = bhp * 0.999999
+        Dim x_loop As Double = x_min * 0.999999
         x_loop = nextHigherXgrid(x_loop, False)
 
         ' lengthMax is overwritten, so the result is half the width of the last label in range.
-        Do While x_loop * 0.999999 <= bhq
+        Do While x_loop * 0.999999 <= x_max
             s = xgrid2string(x_loop, 0)
-            lengthMax = CInt(bhm.MeasureString(s, mfont).Width / 2)
+            lengthMax = CInt(g.MeasureString(s, mfont).Width / 2)
             x_loop = nextHigherXgrid(x_loop, False)
         Loop
 
         If UnitsAtAxis Then
-            s_units = Simplify(bin) & bit
-            size_text = CInt(bhm.MeasureString(s_units, mfont).Width)
+            s_units = unitPrefix(amxd) & hus
+            size_text = CInt(g.MeasureString(s_units, mfont).Width)
             lengthMax = lengthMax + CInt(size_text / 2)
         End If
         Return lengthMax
@@ -248,19 +226,19 @@ Partial Public Class XYplot
 
     Private Sub PaintMinorGridLines_y_log()
         Dim bPen As Pen
-        Dim y_loop As Double = B5AAA
+        Dim y_loop As Double = ymin
         y_loop = nextHigherYmgrid(y_loop, False)
-        bPen = New Pen(bhu)
+        bPen = New Pen(hgcol)
         bPen.Width = MinorGridLineWidth
 
         If GridDashed Then
-            bPen.DashPattern = bjw
+            bPen.DashPattern = digidashpattern
         End If
 
         ' The 0.999999 factor keeps a minor line that lands on the upper limit despite rounding.
-        Do While y_loop * 0.999999 <= C5AA0
+        Do While y_loop * 0.999999 <= ymax
             ' The one-pixel inset at both ends keeps minor lines off the frame.
-            bhm.DrawLine(bPen, x2pix(bhp) + 1, y2pix(y_loop), x2pix(bhq) - 1, y2pix(y_loop))
+            g.DrawLine(bPen, x2pix(x_min) + 1, y2pix(y_loop), x2pix(x_max) - 1, y2pix(y_loop))
             y_loop = nextHigherYmgrid(y_loop, False)
         Loop
         bPen.Dispose()
@@ -270,21 +248,21 @@ Partial Public Class XYplot
         Dim i As Integer
         Dim bPen As Pen
         Dim y_loop_sub As Double
-        Dim grid_min As Double = Floor(Min(B5AAA, C5AA0) / B6AAA) * B6AAA
-        bPen = New Pen(bhu)
+        Dim grid_min As Double = Floor(Min(ymin, ymax) / yt) * yt
+        bPen = New Pen(hgcol)
         bPen.Width = MinorGridLineWidth
 
         If GridDashed Then
-            bPen.DashPattern = bjw
+            bPen.DashPattern = digidashpattern
         End If
 
         i = 1
         ' Strict comparisons here and below skip lines on the limits, where the frame is drawn.
-        ' Every bid-th minor line coincides with a major tick.
-        Do While grid_min + i * B6AAA / bid < Max(C5AA0, B5AAA)
-            y_loop_sub = grid_min + i * B6AAA / bid
-            If y_loop_sub > Min(B5AAA, C5AA0) Then
-                bhm.DrawLine(bPen, x2pix(bhp) + 1, y2pix(y_loop_sub), x2pix(bhq) - 1, y2pix(y_loop_sub))
+        ' Every yMint-th minor line coincides with a major tick.
+        Do While grid_min + i * yt / yMint < Max(ymax, ymin)
+            y_loop_sub = grid_min + i * yt / yMint
+            If y_loop_sub > Min(ymin, ymax) Then
+                g.DrawLine(bPen, x2pix(x_min) + 1, y2pix(y_loop_sub), x2pix(x_max) - 1, y2pix(y_loop_sub))
             End If
             i = i + 1
         Loop
@@ -292,34 +270,34 @@ Partial Public Class XYplot
     End Sub
 
     ''' <summary>
-    ''' Draws minor lines at a fixed pixel pitch bjs instead of at data values.
+    ''' Draws minor lines at a fixed pixel pitch digiheight instead of at data values.
     ''' </summary>
     Private Sub PaintMinorGridLines_y_fixed()
-        Dim bPen As Pen = New Pen(bhu)
+        Dim bPen As Pen = New Pen(hgcol)
         bPen.Width = MinorGridLineWidth
 
         If GridDashed Then
-            bPen.DashPattern = bjw
+            bPen.DashPattern = digidashpattern
         End If
 
         ' A pitch of zero or less would never advance ypix, so nothing is drawn.
-        If bjs <= 0 Then
+        If digiheight <= 0 Then
             Exit Sub
         End If
 
-        Dim ypix As Integer = big + bjt
-        Do While ypix < bif - bih - 1
-            bhm.DrawLine(bPen, x2pix(bhp) + 1, ypix, x2pix(bhq) - 1, ypix)
-            ypix = ypix + bjs
+        Dim ypix As Integer = mtop + digitopmargin
+        Do While ypix < yn - mbottom - 1
+            g.DrawLine(bPen, x2pix(x_min) + 1, ypix, x2pix(x_max) - 1, ypix)
+            ypix = ypix + digiheight
         Loop
 
-        ' A second set of lines is shifted by the fraction bju of the pitch. For bjs = 20 and bju
+        ' A second set of lines is shifted by the fraction digifrac of the pitch. For digiheight = 20 and digifrac
         ' = 0.5 the offset is 10 pixels.
-        Dim offset As Integer = CInt(bjs * bju)
-        ypix = big + bjt + offset
-        Do While ypix < bif - bih - 3
-            bhm.DrawLine(bPen, x2pix(bhp) + 1, ypix, x2pix(bhq) - 1, ypix)
-            ypix = ypix + bjs
+        Dim offset As Integer = CInt(digiheight * digifrac)
+        ypix = mtop + digitopmargin + offset
+        Do While ypix < yn - mbottom - 3
+            g.DrawLine(bPen, x2pix(x_min) + 1, ypix, x2pix(x_max) - 1, ypix)
+            ypix = ypix + digiheight
         Loop
         bPen.Dispose()
     End Sub
@@ -328,19 +306,19 @@ Partial Public Class XYplot
         Dim i As Integer
         Dim bPen As Pen
         Dim x_loop_sub As Double
-        Dim grid_min As Double = Floor(Min(bhp, bhq) / bia) * bia
-        bPen = New Pen(bhu)
+        Dim grid_min As Double = Floor(Min(x_min, x_max) / xt) * xt
+        bPen = New Pen(hgcol)
         bPen.Width = MinorGridLineWidth
 
         If GridDashed Then
-            bPen.DashPattern = bjw
+            bPen.DashPattern = digidashpattern
         End If
 
         i = 1
-        Do While grid_min + i * bia / bic < Max(bhq, bhp)
-            x_loop_sub = grid_min + i * bia / bic
-            If x_loop_sub > Min(bhp, bhq) Then
-                bhm.DrawLine(bPen, x2pix(x_loop_sub), y2pix(B5AAA) - 1, x2pix(x_loop_sub), y2pix(C5AA0) + 1)
+        Do While grid_min + i * xt / xMint < Max(x_max, x_min)
+            x_loop_sub = grid_min + i * xt / xMint
+            If x_loop_sub > Min(x_min, x_max) Then
+                g.DrawLine(bPen, x2pix(x_loop_sub), y2pix(ymin) - 1, x2pix(x_loop_sub), y2pix(ymax) + 1)
             End If
             i = i + 1
         Loop
@@ -349,17 +327,17 @@ Partial Public Class XYplot
 
     Private Sub PaintMinorGridLines_x_log()
         Dim bPen As Pen
-        Dim x_loop As Double = bhp
+        Dim x_loop As Double = x_min
         x_loop = nextHigherXmgrid(x_loop, False)
-        bPen = New Pen(bhu)
+        bPen = New Pen(hgcol)
         bPen.Width = MinorGridLineWidth
 
         If GridDashed Then
-            bPen.DashPattern = bjw
+            bPen.DashPattern = digidashpattern
         End If
 
-        Do While x_loop * 0.999999 <= bhq
-            bhm.DrawLine(bPen, x2pix(x_loop), y2pix(B5AAA) - 1, x2pix(x_loop), y2pix(C5AA0) + 1)
+        Do While x_loop * 0.999999 <= x_max
+            g.DrawLine(bPen, x2pix(x_loop), y2pix(ymin) - 1, x2pix(x_loop), y2pix(ymax) + 1)
             x_loop = nextHigherXmgrid(x_loop, False)
         Loop
         bPen.Dispose()
@@ -374,14 +352,14 @@ Partial Public Class XYplot
         Dim bPen As Pen
         Dim prevBottom, prevTop, labelBottom As Integer
         Dim labelCount As Integer = 0
-        bPen = New Pen(bht)
+        bPen = New Pen(vgcol)
         bPen.Width = MajorGridLineWidth
         If GridDashed Then
-            bPen.DashPattern = bjw
+            bPen.DashPattern = digidashpattern
         End If
 
         Dim labelTop As Integer
-        Dim units As String = Simplify(bio) & bir
+        Dim units As String = unitPrefix(amyd) & us
         Dim y_loop As Double
         Dim grid_start As Double = nextHigherYgrid(yRangeMin, True)
         i = 0
@@ -390,13 +368,13 @@ Partial Public Class XYplot
         prevTop = YpixCount - 1
 
         Do
-            y_loop = grid_start + i * B6AAA
-            If insideRange(Yrange, y_loop) Then
+            y_loop = grid_start + i * yt
+            If valueIsInRange(Yrange, y_loop) Then
                 ' Without full grid lines, a 2-pixel stub at the left edge marks each tick.
-                If biy Then
-                    bhm.DrawLine(bPen, x2pix(bhp), y2pix(y_loop), x2pix(bhq), y2pix(y_loop))
+                If M Then
+                    g.DrawLine(bPen, x2pix(x_min), y2pix(y_loop), x2pix(x_max), y2pix(y_loop))
                 Else
-                    bhm.DrawLine(bPen, x2pix(bhp), y2pix(y_loop), x2pix(bhp) + 2, y2pix(y_loop))
+                    g.DrawLine(bPen, x2pix(x_min), y2pix(y_loop), x2pix(x_min) + 2, y2pix(y_loop))
                 End If
                 If PaintYLabel(y_loop, units, prevBottom, prevTop, labelBottom, labelTop) Then
                     labelCount = labelCount + 1
@@ -404,8 +382,8 @@ Partial Public Class XYplot
                     prevTop = labelTop
                 End If
             End If
-            ' Ends one step past the range. This relies on B6AAA > 0.
-            If y_loop > yRangeMax + B6AAA Then
+            ' Ends one step past the range. This relies on yt > 0.
+            If y_loop > yRangeMax + yt Then
                 Exit Do
             End If
             i = i + 1
@@ -428,26 +406,26 @@ Partial Public Class XYplot
     Private Function PaintYLabel(ByVal y_value As Double, ByVal units As String, ByVal prevBottom As Integer, ByVal prevTop As Integer, ByRef labelBottom As Integer, ByRef labelTop As Integer) As Boolean
         Dim decimals As Integer = 6
         ' Rounding to 6 decimals hides floating-point noise such as 0.30000000000000004.
-        Dim ylabel_temp As String = Round(y_value / bio, decimals).ToString
+        Dim ylabel_temp As String = Round(y_value / amyd, decimals).ToString
         If UnitsAtAxis Then
             ylabel_temp = ylabel_temp & units
         End If
 
         Dim y_text As Integer = y2pix(y_value)
-        ' The label height is taken as the font size biw, centred on the tick.
-        labelTop = y_text - CInt(biw / 2)
-        labelBottom = y_text + CInt(biw / 2)
+        ' The label height is taken as the font size GridFontSz, centred on the tick.
+        labelTop = y_text - CInt(GridFontSz / 2)
+        labelBottom = y_text + CInt(GridFontSz / 2)
 
         Dim cBrush As SolidBrush
         Dim font_plot As Font
         Dim dStringFormat As StringFormat
         If labelTop >= 0 And labelBottom < YpixCount And (labelTop > prevBottom Or labelBottom < prevTop) Then
             dStringFormat = New StringFormat
-            font_plot = New Font("Arial", biw, FontStyle.Regular)
-            cBrush = New SolidBrush(bhv)
+            font_plot = New Font("Arial", GridFontSz, FontStyle.Regular)
+            cBrush = New SolidBrush(fcol)
             dStringFormat.Alignment = StringAlignment.Far
             dStringFormat.LineAlignment = StringAlignment.Center
-            bhm.DrawString(ylabel_temp, font_plot, cBrush, MarginLeft - 2, y_text, dStringFormat)
+            g.DrawString(ylabel_temp, font_plot, cBrush, MarginLeft - 2, y_text, dStringFormat)
             font_plot.Dispose()
             cBrush.Dispose()
             dStringFormat.Dispose()
@@ -461,25 +439,25 @@ Partial Public Class XYplot
     ''' and only when full grid lines are enabled.
     ''' </summary>
     Private Sub PaintGridLines_y_fixed()
-        If Not biy Then
+        If Not M Then
             Exit Sub
         End If
-        If bjs <= 0 Then
+        If digiheight <= 0 Then
             Exit Sub
         End If
 
-        Dim bPen As Pen = New Pen(bht)
+        Dim bPen As Pen = New Pen(vgcol)
         bPen.Width = MajorGridLineWidth
         If GridDashed Then
-            bPen.DashPattern = bjw
+            bPen.DashPattern = digidashpattern
         End If
 
         Dim ypix As Integer
-        Dim offset As Integer = CInt(bjs * bju)
-        ypix = big + bjt + offset
-        Do While ypix < bif - bih - 3
-            bhm.DrawLine(bPen, x2pix(bhp) + 1, ypix, x2pix(bhq) - 1, ypix)
-            ypix = ypix + bjs
+        Dim offset As Integer = CInt(digiheight * digifrac)
+        ypix = mtop + digitopmargin + offset
+        Do While ypix < yn - mbottom - 3
+            g.DrawLine(bPen, x2pix(x_min) + 1, ypix, x2pix(x_max) - 1, ypix)
+            ypix = ypix + digiheight
         Loop
         bPen.Dispose()
     End Sub
@@ -487,39 +465,78 @@ Partial Public Class XYplot
     Private Sub PaintGridLines_y_log()
         Dim ylabel_temp As String
         Dim cBrush As SolidBrush
-        Dim font_plot As Font = New Font("Arial", biw, FontStyle.Regular)
+        Dim font_plot As Font = New Font("Arial", GridFontSz, FontStyle.Regular)
         Dim bPen As Pen
         Dim StringFormat_mod As StringFormat = New StringFormat
         StringFormat_mod.Alignment = StringAlignment.Far
         StringFormat_mod.LineAlignment = StringAlignment.Center
 
         Dim units As String
-        ' Log Y labels are drawn at every major line with no overlap check. Only bir is appended,
+        ' Log Y labels are drawn at every major line with no overlap check. Only us is appended,
         ' with no scale prefix.
-        Dim y_loop As Double = B5AAA * 0.999999
+        Dim y_loop As Double = ymin * 0.999999
         y_loop = nextHigherYgrid(y_loop, False)
-        bPen = New Pen(bht)
+        bPen = New Pen(vgcol)
         bPen.Width = MajorGridLineWidth
-        cBrush = New SolidBrush(bhv)
+        cBrush = New SolidBrush(fcol)
         If GridDashed Then
-            bPen.DashPattern = bjw
+            bPen.DashPattern = digidashpattern
         End If
 
-        units = bir
-        Do While y_loop <= C5AA0
-            If biy Then
-                Dim x_left As Integer = x2pix(bhp)
-                bhm.DrawLine(bPen, x2pix(bhp), y2pix(y_loop), x2pix(bhq), y2pix(y_loop))
+        units = us
+        Do While y_loop <= ymax
+            If M Then
+                Dim x_left As Integer = x2pix(x_min)
+                g.DrawLine(bPen, x2pix(x_min), y2pix(y_loop), x2pix(x_max), y2pix(y_loop))
             Else
-                bhm.DrawLine(bPen, x2pix(bhp), y2pix(y_loop), x2pix(bhp) + 2, y2pix(y_loop))
+                g.DrawLine(bPen, x2pix(x_min), y2pix(y_loop), x2pix(x_min) + 2, y2pix(y_loop))
             End If
 
             ylabel_temp = ygrid2string(y_loop, 0)
             If UnitsAtAxis Then
                 ylabel_temp = ylabel_temp & units
             End If
-            bhm.DrawString(ylabel_temp, font_plot, cBrush, MarginLeft - 2, y2pix(y_loop), StringFormat_mod)
+            g.DrawString(ylabel_temp, font_plot, cBrush, MarginLeft - 2, y2pix(y_loop), StringFormat_mod)
             y_loop = nextHigherYgrid(y_loop, False)
+        Loop
+        bPen.Dispose()
+        cBrush.Dispose()
+    End Sub
+
+    ''' <summary>
+    ''' Log X counterpart of PaintGridLines_y_log: a line or a 2-pixel stub and a centred label at
+    ''' every major grid value in the range, with no overlap check.
+    ''' </summary>
+    Private Sub PaintGridLines_x_log()
+        Dim xlabel_temp As String
+        Dim cBrush As SolidBrush
+        Dim font_plot As Font = New Font("Arial", GridFontSz, FontStyle.Regular)
+        Dim bPen As Pen
+        Dim StringFormat_mod As StringFormat = New StringFormat
+        StringFormat_mod.Alignment = StringAlignment.Center
+        StringFormat_mod.LineAlignment = StringAlignment.Near
+
+        Dim x_loop As Double = xRangeMin * 0.999999
+        x_loop = nextHigherXgrid(x_loop, False)
+        bPen = New Pen(vgcol)
+        bPen.Width = MajorGridLineWidth
+        cBrush = New SolidBrush(fcol)
+        If GridDashed Then
+            bPen.DashPattern = digidashpattern
+        End If
+
+        Do While x_loop <= xRangeMax
+            If M1 Then
+                g.DrawLine(bPen, x2pix(x_loop), y2pix(ymin), x2pix(x_loop), y2pix(ymax))
+            Else
+                g.DrawLine(bPen, x2pix(x_loop), y2pix(ymin), x2pix(x_loop), y2pix(ymin) - 2)
+            End If
+            xlabel_temp = xgrid2string(x_loop, 0)
+            If UnitsAtAxis Then
+                xlabel_temp = xlabel_temp & hus
+            End If
+            g.DrawString(xlabel_temp, font_plot, cBrush, x2pix(x_loop) + 1, yn - mbottom + 2, StringFormat_mod)
+            x_loop = nextHigherXgrid(x_loop, False)
         Loop
         bPen.Dispose()
         cBrush.Dispose()
@@ -531,12 +548,12 @@ Partial Public Class XYplot
     Friend Function ygrid2string(ByVal ygrid As Double, ByVal digits As Integer) As String
         Dim ylabel As String
         If LogY Then
-            If bjj Then
+            If _enablePrefix Then
                 Dim mantissa As Double
-                Dim power As Double = powerOfTen(ygrid)
+                Dim power As Double = nextLowerPower1000(ygrid)
                 mantissa = ygrid / power
-                ' Mantissa rounded to 3 decimals, followed by Simplify of its power of ten.
-                ylabel = Round(ygrid / power, 3).ToString & Simplify(power)
+                ' Mantissa rounded to 3 decimals, followed by unitPrefix of its power of ten.
+                ylabel = Round(ygrid / power, 3).ToString & unitPrefix(power)
             Else
                 Select Case digits
                     Case 0
@@ -559,28 +576,28 @@ Partial Public Class XYplot
     End Function
 
     ''' <summary>
-    ''' Log mode needs a positive y0 and B6AAA &gt; 1, or the multiplying loop never passes y0.
+    ''' Log mode needs a positive y0 and yt &gt; 1, or the multiplying loop never passes y0.
     ''' Linear mode starts one step below yRangeMin, so any y0 below that returns the start.
     ''' </summary>
     Private Function nextHigherYgrid(ByVal y0 As Double, ByVal allowEqual As Boolean) As Double
         Dim ymg As Double
         If LogY Then
-            ymg = nextLowerPower(y0, B6AAA)
+            ymg = nextLowerPower(y0, yt)
             Do While True
                 If ymg > y0 Or (allowEqual And ymg = y0) Then
                     Exit Do
                 End If
-                ymg = ymg * B6AAA
+                ymg = ymg * yt
             Loop
         Else
-            ymg = Floor(yRangeMin / B6AAA - 1) * B6AAA
+            ymg = Floor(yRangeMin / yt - 1) * yt
             Do While True
                 ' The tolerance of 1e-6 of a step lets a value a rounding error below a grid line
                 ' count as on it.
-                If ymg > y0 Or (allowEqual And ymg + 0.000001 * B6AAA >= y0) Then
+                If ymg > y0 Or (allowEqual And ymg + 0.000001 * yt >= y0) Then
                     Exit Do
                 End If
-                ymg = ymg + B6AAA
+                ymg = ymg + yt
             Loop
         End If
         Return ymg
@@ -589,24 +606,24 @@ Partial Public Class XYplot
     Private Function nextLowerYgrid(ByVal y0 As Double, ByVal allowEqual As Boolean) As Double
         Dim ymg As Double
         If LogY Then
-            ymg = nextHigherPower(y0, B6AAA)
+            ymg = nextHigherPower(y0, yt)
             Do While True
                 If ymg < y0 Or (allowEqual And ymg * 0.999999 <= y0) Then
                     Exit Do
                 End If
-                ymg = ymg / B6AAA
+                ymg = ymg / yt
             Loop
             Return ymg
         End If
 
         ' Linear mode starts at most two steps above yRangeMin and walks down. For y0 further up,
         ' the first value already passes the test.
-        ymg = Ceiling(yRangeMin / B6AAA + 1) * B6AAA
+        ymg = Ceiling(yRangeMin / yt + 1) * yt
         Do While True
-            If ymg < y0 Or (allowEqual And ymg - 0.000001 * B6AAA <= y0) Then
+            If ymg < y0 Or (allowEqual And ymg - 0.000001 * yt <= y0) Then
                 Exit Do
             End If
-            ymg = ymg - B6AAA
+            ymg = ymg - yt
         Loop
         Return ymg
     End Function
@@ -614,20 +631,20 @@ Partial Public Class XYplot
     Private Function nextLowerXgrid(ByVal x0 As Double, ByVal allowEqual As Boolean) As Double
         Dim xmg As Double
         If LogX Then
-            xmg = nextHigherPower(x0, bia)
+            xmg = nextHigherPower(x0, xt)
             Do While True
                 If xmg < x0 Or (allowEqual And xmg * 0.999999 <= x0) Then
                     Exit Do
                 End If
-                xmg = xmg / bia
+                xmg = xmg / xt
             Loop
         Else
-            xmg = Ceiling(Min(bhp, bhq) / bia + 1) * bia
+            xmg = Ceiling(Min(x_min, x_max) / xt + 1) * xt
             Do While True
-                If xmg < x0 Or (allowEqual And xmg - 0.000001 * bia <= x0) Then
+                If xmg < x0 Or (allowEqual And xmg - 0.000001 * xt <= x0) Then
                     Exit Do
                 End If
-                xmg = xmg - bia
+                xmg = xmg - xt
             Loop
         End If
         Return xmg
@@ -645,7 +662,7 @@ Partial Public Class XYplot
             ' With decade spacing, minor lines are the multiples of the decade below y0. For
             ' majors at 100 and 1000, y0 = 350 steps 1000, 900, … down to 300. With wider spacing,
             ' every power of ten is a minor line.
-            If B6AAA = 10 Then
+            If yt = 10 Then
                 dy = nextLowerYgrid(y0, False)
             Else
                 dy = 10
@@ -654,14 +671,14 @@ Partial Public Class XYplot
                 If ymgOut < y0 Or (allowEqual And ymgOut * 0.999999 <= y0) Then
                     Exit Do
                 End If
-                If B6AAA = 10 Then
+                If yt = 10 Then
                     ymgOut = ymgOut - dy
                 Else
                     ymgOut = ymgOut / dy
                 End If
             Loop
         Else
-            dy = B6AAA / bid
+            dy = yt / yMint
             Do While True
                 If ymgOut < y0 Or (allowEqual And ymgOut - 0.000001 * dy <= y0) Then
                     Exit Do
@@ -694,7 +711,7 @@ Partial Public Class XYplot
         Dim xmgOut As Double = xmg
         Dim dx As Double
         If LogX Then
-            If bia = 10 Then
+            If xt = 10 Then
                 dx = nextLowerXgrid(x0, False)
             Else
                 dx = 10
@@ -703,14 +720,14 @@ Partial Public Class XYplot
                 If xmgOut < x0 Or (allowEqual And xmgOut * 0.999999 <= x0) Then
                     Exit Do
                 End If
-                If bia = 10 Then
+                If xt = 10 Then
                     xmgOut = xmgOut - dx
                 Else
                     xmgOut = xmgOut / dx
                 End If
             Loop
         Else
-            dx = bia / bic
+            dx = xt / xMint
             Do While True
                 If xmgOut < x0 Or (allowEqual And xmgOut - 0.000001 * dx <= x0) Then
                     Exit Do
@@ -734,7 +751,7 @@ Partial Public Class XYplot
                 If ymgOut > y0 Or (allowEqual And ymgOut * 1.000001 >= y0) Then
                     Exit Do
                 End If
-                If B6AAA = 10 Then
+                If yt = 10 Then
                     ymgOut = ymgOut + ymg
                 Else
                     ymgOut = ymgOut * 10
@@ -744,10 +761,10 @@ Partial Public Class XYplot
             ymg = nextLowerYgrid(y0, True)
             ymgOut = ymg
             Do While True
-                If ymgOut > y0 Or (allowEqual And ymgOut + 0.000001 * B6AAA >= y0) Then
+                If ymgOut > y0 Or (allowEqual And ymgOut + 0.000001 * yt >= y0) Then
                     Exit Do
                 End If
-                ymgOut = ymgOut + B6AAA / bid
+                ymgOut = ymgOut + yt / yMint
             Loop
 
             ' Only linear results are clamped to the Y range; log results are not.
@@ -766,7 +783,7 @@ Partial Public Class XYplot
                 If xmgOut > x0 Or (allowEqual And xmgOut * 1.000001 >= x0) Then
                     Exit Do
                 End If
-                If bia = 10 Then
+                If xt = 10 Then
                     xmgOut = xmgOut + xmg
                 Else
                     xmgOut = xmgOut * 10
@@ -775,10 +792,10 @@ Partial Public Class XYplot
         Else
             xmgOut = xmg
             Do While True
-                If xmgOut > x0 Or (allowEqual And xmgOut + 0.000001 * bia >= x0) Then
+                If xmgOut > x0 Or (allowEqual And xmgOut + 0.000001 * xt >= x0) Then
                     Exit Do
                 End If
-                xmgOut = xmgOut + bia / bic
+                xmgOut = xmgOut + xt / xMint
             Loop
 
             xmgOut = Min(xRangeMax, xmgOut)
@@ -798,11 +815,11 @@ Partial Public Class XYplot
     Friend Function xgrid2string(ByVal xgrid As Double, ByVal digits As Integer) As String
         Dim xlabel As String
         If LogX Then
-            If bjj Then
+            If _enablePrefix Then
                 Dim mantissa As Double
-                Dim power As Double = powerOfTen(xgrid)
+                Dim power As Double = nextLowerPower1000(xgrid)
                 mantissa = xgrid / power
-                xlabel = Round(xgrid / power, 3).ToString & Simplify(power)
+                xlabel = Round(xgrid / power, 3).ToString & unitPrefix(power)
             Else
                 Select Case digits
                     Case 0
@@ -825,20 +842,20 @@ Partial Public Class XYplot
     Private Function nextHigherXgrid(ByVal x0 As Double, ByVal allowEqual As Boolean) As Double
         Dim xmg As Double
         If LogX Then
-            xmg = nextLowerPower(x0, bia)
+            xmg = nextLowerPower(x0, xt)
             Do While True
                 If xmg > x0 Or (allowEqual And xmg * 1.000001 >= x0) Then
                     Exit Do
                 End If
-                xmg = xmg * bia
+                xmg = xmg * xt
             Loop
         Else
-            xmg = Floor(Min(bhp, bhq) / bia - 1) * bia
+            xmg = Floor(Min(x_min, x_max) / xt - 1) * xt
             Do While True
-                If xmg > x0 Or (allowEqual And xmg + 0.000001 * bia >= x0) Then
+                If xmg > x0 Or (allowEqual And xmg + 0.000001 * xt >= x0) Then
                     Exit Do
                 End If
-                xmg = xmg + bia
+                xmg = xmg + xt
             Loop
         End If
         Return xmg
@@ -853,14 +870,14 @@ Partial Public Class XYplot
         Dim bPen As Pen
         Dim prevLeft, prevRight As Integer
         Dim labelCount As Integer = 0
-        bPen = New Pen(bht)
+        bPen = New Pen(vgcol)
         bPen.Width = MajorGridLineWidth
         If GridDashed Then
-            bPen.DashPattern = bjw
+            bPen.DashPattern = digidashpattern
         End If
 
         Dim labelLeft, labelRight As Integer
-        Dim units As String = Simplify(bin) & bit
+        Dim units As String = unitPrefix(amxd) & hus
         Dim x_loop As Double
         Dim grid_start As Double = nextHigherXgrid(xRangeMin, True)
         i = 0
@@ -868,13 +885,13 @@ Partial Public Class XYplot
         prevRight = 0
 
         Do
-            x_loop = grid_start + i * bia
-            If insideRange(Xrange, x_loop) Then
-                If biz Then
-                    bhm.DrawLine(bPen, x2pix(x_loop), y2pix(B5AAA), x2pix(x_loop), y2pix(C5AA0))
+            x_loop = grid_start + i * xt
+            If valueIsInRange(Xrange, x_loop) Then
+                If M1 Then
+                    g.DrawLine(bPen, x2pix(x_loop), y2pix(ymin), x2pix(x_loop), y2pix(ymax))
                 Else
                     ' The stub rises 2 pixels from the bottom limit, since pixel y grows downward.
-                    bhm.DrawLine(bPen, x2pix(x_loop), y2pix(B5AAA), x2pix(x_loop), y2pix(B5AAA) - 2)
+                    g.DrawLine(bPen, x2pix(x_loop), y2pix(ymin), x2pix(x_loop), y2pix(ymin) - 2)
                 End If
                 If PaintXLabel(x_loop, units, prevLeft, prevRight, labelLeft, labelRight) Then
                     labelCount = labelCount + 1
@@ -882,7 +899,7 @@ Partial Public Class XYplot
                     prevRight = labelRight
                 End If
             End If
-            If x_loop > xRangeMax + bia Then
+            If x_loop > xRangeMax + xt Then
                 Exit Do
             End If
             i = i + 1
@@ -899,27 +916,27 @@ Partial Public Class XYplot
     Private Function PaintXLabel(ByVal x_value As Double, ByVal units As String, ByVal prevLeft As Integer, ByVal prevRight As Integer, ByRef labelLeft As Integer, ByRef labelRight As Integer) As Boolean
         Dim decimals As Integer = 6
         Dim xlabel_temp As String
-        Dim font_plot As Font = New Font("Arial", biw, FontStyle.Regular)
-        xlabel_temp = Round(x_value / bin, decimals).ToString
+        Dim font_plot As Font = New Font("Arial", GridFontSz, FontStyle.Regular)
+        xlabel_temp = Round(x_value / amxd, decimals).ToString
         If UnitsAtAxis Then
             xlabel_temp = xlabel_temp & units
         End If
 
         ' The label is centred one pixel right of the tick and drawn just below the plot bottom at
-        ' bif - bih.
+        ' yn - mbottom.
         Dim x_text As Integer = x2pix(x_value) + 1
-        Dim halfWidth As Integer = CInt(bhm.MeasureString(xlabel_temp, font_plot).Width / 2)
+        Dim halfWidth As Integer = CInt(g.MeasureString(xlabel_temp, font_plot).Width / 2)
         labelLeft = x_text - halfWidth
         labelRight = x_text + halfWidth
 
         Dim dStringFormat As StringFormat
         Dim cBrush As SolidBrush
         If labelLeft >= 0 And labelRight < XpixCount And (labelLeft > prevRight Or labelRight < prevLeft) Then
-            cBrush = New SolidBrush(bhv)
+            cBrush = New SolidBrush(fcol)
             dStringFormat = New StringFormat
             dStringFormat.Alignment = StringAlignment.Center
             dStringFormat.LineAlignment = StringAlignment.Near
-            bhm.DrawString(xlabel_temp, font_plot, cBrush, x_text, bif - bih + 2, dStringFormat)
+            g.DrawString(xlabel_temp, font_plot, cBrush, x_text, yn - mbottom + 2, dStringFormat)
             font_plot.Dispose()
             cBrush.Dispose()
             dStringFormat.Dispose()
@@ -930,24 +947,24 @@ Partial Public Class XYplot
     End Function
 
     ''' <summary>
-    ''' Both schemes assign all six colours, so switching never leaves a stale one. bht colours
-    ''' major lines, bhu minor lines and bhv label text.
+    ''' Both schemes assign all six colours, so switching never leaves a stale one. vgcol colours
+    ''' major lines, hgcol minor lines and fcol label text.
     ''' </summary>
     Private Sub SetColors()
         If InvertBackground Then
-            bhr = System.Drawing.Color.Black
-            bhs = System.Drawing.Color.FromArgb(60, 60, 60)
-            bht = System.Drawing.Color.FromArgb(180, 180, 180)
-            bhu = System.Drawing.Color.FromArgb(100, 100, 100)
-            bhv = System.Drawing.Color.White
-            bhw = System.Drawing.Color.FromArgb(65, 45, 20)
+            bcol = System.Drawing.Color.Black
+            acol = System.Drawing.Color.FromArgb(60, 60, 60)
+            vgcol = System.Drawing.Color.FromArgb(180, 180, 180)
+            hgcol = System.Drawing.Color.FromArgb(100, 100, 100)
+            fcol = System.Drawing.Color.White
+            lcol = System.Drawing.Color.FromArgb(65, 45, 20)
         Else
-            bhr = System.Drawing.Color.White
-            bhs = System.Drawing.Color.FromArgb(240, 240, 240)
-            bht = System.Drawing.Color.Gray
-            bhu = System.Drawing.Color.LightGray
-            bhv = System.Drawing.Color.Black
-            bhw = System.Drawing.Color.LightYellow
+            bcol = System.Drawing.Color.White
+            acol = System.Drawing.Color.FromArgb(240, 240, 240)
+            vgcol = System.Drawing.Color.Gray
+            hgcol = System.Drawing.Color.LightGray
+            fcol = System.Drawing.Color.Black
+            lcol = System.Drawing.Color.LightYellow
         End If
     End Sub
 

@@ -3,35 +3,13 @@ Imports VB = Microsoft.VisualBasic
 
 Partial Public Class XYplot
 
-    Private bhl As List(Of Note)
-
-    'Graphic parameter
-    Private bho As Boolean
-    Private bhy As Integer
-    Private bie As Integer
-    Private bii As Integer
-    Private bij As Integer
-
-    'grid
-
-    'diverse Labels
-    Private biq As String
-    Private bis As String
-    Private biu As Boolean
-    Private C8AA0 As Integer
-    Private biv As Integer
-    Private bja As Boolean
-    Private bjb As Boolean
-    Private bjm As Integer
-
-
 #Region " Plot the axis, the grid and the annotation objects "
     Private Sub drawplot()
 
         'init fonts and alignements
-        Dim font8 As New Font("Arial", biw, FontStyle.Regular)
-        Dim fontbold As New Font("Arial", biv, FontStyle.Bold)
-        Dim fontbold14 As New Font("Arial", C8AA0, FontStyle.Bold)
+        Dim font8 As New Font("Arial", GridFontSz, FontStyle.Regular)
+        Dim fontbold As New Font("Arial", XYFontSz, FontStyle.Bold)
+        Dim fontbold14 As New Font("Arial", HsFontSz, FontStyle.Bold)
         Dim centh As New StringFormat()
         centh.Alignment = StringAlignment.Center
         centh.LineAlignment = StringAlignment.Near
@@ -48,138 +26,138 @@ Partial Public Class XYplot
         topRight.Alignment = StringAlignment.Far
         topRight.LineAlignment = StringAlignment.Far
 
-        Dim pen As New Pen(bhv)
+        Dim pen As New Pen(fcol)
         pen.Width = MajorGridLineWidth
 
         'reset background
         If FrameGraph Then
             ' The outer fill reaches 4 px past every edge; the inner fill then paints only the
-            ' plot frame in bhr.
-            bhm.FillRectangle(New SolidBrush(bhs), -4, -4, bie + 8, bif + 8)
-            bhm.FillRectangle(New SolidBrush(bhr), x2pix(bhp), y2pix(C5AA0), x2pix(bhq) - x2pix(bhp), -y2pix(C5AA0) + y2pix(B5AAA))
+            ' plot frame in bcol.
+            g.FillRectangle(New SolidBrush(acol), -4, -4, xn + 8, yn + 8)
+            g.FillRectangle(New SolidBrush(bcol), x2pix(x_min), y2pix(ymax), x2pix(x_max) - x2pix(x_min), -y2pix(ymax) + y2pix(ymin))
         Else
-            bhm.FillRectangle(New SolidBrush(bhr), -4, -4, bie + 8, bif + 8)
+            g.FillRectangle(New SolidBrush(bcol), -4, -4, xn + 8, yn + 8)
         End If
 
         ' Placed after the background fill so the control is cleared, but before any mapping,
         ' since x2pix and y2pix divide by these spans.
-        If bhp - bhq = 0 Or B5AAA - C5AA0 = 0 Then Exit Sub
+        If x_min - x_max = 0 Or ymin - ymax = 0 Then Exit Sub
 
         'plot x and y markers
-        If bih + big < YpixCount And bii + bij < XpixCount Then
-            If bja Then
+        If mbottom + mtop < YpixCount And mlow + mright < XpixCount Then
+            If m2 Then
                 If gType = graphtype.analog Then
                     If LogY Then
                         'logarithmic
-                        bld()
+                        PaintMinorGridLines_y_log()
                     Else
                         'linear grid
-                        ble()
+                        PaintMinorGridLines_y_lin()
                     End If
                 Else
-                    blf()
+                    PaintMinorGridLines_y_fixed()
                 End If
             End If
-            If bjb Then
+            If m3 Then
                 If LogX Then
                     'logarithmic grid
-                    blh()
+                    PaintMinorGridLines_x_log()
                 Else
                     'linear grid
-                    blg()
+                    PaintMinorGridLines_x_lin()
                 End If
             End If
             If gType = graphtype.analog Then
                 If LogY Then
                     'logarithmic axis
-                    B2AAA()
+                    PaintGridLines_y_log()
                 Else
                     'linear x2 axis
-                    bli()
+                    PaintGridLines_y_lin()
                 End If
             Else
-                blk()
+                PaintGridLines_y_fixed()
             End If
             'linear y2 axis
             If LogX Then
-                blp()
+                PaintGridLines_x_log()
             Else
-                blr()
+                PaintGridLines_x_lin()
             End If
 
 
             'draw border at plot frame
-            bhm.DrawRectangle(pen, x2pix(bhp), y2pix(C5AA0), x2pix(bhq) - x2pix(bhp), -y2pix(C5AA0) + y2pix(B5AAA))
+            g.DrawRectangle(pen, x2pix(x_min), y2pix(ymax), x2pix(x_max) - x2pix(x_min), -y2pix(ymax) + y2pix(ymin))
         End If
 
 
         'diverse axis units and headline
         Dim sb As SolidBrush
         Dim u, y, t As String
-        y = bis
-        t = biq
-        u = UnitWrapperBegin & unitPrefix(bin) & bit & UnitWrapperEnd
+        y = hrs
+        t = vs
+        u = UnitWrapperBegin & unitPrefix(amxd) & hus & UnitWrapperEnd
         ' The unit is appended only when prefix or unit text is present; an empty pair of wrappers
         ' is skipped.
         If Not UnitsAtAxis And u.Length > UnitWrapperBegin.Length + UnitWrapperEnd.Length Then y = y & u
-        u = UnitWrapperBegin & unitPrefix(bio) & bir & UnitWrapperEnd
+        u = UnitWrapperBegin & unitPrefix(amyd) & us & UnitWrapperEnd
         If Not UnitsAtAxis And u.Length > UnitWrapperBegin.Length + UnitWrapperEnd.Length Then
-            t = t & UnitWrapperBegin & unitPrefix(bio) & bir & UnitWrapperEnd
+            t = t & UnitWrapperBegin & unitPrefix(amyd) & us & UnitWrapperEnd
         End If
-        sb = New SolidBrush(bhv)
+        sb = New SolidBrush(fcol)
         If LabelsAtAxisEnds Then
-            ' bif - bih is the bottom plot edge, as in y2pixFloat; the label goes below the grid
+            ' yn - mbottom is the bottom plot edge, as in y2pixFloat; the label goes below the grid
             ' labels.
-            bhm.DrawString(y, fontbold, sb, x2pix(bhq), bif - bih + 7 + CInt(1.3 * GridFontSize) + CInt(biv * 1.5), topRight)
+            g.DrawString(y, fontbold, sb, x2pix(x_max), yn - mbottom + 7 + CInt(1.3 * GridFontSize) + CInt(XYFontSz * 1.5), topRight)
         Else
-            bhm.DrawString(y, fontbold, sb, CInt(0.5 * (x2pix(bhq) + x2pix(bhp))), bif - bih + 7 + CInt(1.3 * GridFontSize) + CInt(biv * 1.5), centv)
+            g.DrawString(y, fontbold, sb, CInt(0.5 * (x2pix(x_max) + x2pix(x_min))), yn - mbottom + 7 + CInt(1.3 * GridFontSize) + CInt(XYFontSz * 1.5), centv)
         End If
         Dim currentypos As Integer = 6
 
         If Headline.Length > 0 Then
-            bhm.DrawString(Headline, fontbold14, sb, CInt(0.5 * (x2pix(bhq) + x2pix(bhp))), 2, centh)
+            g.DrawString(Headline, fontbold14, sb, CInt(0.5 * (x2pix(x_max) + x2pix(x_min))), 2, centh)
             ' The headline pushes the unrotated y title down by one and a half headline heights.
             currentypos += CInt(HeadFontSize * 1.5)
         End If
         If gType = graphtype.analog Then
-            If biu Then
+            If VYlabel Then
                 'draw Yaxis units rotated
                 Dim ny As Integer
                 If LabelsAtAxisEnds Then
-                    ny = y2pix(C5AA0)
+                    ny = y2pix(ymax)
                 Else
-                    ny = CInt(0.5 * (y2pix(B5AAA) + y2pix(C5AA0)))
+                    ny = CInt(0.5 * (y2pix(ymin) + y2pix(ymax)))
                 End If
-                If bhy = 13 Then
-                    bhm.TranslateTransform(CInt(0.5 * fontbold.Size + bjm + 8), ny)
+                If llposition = 13 Then
+                    g.TranslateTransform(CInt(0.5 * fontbold.Size + ly1 + 8), ny)
                 Else
-                    bhm.TranslateTransform(CInt(0.5 * fontbold.Size), ny)
+                    g.TranslateTransform(CInt(0.5 * fontbold.Size), ny)
                 End If
 
                 ' Origin is moved to the left edge at the label centre or top, then rotated so the
                 ' text reads bottom to top.
-                bhm.RotateTransform(270)
+                g.RotateTransform(270)
                 Dim th As Drawing.Text.TextRenderingHint
                 ' The hint is saved here and put back after the rotated label.
-                th = bhm.TextRenderingHint
+                th = g.TextRenderingHint
                 If Options.ckbClearType.Checked Then
-                    bhm.TextRenderingHint = Drawing.Text.TextRenderingHint.AntiAliasGridFit
+                    g.TextRenderingHint = Drawing.Text.TextRenderingHint.AntiAliasGridFit
                 Else
-                    bhm.TextRenderingHint = Drawing.Text.TextRenderingHint.SingleBitPerPixelGridFit
+                    g.TextRenderingHint = Drawing.Text.TextRenderingHint.SingleBitPerPixelGridFit
                 End If
                 If LabelsAtAxisEnds Then
-                    bhm.DrawString(t, fontbold, sb, 0, 0, rightAligned)
+                    g.DrawString(t, fontbold, sb, 0, 0, rightAligned)
                 Else
-                    bhm.DrawString(t, fontbold, sb, 0, 0, centh)
+                    g.DrawString(t, fontbold, sb, 0, 0, centh)
                 End If
-                ' Clears every transform on bhm, not just the rotation.
-                bhm.ResetTransform()
-                bhm.TextRenderingHint = th
+                ' Clears every transform on g, not just the rotation.
+                g.ResetTransform()
+                g.TextRenderingHint = th
             Else
                 If LabelsAtAxisEnds Then
-                    bhm.DrawString(t, fontbold, sb, x2pix(bhp), currentypos, leftAligned)
+                    g.DrawString(t, fontbold, sb, x2pix(x_min), currentypos, leftAligned)
                 Else
-                    bhm.DrawString(t, fontbold, sb, CInt(0.5 * (x2pix(bhq) + x2pix(bhp))), currentypos, centh)
+                    g.DrawString(t, fontbold, sb, CInt(0.5 * (x2pix(x_max) + x2pix(x_min))), currentypos, centh)
                 End If
             End If
         End If
@@ -269,14 +247,14 @@ Partial Public Class XYplot
 #Region "Translate x and y pixel into plot units"
 
     ''' <summary>
-    ''' Result is in multiples of bin, the scale whose prefix labels the x unit. Example: bin 1e-3
+    ''' Result is in multiples of amxd, the scale whose prefix labels the x unit. Example: amxd 1e-3
     ''' and x 0.005 give 5.
     ''' </summary>
     Public Function Pix2xu(ByVal xp As Integer) As Double
-        Return Pix2x(xp) / bin
+        Return Pix2x(xp) / amxd
     End Function
     Public Function Pix2yu(ByVal yp As Integer) As Double
-        Return Pix2y(yp) / bio
+        Return Pix2y(yp) / amyd
     End Function
     Public Sub ZoomPixelArea(ByVal point1 As Point, ByVal point2 As Point, ByVal setX As Boolean, ByVal setY As Boolean)
         'For interactive zooming
@@ -291,7 +269,7 @@ Partial Public Class XYplot
         ' The upper pixel row gives the larger y value, because screen y grows downward.
         y2 = Pix2y(yp1)
         y1 = Pix2y(yp2)
-        If bim = 1 Then
+        If gridCount = 1 Then
         End If
         Dim _Xrange As range
         Dim _Yrange As range
@@ -313,16 +291,16 @@ Partial Public Class XYplot
         Return Pix2xFloat(xp)
     End Function
     ''' <summary>
-    ''' Inverse of x2pixFloat: MarginLeft maps to bhp and bie - 1 - MarginRight to bhq. On a log
-    ''' axis exponents are interpolated, so bhp and bhq must be positive. Example: bhp 1, bhq 1000,
+    ''' Inverse of x2pixFloat: MarginLeft maps to x_min and xn - 1 - MarginRight to x_max. On a log
+    ''' axis exponents are interpolated, so x_min and x_max must be positive. Example: x_min 1, x_max 1000,
     ''' 300 px between the margins, 150 px in gives 10^1.5, about 31.6.
     ''' </summary>
     Public Function Pix2xFloat(ByVal xp As Double) As Double
         Dim x As Double
         If LogX Then
-            x = 10 ^ (Log10(bhp) + (xp - MarginLeft) * (Log10(bhq) - Log10(bhp)) / (bie - 1 - MarginRight - MarginLeft))
+            x = 10 ^ (Log10(x_min) + (xp - MarginLeft) * (Log10(x_max) - Log10(x_min)) / (xn - 1 - MarginRight - MarginLeft))
         Else
-            x = (xp - MarginLeft) * (bhq - bhp) / (bie - 1 - MarginRight - MarginLeft) + bhp
+            x = (xp - MarginLeft) * (x_max - x_min) / (xn - 1 - MarginRight - MarginLeft) + x_min
         End If
         Return x
     End Function
@@ -331,15 +309,15 @@ Partial Public Class XYplot
     End Function
 
     ''' <summary>
-    ''' Screen y grows downward, so pixel big maps to C5AA0 at the top and bif - 1 - bih to B5AAA at
+    ''' Screen y grows downward, so pixel mtop maps to ymax at the top and yn - 1 - mbottom to ymin at
     ''' the bottom.
     ''' </summary>
     Public Function Pix2yFloat(ByVal yp As Double) As Double
         Dim y As Double
-        If bho Then
-            y = 10 ^ (Log10(C5AA0) - (yp - big) * (Log10(C5AA0) - Log10(B5AAA)) / (bif - 1 - bih - big))
+        If rLog Then
+            y = 10 ^ (Log10(ymax) - (yp - mtop) * (Log10(ymax) - Log10(ymin)) / (yn - 1 - mbottom - mtop))
         Else
-            y = (yp - big) * (B5AAA - C5AA0) / (bif - 1 - bih - big) + C5AA0
+            y = (yp - mtop) * (ymin - ymax) / (yn - 1 - mbottom - mtop) + ymax
         End If
         Return y
     End Function
@@ -347,12 +325,12 @@ Partial Public Class XYplot
 
 #Region " Transform X and Y pixels to screen pixel coordinates"
     ''' <summary>
-    ''' Clamped to 0 .. bie so values outside the range still give drawable coordinates.
+    ''' Clamped to 0 .. xn so values outside the range still give drawable coordinates.
     ''' </summary>
     Friend Function x2pix(ByRef x As Double) As Integer
         Dim X1 As Double = Round(x2pixFloat(x))
         X1 = Max(0.0, X1)
-        X1 = Min(X1, bie)
+        X1 = Min(X1, xn)
         Return CInt(X1)
     End Function
     Friend Function x2pixFloat(ByRef x As Double) As Double
@@ -360,19 +338,19 @@ Partial Public Class XYplot
         If LogX Then
             ' Zero or negative x has no logarithm and is placed at the right plot edge.
             If x > 0 Then
-                xp = (Log10(x) - Log10(bhp)) / (Log10(bhq) - Log10(bhp)) * (bie - 1 - MarginRight - MarginLeft) + MarginLeft
+                xp = (Log10(x) - Log10(x_min)) / (Log10(x_max) - Log10(x_min)) * (xn - 1 - MarginRight - MarginLeft) + MarginLeft
             Else
-                xp = bie - 1 - MarginRight - MarginLeft + MarginLeft
+                xp = xn - 1 - MarginRight - MarginLeft + MarginLeft
             End If
         Else
-            xp = (x - bhp) / (bhq - bhp) * (bie - 1 - MarginRight - MarginLeft) + MarginLeft
+            xp = (x - x_min) / (x_max - x_min) * (xn - 1 - MarginRight - MarginLeft) + MarginLeft
         End If
         Return xp
     End Function
     Friend Function y2pix(ByRef y As Double) As Integer
         Dim Y1 As Double = Round(y2pixFloat(y))
         Y1 = Max(0.0, Y1)
-        Y1 = Min(Y1, bif)
+        Y1 = Min(Y1, yn)
         Return CInt(Y1)
     End Function
     Friend Function y2pixFloat(ByRef y As Double) As Double
@@ -380,12 +358,12 @@ Partial Public Class XYplot
         If LogY Then
             ' Zero or negative y has no logarithm and is placed at the bottom plot edge.
             If y > 0 Then
-                yp = (Log10(C5AA0) - Log10(y)) / (Log10(C5AA0) - Log10(B5AAA)) * (bif - 1 - bih - big) + big
+                yp = (Log10(ymax) - Log10(y)) / (Log10(ymax) - Log10(ymin)) * (yn - 1 - mbottom - mtop) + mtop
             Else
-                yp = bif - 1 - bih - big + big
+                yp = yn - 1 - mbottom - mtop + mtop
             End If
         Else
-            yp = (C5AA0 - y) / (C5AA0 - B5AAA) * (bif - 1 - bih - big) + big
+            yp = (ymax - y) / (ymax - ymin) * (yn - 1 - mbottom - mtop) + mtop
         End If
         Return yp
     End Function
@@ -719,6 +697,14 @@ Partial Public Class XYplot
         Dim lower As Double = nextLowerPower1000(value * 1.000001)
         Return lower
     End Function
+    ''' <summary>
+    ''' Axis label factor: the power of 1000 at or below value, so unitPrefix can name it. Zero,
+    ''' negative or infinite values give 1.
+    ''' </summary>
+    Private Function posExpo(ByVal value As Double) As Double
+        If Not (value > 0) Or Double.IsInfinity(value) Then Return 1.0
+        Return stepEngineering(value)
+    End Function
     Private Function nextLowerPower1000(ByVal x As Double) As Double
         Dim lower As Double = nextLowerPower(x, 1000)
         Return lower
@@ -733,7 +719,7 @@ Partial Public Class XYplot
         ' Each threshold is twice a power of 1000, so values at or a little above a power keep its
         ' prefix. Example: 1e-3 and 1.5e-3 give "m", 2e-3 gives "". Outside the table the exponent
         ' is written out.
-        If bjj Then
+        If _enablePrefix Then
             Dim ix As Double = index
             If ix < Double.Parse("2.0E-21", IO.parseformat) Then
                 tickindex = "E" + Log10(index).ToString()
@@ -861,12 +847,12 @@ Partial Public Class XYplot
 
 #Region " Annotations"
     Public Sub AddNote(ByVal newnote As Note)
-        bhl.Add(newnote)
+        Ntes.Add(newnote)
     End Sub
     Public Sub DelNote(ByVal index As Integer)
         ' An index at or beyond Count is ignored.
-        If index < bhl.Count Then
-            bhl.RemoveAt(index)
+        If index < Ntes.Count Then
+            Ntes.RemoveAt(index)
         End If
 
 

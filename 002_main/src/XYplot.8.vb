@@ -2,34 +2,22 @@ Imports System.Drawing.Drawing2D
 
 Partial Public Class XYplot
 
-    Private G1 As Graphics                       'graphics sub-window
-    Private XleftBase As Double                  'left data coordinate when the graph was last printed
-    Private XrightBase As Double                 'right data coordinate when the graph was last printed
-    Private YbottomBase As Double                'bottom data coordinate when the graph was last printed
-    Private YtopBase As Double                   'top data coordinate when the graph was last printed
-    Private lastPieColor As Color                'the background color of the notes
-    Private lastPathColor As Color               'the color of the text and the pointer of the notes
-    Private LastNoteCenterX As Integer           'the X (horiz) pixel of the center of the note displayed last
-    Private LastNoteCenterY As Integer           'the Y (vertical) pixel of the center of the note displayed last
-    Private LastNoteHeight As Integer
-    Private LastNoteWidth As Integer
-
     ''' <summary>
     ''' Draws each visible note. A note whose text box, or whose arrow when shown, reaches outside
     ''' the plot area is skipped entirely rather than clipped.
     ''' </summary>
     Private Sub plotNotes()
         'draws every visible note (text with an optional arrow pointer) that lies completely inside the plot area
-        If LastNoteCenterY + LastNoteCenterX >= YpixCount Then Exit Sub
-        If LastNoteHeight + LastNoteWidth >= XpixCount Then Exit Sub
+        If mbottom + mtop >= YpixCount Then Exit Sub
+        If mlow + mright >= XpixCount Then Exit Sub
         Dim arrowShort As Integer
         Dim arrowLong As Integer = 20
         arrowShort = 14
-        Dim arrowPen As New Pen(lastPathColor)
+        Dim arrowPen As New Pen(fcol)
         arrowPen.EndCap = LineCap.Custom
         arrowPen.CustomEndCap = New AdjustableArrowCap(4.0F, 4.0F, False)
-        Dim backBrush As New SolidBrush(lastPieColor)
-        Dim textBrush As New SolidBrush(lastPathColor)
+        Dim backBrush As New SolidBrush(lcol)
+        Dim textBrush As New SolidBrush(fcol)
         Dim note1 As Note
         Dim noteFont As Font
         Dim noteFormat As StringFormat
@@ -39,7 +27,7 @@ Partial Public Class XYplot
         Dim boxX As Single, textX As Single, arrowStartY As Single, tipY As Single
         Dim plotBottom As Integer, plotTop As Integer
         Dim boxY As Single, textY As Single
-        For Each note1 In notes
+        For Each note1 In Ntes
             ' Arrow lengths and pen width scale with each note's font size. Fontsize 10 gives
             ' arrowShort 12, arrowLong CInt(16.8) = 17 and a pen width of CInt(1.25) = 1. The
             ' diagonal orientations use the short length and the straight ones the long length.
@@ -180,15 +168,15 @@ Partial Public Class XYplot
                     If tipY > plotBottom Then Continue For
                 End If
                 If Not note1.transparent AndAlso (Math.Abs(boxX) < 100000.0 And Math.Abs(boxY) < 100000.0) Then
-                    G1.FillRectangle(backBrush, boxX, boxY, textWidth, textHeight)
+                    g.FillRectangle(backBrush, boxX, boxY, textWidth, textHeight)
                 End If
-                G1.DrawString(note1.text, noteFont, textBrush, textX, textY, noteFormat)
+                g.DrawString(note1.text, noteFont, textBrush, textX, textY, noteFormat)
                 If note1.showarrow And note1.orientation <> 9 AndAlso (Math.Abs(arrowStartX) < 100000.0 And Math.Abs(arrowStartY) < 100000.0 And Math.Abs(tipX) < 100000.0 And Math.Abs(tipY) < 100000.0) Then
-                    G1.DrawLine(arrowPen, arrowStartX, arrowStartY, tipX, tipY)
+                    g.DrawLine(arrowPen, arrowStartX, arrowStartY, tipX, tipY)
                 End If
             End If
         Next
-        G1.SmoothingMode = SmoothingMode.Default
+        g.SmoothingMode = SmoothingMode.Default
     End Sub
 
     Public Sub CalcNotePixel(ByVal note1 As Note)
@@ -204,10 +192,10 @@ Partial Public Class XYplot
         Dim URx As Double
         Dim URy As Double
         With note1
-            ' In coordinate mode the percentage is measured against the base range of the last
-            ' print. With XleftBase 0, XrightBase 10 and xco 2.5 on a linear axis, xloc becomes
-            ' 25. Going through pixels keeps the percentage consistent with whatever mapping
-            ' x2pixFloat applies. If the base range maps to a single pixel, the division yields
+            ' In coordinate mode the percentage is measured against the current range, so the
+            ' note sits on its data point. With x_min 0, x_max 10 and xco 2.5 on a linear axis,
+            ' xloc becomes 25. Going through pixels keeps the percentage consistent with whatever
+            ' mapping x2pixFloat applies. If the range maps to a single pixel, the division yields
             ' Infinity or NaN rather than an exception.
             If .usecoordinates = True Then
                 Dim NotexPix As Double
@@ -216,10 +204,10 @@ Partial Public Class XYplot
                 Dim NoteyPer As Double
                 NotexPix = x2pixFloat(.xco)
                 NoteyPix = y2pixFloat(.yco)
-                LLx = x2pixFloat(XleftBase)
-                URx = x2pixFloat(XrightBase)
-                LLy = y2pixFloat(YbottomBase)
-                URy = y2pixFloat(YtopBase)
+                LLx = x2pixFloat(x_min)
+                URx = x2pixFloat(x_max)
+                LLy = y2pixFloat(ymin)
+                URy = y2pixFloat(ymax)
                 NotexPer = (NotexPix - LLx) / (URx - LLx) * 100.0R
                 NoteyPer = (NoteyPix - LLy) / (URy - LLy) * 100.0R
                 .xloc = NotexPer

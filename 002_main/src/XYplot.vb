@@ -339,7 +339,7 @@ Partial Public Class XYplot
       Set(ByVal Value As Boolean)
          cLog = Value
          If cLog Then
-            bx2()
+            ReduceMinMaxX()
          End If
       End Set
    End Property
@@ -351,7 +351,7 @@ Partial Public Class XYplot
       Set(ByVal Value As Boolean)
          rLog = Value
          If rLog Then
-            by2()
+            ReduceMinMaxY()
          End If
       End Set
    End Property
@@ -684,7 +684,7 @@ Partial Public Class XYplot
          x_min = Value.min
          x_max = Value.max
          If LogX Then
-            bx2()
+            ReduceMinMaxX()
          End If
       End Set
    End Property
@@ -743,7 +743,6 @@ Partial Public Class XYplot
          End If
          If gType = graphtype.digital And value < 0 Then
             value = -value
-            Exit Property
          End If
          Dim r As range
          r.min = Xcenter - value / 2
@@ -815,7 +814,7 @@ Partial Public Class XYplot
             ymin = Value.min
             ymax = Value.max
             If LogY Then
-               by2()
+               ReduceMinMaxY()
             End If
          End If
       End Set
@@ -894,13 +893,13 @@ Partial Public Class XYplot
    End Property
    Public ReadOnly Property Xsuffix() As String
       Get
-         Return ssuffix(amxd)
+         Return unitPrefix(amxd)
       End Get
    End Property
 
    Public ReadOnly Property Ysuffix() As String
       Get
-         Return ssuffix(amyd)
+         Return unitPrefix(amyd)
       End Get
    End Property
 
@@ -1000,7 +999,7 @@ Partial Public Class XYplot
    ''' <summary>
    ''' gType is copied first because its digital setter clears the log flags and resets Y, which
    ''' would otherwise overwrite values copied later. The ranges are copied before LogX and LogY, so
-   ''' the target's log setters run bx2 on the copied range. Margins pass through the target's
+   ''' the target's log setters run ReduceMinMaxX on the copied range. Margins pass through the target's
    ''' margin setters, which discard the values while the target has ForceMargin on.
    ''' </summary>
    Friend Sub copyMe(ByVal toXYplot As XYplot)
@@ -1030,6 +1029,7 @@ Partial Public Class XYplot
       toXYplot.MXtics = Me.MXtics
       toXYplot.MYtics = Me.MYtics
       toXYplot.VerticalYLabel = Me.VerticalYLabel
+      toXYplot.LabelsAtAxisEnds = Me.LabelsAtAxisEnds
       toXYplot.ShowMajorHGrid = Me.ShowMajorHGrid
       toXYplot.ShowMajorVGrid = Me.ShowMajorVGrid
       toXYplot.ShowMinorHGrid = Me.ShowMinorHGrid
@@ -1084,19 +1084,19 @@ Partial Public Class XYplot
       If AutoScaleX Or AutoScaleY Then AutoscaleCurves(AutoScaleX, AutoScaleY)
       CalculateDimensions(AutoGrid, AutoGridCount)
       If gType = graphtype.digital Then setDigitalRange()
-      drmdn()
+      SetColors()
       ' Drawing stops when the plot area is under 2 pixels either way. For example, yn 100 with
       ' mbottom 35 and mtop 20 leaves 100-1-55 = 44 rows.
       If yn - 1 - mbottom - mtop < 2 Or xn - 1 - MarginRight - MarginLeft < 2 Then
          Exit Sub
       End If
-      drland()
-      ' The legend is drawn only when llN is positive.
+      drawplot()
+      DrawAllCurves()
+      ' The legend is drawn over the curves, and only when llN is positive.
       If llN > 0 Then
          DrawLegend()
       End If
-      drlgx()
-      drlgy()
+      plotNotes()
    End Sub
 
    ''' <summary>
@@ -1115,27 +1115,27 @@ Partial Public Class XYplot
          Graphics.SmoothingMode = SmoothingMode.Default
       End If
       If gType = graphtype.digital Then setDigitalRange()
-      drmdn()
-      drland()
+      SetColors()
+      drawplot()
+      DrawAllCurves()
       If llN > 0 Then
          DrawLegend()
       End If
-      drlgx()
-      drlgy()
+      plotNotes()
    End Sub
 
    ''' <summary>
-   ''' Two passes are made because the margins from MarginAuto feed the grid and pixel counts. The
+   ''' Two passes are made because the margins from CalcLegendSize feed the grid and pixel counts. The
    ''' second pass works with the margins the first one produced.
    ''' </summary>
    Friend Sub CalculateDimensions(ByVal AutoGrid As Boolean, ByVal AutoGridCount As Boolean)
       For I = 1 To 2
          If AutoGridCount Then AdaptGridcount()
-         If AutoGrid Then grOut()
-         calcPixelcounts()
+         If AutoGrid Then CalculateAxisGrid()
+         DefineHP()
 
          OddPlotHeight()
-         MarginAuto()
+         CalcLegendSize()
       Next
    End Sub
 

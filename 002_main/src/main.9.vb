@@ -169,8 +169,8 @@ Partial Public Class Main
 
                     ' update cursor 1 texts
                     If .Cursor1.visible Then
-                        updateValues(.Cursor1, CursorTab)
-                        updateValues(.Cursor1, .Cursor2, CursorTab.xyGraph)
+                        DrawcursorCrosshairs(.Cursor1, CursorTab)
+                        CursorXY_setStatusTextAndLabels(.Cursor1, .Cursor2, CursorTab.xyGraph)
                         lblCursor1x.Text = .Cursor1.statusTextX
                         lblCursor1y.Text = .Cursor1.statusTextY
                         ' Labels are at least 80 pixels wide. The y label gets 4 extra pixels. For
@@ -215,7 +215,7 @@ Partial Public Class Main
 
                     ' update cursor 2 texts
                     If .Cursor2.visible Then
-                        updateValues(.Cursor2, .Cursor1, CursorTab.xyGraph)
+                        CursorXY_setStatusTextAndLabels(.Cursor2, .Cursor1, CursorTab.xyGraph)
                         lblCursor2x.Text = .Cursor2.statusTextX
                         lblCursor2y.Text = .Cursor2.statusTextY
                         lblCursor2x.Width = Math.Max(CInt(temporaryGraphics.MeasureString(lblCursor2x.Text, lblCursor2x.Font).Width), 80)
@@ -267,19 +267,19 @@ Partial Public Class Main
             ' Main cursor
 
             If .Cursor1.visible Then
-                updateValues(.Cursor1, CursorTab)
+                DrawcursorCrosshairs(.Cursor1, CursorTab)
                 ' For the active tab, the status-strip block above has already done this update.
                 ' Here it is done only for tabs in other windows.
-                If Not CursorTab Is Me.ActiveTab Then updateValues(.Cursor1, .Cursor2, CursorTab.xyGraph) 'For multiple windows, transfer notes afterwards to all
+                If Not CursorTab Is Me.ActiveTab Then CursorXY_setStatusTextAndLabels(.Cursor1, .Cursor2, CursorTab.xyGraph) 'For multiple windows, transfer notes afterwards to all
                 .Cursor1.setCursorColor()
-                If .Cursor1.showlabel = True Then updateCursorLabelText(.Cursor1)
+                If .Cursor1.showlabel = True Then SizeCursorLabel(.Cursor1)
             End If
 
             ' Background cursor
 
             If .Cursor2.visible Then
-                updateValues(.Cursor2, CursorTab)
-                If Not CursorTab Is Me.ActiveTab Then updateValues(.Cursor2, .Cursor1, CursorTab.xyGraph) 'For multiple windows, transfer notes afterwards to all
+                DrawcursorCrosshairs(.Cursor2, CursorTab)
+                If Not CursorTab Is Me.ActiveTab Then CursorXY_setStatusTextAndLabels(.Cursor2, .Cursor1, CursorTab.xyGraph) 'For multiple windows, transfer notes afterwards to all
                 .Cursor2.setCursorColor()
 
                 If .Cursor2.picboxH.BackColor = Color.White Then
@@ -288,16 +288,16 @@ Partial Public Class Main
                     lblCursor2Cross.ForeColor = .Cursor2.picboxH.BackColor
                 End If
                 If .Cursor2.showlabel = True Then
-                    updateCursorLabelText(.Cursor2)
+                    SizeCursorLabel(.Cursor2)
                 End If
             End If
 
             ' simple auto-relocation of the cursor labels
-            If (.Cursor1.showlabel Or .Cursor2.showlabel) And .Cursor1.autoLabelLocation Then Call autoPositioningCursorLabels(.Cursor1, .Cursor2) ' and auto-relocation of the cursor labels
+            If (.Cursor1.showlabel Or .Cursor2.showlabel) And .Cursor1.autoLabelLocation Then Call CursorLabelOverlapCorrection(.Cursor1, .Cursor2) ' and auto-relocation of the cursor labels
 
             ' all the magic is inside of drawCursorLabel.
             If .Cursor1.visible And .Cursor1.showlabel Then
-                setTextMinimumWidth(.Cursor1)
+                CursorXY_setPositionOfLabel(.Cursor1)
                 Call drawCursorLabel(.Cursor1)
                 .Cursor1.picboxL.Visible = True
             Else
@@ -306,7 +306,7 @@ Partial Public Class Main
 
             ' all the magic is inside of drawCursorLabel.
             If .Cursor2.visible And .Cursor2.showlabel Then
-                setTextMinimumWidth(.Cursor2)
+                CursorXY_setPositionOfLabel(.Cursor2)
                 Call drawCursorLabel(.Cursor2)
                 .Cursor2.picboxL.Visible = True
             Else
@@ -415,15 +415,17 @@ Partial Public Class Main
     Public Function TabControl(window As Child) As TabControl
 
         If window Is Nothing Then Return Nothing
-        ' This assumes the window's ActiveControl is its TabControl. It returns Nothing when no
-        ' control is active, and DirectCast throws if any other control type is active.
-        Return DirectCast(window.ActiveControl, TabControl)
+        ' The window's own tab control; its ActiveControl is Nothing while another window is
+        ' being activated.
+        Return window.TabControl1
 
     End Function
 
     Public Function ActiveTabIndex() As Integer
 
         If ActiveTabControl() Is Nothing Then Return -1
+        ' A window without tabs has no selected tab (Mono reports SelectedIndex 0 for it).
+        If ActiveTabControl.TabCount = 0 Then Return -1
         ' SelectedIndex is also -1 when the control has no selected tab, so callers test for >= 0.
         Return ActiveTabControl.SelectedIndex
 
@@ -433,6 +435,7 @@ Partial Public Class Main
 
         If window Is Nothing Then Return -1
         If TabControl(window) Is Nothing Then Return -1
+        If TabControl(window).TabCount = 0 Then Return -1
         Return TabControl(window).SelectedIndex
 
     End Function
@@ -651,7 +654,7 @@ Partial Public Class Main
     Private Sub menuFileOpen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles menuFileOpen.Click
 
         Dim tempc As New curve
-        ofdLoadCurve.Reset()
+        ofdLoadScript.Reset()
         ofdLoadScript.Title = "Load Script File"
         ofdLoadScript.InitialDirectory = VPcurdir
         ofdLoadScript.Filter = "Script files (*.vps)|*.vps|All files(*.*)|*.*"
@@ -675,7 +678,7 @@ Partial Public Class Main
     End Sub
     Private Sub MenuFileImport_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuFileImport.Click
         Dim tempc As New curve
-        ofdLoadCurve.Reset()
+        ofdLoadScript.Reset()
         ofdLoadScript.Title = "Import Script File"
         ofdLoadScript.InitialDirectory = VPcurdir
         ofdLoadScript.Filter = "Script files (*.vps)|*.vps|All files(*.*)|*.*"
@@ -779,7 +782,7 @@ Partial Public Class Main
 
         Dim PD1Printdoc1 As New System.Drawing.Printing.PrintDocument
         ' The handler renders the active plot each time a page is printed.
-        AddHandler PD1Printdoc1.PrintPage, AddressOf PrintActiveXYpicturebox
+        AddHandler PD1Printdoc1.PrintPage, AddressOf PrintDocument_PrintPage
 
         PD1Printdoc1.DocumentName = "Print XY-Graph"
 
