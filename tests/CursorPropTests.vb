@@ -1,29 +1,15 @@
-Imports System.IO
 Imports main
 
 ' Jobs of the Cursor Properties dialog (issue 9), driven through its own controls, then the searches and
 ' the formatting the dialog rests on.
 Public Class CursorPropTests
 
-    Private Shared ReadOnly Dir As String = Path.Combine(Path.GetTempPath(), "vp_cursorproptests")
     ' x = 0..20; strict peaks at 2 (3), 6 (5), 14 (2); troughs at 4 (0), 10 (-4), 18 (-3).
     Private Shared ReadOnly Ys As Double() = {0, 1, 3, 1, 0, 2, 5, 2, 0, -1, -4, -1, 0, 1, 2, 1, 0, -2, -3, -2, 0}
-
-    Private Shared ReadOnly Property M As Global.main.Main
-        Get
-            Return Global.main.My.MyProject.Forms.Main
-        End Get
-    End Property
 
     Private Shared ReadOnly Property CP As Global.main.CursorProp
         Get
             Return Global.main.My.MyProject.Forms.CursorProp
-        End Get
-    End Property
-
-    Private Shared ReadOnly Property Plot As XYplot
-        Get
-            Return M.activeXYplot()
         End Get
     End Property
 
@@ -33,34 +19,10 @@ Public Class CursorPropTests
         End Get
     End Property
 
-    Private Shared Function WriteData(ByVal name As String, ByVal xs As Double(), ByVal ys As Double()) As String
-        Directory.CreateDirectory(Dir)
-        Dim f As String = Path.Combine(Dir, name)
-        File.WriteAllLines(f, Enumerable.Range(0, xs.Length).Select(Function(i) xs(i).ToString(Globalization.CultureInfo.InvariantCulture) & " " & ys(i).ToString(Globalization.CultureInfo.InvariantCulture)))
-        Return f
-    End Function
-
     ' One window, one graph with the test curve, cursors shown, cursor 1 at x = 0, dialog open.
     Private Shared Sub Fresh()
-        If Not M.Visible Then
-            ' MainLoad reads the runner's arguments as data files: close its message boxes.
-            Dim t As New Timer With {.Interval = 50}
-            AddHandler t.Tick, Sub()
-                                   For Each f As Form In New List(Of Form)(Application.OpenForms.Cast(Of Form)())
-                                       If f.GetType().Name.Contains("MessageBox") Then f.DialogResult = DialogResult.OK
-                                   Next
-                               End Sub
-            t.Start()
-            M.Show()
-            Application.DoEvents()
-            t.Stop()
-        End If
-        Global.main.My.MyProject.Forms.Options.ckbAskBeforeCloseWindow.Checked = False
-        While M.MdiChildren.Length > 0
-            M.MdiChildren(0).Close()
-        End While
-        M.menuFileNewWindow.PerformClick()
-        M.LoadCurve(WriteData("p.txt", Enumerable.Range(0, 21).Select(Function(i) CDbl(i)).ToArray(), Ys))
+        NewWindow()
+        M.LoadCurve(DataXY("p.txt", Enumerable.Range(0, 21).Select(Function(i) CDbl(i)).ToArray(), Ys))
         Plot.Xrange = New range(0, 20)
         If Not M.ActiveTab().Cursor1.visible Then M.menuGraphShowCursors.PerformClick()
         M.ActiveTab().ActiveCursorIndex = 1
@@ -152,8 +114,8 @@ Public Class CursorPropTests
     <Fact>
     Public Sub ChoosesVisibleCurveThroughTheMap()
         Fresh()
-        M.LoadCurve(WriteData("q.txt", {0, 20}, {7, 7}))
-        M.LoadCurve(WriteData("r.txt", {0, 20}, {9, 9}))
+        M.LoadCurve(DataXY("q.txt", {0, 20}, {7, 7}))
+        M.LoadCurve(DataXY("r.txt", {0, 20}, {9, 9}))
         Plot.CurveList(1).visible = False
         CP.getValuesFromGraph()
         Assert.Equal(2, CP.cmbCurve.Items.Count)
@@ -171,7 +133,7 @@ Public Class CursorPropTests
             xs.Add(If(i <= 10, i, If(i <= 20, 20 - i, i - 20)))
             ys.Add(If(i > 20, 100 + i, i))
         Next
-        M.LoadCurve(WriteData("s.txt", xs.ToArray(), ys.ToArray()))
+        M.LoadCurve(DataXY("s.txt", xs.ToArray(), ys.ToArray()))
         Plot.CurveList(1).backtrace = True
         CP.cmbCurve.SelectedIndex = 1
         Cur.MoveToXvalueInSweep(5, 1)

@@ -1,70 +1,14 @@
-Imports System.IO
 Imports main
 
 ' Curve tools and loading dialogs (issue 12), reached from the Graph Properties curve-list menu.
 Public Class CurveToolsTests
-
-    Private Shared ReadOnly Property M As Global.main.Main
-        Get
-            Return Global.main.My.MyProject.Forms.Main
-        End Get
-    End Property
-
-    Private Shared ReadOnly Property Plot As XYplot
-        Get
-            Return M.activeXYplot()
-        End Get
-    End Property
-
-    Private Shared Function Find(Of T As Form)() As T
-        For Each f As Form In Application.OpenForms
-            If TypeOf f Is T AndAlso f.Visible Then Return DirectCast(f, T)
-        Next
-        Return Nothing
-    End Function
-
-    ' Runs act while a timer works through the steps in order: each step is tried on every tick
-    ' until it returns True. Steps that open a modal dialog post the click with BeginInvoke.
-    ' Message boxes are answered with OK and their texts returned.
-    Private Shared Function Drive(ByVal act As Action, ByVal ParamArray steps As Func(Of Boolean)()) As List(Of String)
-        Dim shown As New List(Of String)
-        Dim i As Integer = 0
-        Dim t As New Timer With {.Interval = 60}
-        AddHandler t.Tick, Sub()
-                               For Each f As Form In Application.OpenForms
-                                   If f.GetType().Name.Contains("MessageBox") Then
-                                       Dim txt As String = ""
-                                       For Each c As Control In f.Controls
-                                           txt &= c.Text
-                                       Next
-                                       shown.Add(txt)
-                                       f.DialogResult = DialogResult.OK
-                                       Exit Sub
-                                   End If
-                               Next
-                               If i < steps.Length AndAlso steps(i)() Then i += 1
-                           End Sub
-        t.Start()
-        Try
-            act()
-        Finally
-            t.Stop()
-        End Try
-        Assert.Equal(steps.Length, i)
-        Return shown
-    End Function
-
-    Private Shared Function Later(ByVal f As Form, ByVal b As Button) As Boolean
-        f.BeginInvoke(New Action(AddressOf b.PerformClick))
-        Return True
-    End Function
 
     ' The curve editor on curve k of a fresh graph, opened by the "Edit Samples" menu entry.
     Private Shared Sub EditSamples(ByVal k As Integer, ByVal ParamArray steps As Func(Of Boolean)())
         Dim gp As GraphProp = GraphPropTests.Open()
         gp.lbxCurves.SelectedIndex = -1
         gp.lbxCurves.SelectedIndex = k
-        Drive(Sub() gp.ctmCurvesEdit.PerformClick(), steps)
+        Drive(Sub() gp.ctmCurvesEdit.PerformClick(), DialogResult.OK, steps)
     End Sub
 
     Private Shared Function Ed() As CurveEditor
@@ -140,7 +84,6 @@ Public Class CurveToolsTests
 
     <Fact>
     Public Sub XMatchShiftsTheCrossingOntoTheTarget()
-        Dim shown As List(Of String) = Nothing
         EditSamples(0,
             Function() Ed() IsNot Nothing AndAlso Later(Ed(), Ed().btnXmatch),
             Function()
@@ -162,7 +105,7 @@ Public Class CurveToolsTests
         gp.lbxCurves.SelectedIndex = -1
         gp.lbxCurves.SelectedIndex = 1
         Dim s As New Dictionary(Of String, String)
-        Drive(Sub() gp.ctmCurvesStatistics.PerformClick(),
+        Drive(Sub() gp.ctmCurvesStatistics.PerformClick(), DialogResult.OK,
             Function()
                 Dim cs As CurveStatistics = Find(Of CurveStatistics)()
                 If cs Is Nothing Then Return False
@@ -177,18 +120,18 @@ Public Class CurveToolsTests
         ' y = 0..20: mean 10, RMS sqrt(2870/21), sample std dev sqrt(770/20).
         Assert.Equal(Plot.CurveList(1).title, s("txtName"))
         Assert.Equal("21", s("txtSampleCount"))
-        Assert.True(Global.main.IO.parseEng(s("txtYmean"), v)) : Assert.Equal(10.0, v, 4)
-        Assert.True(Global.main.IO.parseEng(s("txtYRMS"), v)) : Assert.Equal(Math.Sqrt(2870 / 21), v, 4)
-        Assert.True(Global.main.IO.parseEng(s("txtYstdv"), v)) : Assert.Equal(Math.Sqrt(770 / 20), v, 4)
-        Assert.True(Global.main.IO.parseEng(s("txtYPAR"), v)) : Assert.Equal(20 / Math.Sqrt(2870 / 21), v, 4)
+        Assert.True(Global.main.IO.parseEng(s("txtYmean"), v)) : Assert.Equal(10.0, v, 0.0001)
+        Assert.True(Global.main.IO.parseEng(s("txtYRMS"), v)) : Assert.Equal(Math.Sqrt(2870 / 21), v, 0.0001)
+        Assert.True(Global.main.IO.parseEng(s("txtYstdv"), v)) : Assert.Equal(Math.Sqrt(770 / 20), v, 0.0001)
+        Assert.True(Global.main.IO.parseEng(s("txtYPAR"), v)) : Assert.Equal(20 / Math.Sqrt(2870 / 21), v, 0.0001)
         Assert.Equal("1 Positive", s("txtSweeps"))
     End Sub
 
     <Fact>
     Public Sub AdvancedLoadChoosesColumnsAndReportsBadFile()
         Dim gp As GraphProp = GraphPropTests.Open(1)
-        Dim f As String = GraphPropTests.Data("three.txt", 4)
-        Dim shown As List(Of String) = Drive(Sub() gp.ctmCurvesLoadSelectCol.PerformClick(),
+        Dim f As String = Data("three.txt", 4)
+        Dim shown As List(Of String) = Drive(Sub() gp.ctmCurvesLoadSelectCol.PerformClick(), DialogResult.OK,
             Function()
                 Dim a As AdvancedLoadCurve = Find(Of AdvancedLoadCurve)()
                 If a Is Nothing Then Return False
@@ -215,9 +158,9 @@ Public Class CurveToolsTests
     <Fact>
     Public Sub LoadMultipleLoadsEachYColumnIncludingColumnZero()
         Dim gp As GraphProp = GraphPropTests.Open(1)
-        Global.main.My.MyProject.Forms.Options.ckbUseCurveHeaders.Checked = True
-        Dim f As String = GraphPropTests.Data("multi.txt", 4, "names: t a b c")
-        Dim shown As List(Of String) = Drive(Sub() gp.ctmCurvesLoadMultiCol.PerformClick(),
+        Opt.ckbUseCurveHeaders.Checked = True
+        Dim f As String = Data("multi.txt", 4, header:="names: t a b c")
+        Dim shown As List(Of String) = Drive(Sub() gp.ctmCurvesLoadMultiCol.PerformClick(), DialogResult.OK,
             Function()
                 Dim lm As LoadMultiple = Find(Of LoadMultiple)()
                 If lm Is Nothing Then Return False

@@ -1,74 +1,12 @@
-Imports System.IO
-Imports System.Reflection
 Imports main
 
 ' Graph Properties dialog (issue 8), opened as the program opens it (Graph > Graph Properties).
 Public Class GraphPropTests
 
-    Private Shared ReadOnly Dir As String = Path.Combine(Path.GetTempPath(), "vp_graphproptests")
-
-    Private Shared ReadOnly Property M As Global.main.Main
-        Get
-            Return Global.main.My.MyProject.Forms.Main
-        End Get
-    End Property
-
-    Private Shared ReadOnly Property Opt As Global.main.Options
-        Get
-            Return Global.main.My.MyProject.Forms.Options
-        End Get
-    End Property
-
-    Private Shared ReadOnly Property Plot As XYplot
-        Get
-            Return M.activeXYplot()
-        End Get
-    End Property
-
-    ' x = i, then columns c*i for c = 1..cols-1 (i = 0..20).
-    Friend Shared Function Data(ByVal name As String, ByVal cols As Integer, Optional ByVal header As String = Nothing) As String
-        Directory.CreateDirectory(Dir)
-        Dim lines As New List(Of String)
-        If header IsNot Nothing Then lines.Add(header)
-        For i As Integer = 0 To 20
-            Dim l As String = i.ToString
-            For c As Integer = 1 To cols - 1
-                l &= " " & (c * i).ToString(Globalization.CultureInfo.InvariantCulture)
-            Next
-            lines.Add(l)
-        Next
-        Dim f As String = Path.Combine(Dir, name)
-        File.WriteAllLines(f, lines)
-        Return f
-    End Function
-
-    ' One fresh window holding three curves, then Graph > Graph Properties.
+    ' One fresh window holding three curves (x = i, y = i), then Graph > Graph Properties.
     Friend Shared Function Open(Optional ByVal curves As Integer = 3) As GraphProp
-        If Not M.Visible Then
-            ' Main reads the test runner's arguments as data files: answer its messages.
-            Dim t As New Timer With {.Interval = 50}
-            AddHandler t.Tick, Sub()
-                                   For Each f As Form In Application.OpenForms
-                                       If f.GetType().Name.Contains("MessageBox") Then
-                                           f.DialogResult = DialogResult.OK
-                                           Exit For
-                                       End If
-                                   Next
-                               End Sub
-            t.Start()
-            M.Show()
-            Application.DoEvents()
-            t.Stop()
-        End If
-        Opt.ckbAskBeforeCloseWindow.Checked = False
-        Opt.ckbAskBeforeDeleteCurve.Checked = False
+        NewWindow()
         Opt.ckbRedrawPropertiesChanged.Checked = True
-        M.menuSessionSynchNoneRange.PerformClick()
-        While M.MdiChildren.Length > 0
-            M.MdiChildren(0).Close()
-        End While
-        M.menuFileNewWindow.PerformClick()
-        Application.DoEvents()
         For k As Integer = 1 To curves
             Assert.True(M.LoadCurve(Data("c" & k & ".txt", 2)))
         Next
@@ -76,12 +14,6 @@ Public Class GraphPropTests
         Application.DoEvents()
         Return Global.main.My.MyProject.Forms.GraphProp
     End Function
-
-    ' Raises a private event handler of the dialog, e.g. "txtXmin_LostFocus".
-    Friend Shared Sub Raise(ByVal gp As GraphProp, ByVal handler As String, Optional ByVal e As EventArgs = Nothing)
-        Dim mi As MethodInfo = GetType(GraphProp).GetMethod(handler, BindingFlags.Instance Or BindingFlags.NonPublic)
-        mi.Invoke(gp, New Object() {gp, If(e, EventArgs.Empty)})
-    End Sub
 
     Private Shared Sub SelectCurves(ByVal gp As GraphProp, ByVal ParamArray idx As Integer())
         gp.lbxCurves.SelectedIndex = -1
@@ -193,19 +125,8 @@ Public Class GraphPropTests
         Assert.Equal(t1, Plot.CurveList(1).title)
         ' Save As of several curves must not blank the others' file and columns.
         Dim f2 As String = Plot.CurveList(2).datafile
-        Dim t As New Timer With {.Interval = 50}
-        AddHandler t.Tick, Sub()
-                               For Each f As Form In Application.OpenForms
-                                   If f.GetType().Name.Contains("FileDialog") Then f.DialogResult = DialogResult.Cancel
-                               Next
-                           End Sub
         SelectCurves(gp, 0, 2)
-        t.Start()
-        Try
-            gp.ctmCurvesSaveAs.PerformClick()
-        Finally
-            t.Stop()
-        End Try
+        Answer(Sub() gp.ctmCurvesSaveAs.PerformClick(), DialogResult.Cancel)
         Assert.Equal(f2, Plot.CurveList(2).datafile)
         Assert.Equal(2, Plot.CurveList(2).ycolumn)
     End Sub

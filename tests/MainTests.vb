@@ -1,91 +1,19 @@
 Imports System.IO
-Imports System.Reflection
 Imports main
 
 ' Jobs of the main window (issue 6) driven through Main's own menu items and handlers.
 Public Class MainTests
 
-    Private Shared ReadOnly Dir As String = Path.Combine(Path.GetTempPath(), "vp_maintests")
-
-    Private Shared ReadOnly Property M As Global.main.Main
-        Get
-            Return Global.main.My.MyProject.Forms.Main
-        End Get
-    End Property
-
-    Private Shared ReadOnly Property Opt As Global.main.Options
-        Get
-            Return Global.main.My.MyProject.Forms.Options
-        End Get
-    End Property
-
-    ' Main shown with no windows, no questions asked, then one fresh window with one graph.
+    ' One fresh window with one graph; drag and drop loads one curve per file.
     Private Shared Function Fresh() As Child
-        If Not M.Visible Then
-            ' MainLoad takes the test runner's arguments for data files: answer its messages.
-            Answering(Sub()
-                          M.Show()
-                          Application.DoEvents()
-                      End Sub)
-        End If
-        Opt.ckbAskBeforeCloseWindow.Checked = False
-        Opt.ckbAskBeforeReloadCurve.Checked = False
+        Dim w As Child = NewWindow()
         Opt.ckbDandDallColumns.Checked = False
-        M.menuSessionSynchNoneRange.PerformClick()
-        While M.MdiChildren.Length > 0
-            M.MdiChildren(0).Close()
-        End While
-        M.menuFileNewWindow.PerformClick()
-        Application.DoEvents()
-        Return M.ActiveWindow()
-    End Function
-
-    Private Shared Function Data(ByVal name As String, ByVal cols As Integer, Optional ByVal gain As Double = 1) As String
-        Directory.CreateDirectory(Dir)
-        Dim lines As New List(Of String)
-        For i As Integer = 0 To 20
-            Dim l As String = i.ToString
-            For c As Integer = 1 To cols - 1
-                l &= " " & (gain * c * i).ToString(Globalization.CultureInfo.InvariantCulture)
-            Next
-            lines.Add(l)
-        Next
-        Dim f As String = Path.Combine(Dir, name)
-        File.WriteAllLines(f, lines)
-        Return f
+        Return w
     End Function
 
     Private Shared Function Run(ByVal name As String, ByVal ParamArray args As Object()) As Object
-        Dim mi As MethodInfo = GetType(Global.main.Main).GetMethod(name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public, Nothing, Array.ConvertAll(args, Function(a) a.GetType()), Nothing)
-        Return mi.Invoke(M, args)
+        Return TestProgram.Run(M, name, args)
     End Function
-
-    ' Runs act; every message box shown meanwhile is answered with OK and its caption returned.
-    Private Shared Function Answering(ByVal act As Action) As List(Of String)
-        Dim shown As New List(Of String)
-        Dim t As New Timer With {.Interval = 50}
-        AddHandler t.Tick, Sub()
-                               For Each f As Form In New List(Of Form)(Application.OpenForms.Cast(Of Form)())
-                                   If f.GetType().Name.Contains("MessageBox") Then
-                                       shown.Add(f.Text)
-                                       f.DialogResult = DialogResult.OK
-                                   End If
-                               Next
-                           End Sub
-        t.Start()
-        Try
-            act()
-        Finally
-            t.Stop()
-        End Try
-        Return shown
-    End Function
-
-    Private Shared ReadOnly Property Plot As XYplot
-        Get
-            Return M.activeXYplot()
-        End Get
-    End Property
 
     <Fact>
     Public Sub NewWindowHasFirstGraph()
@@ -102,11 +30,10 @@ Public Class MainTests
         Assert.True(M.LoadAllColumns(Data("four.txt", 4)))
         Assert.Equal(4, Plot.CurveList.Count)
         Assert.Equal(4, Plot.CurveList(3).ycolumn)
-        Dim bad As String = Path.Combine(Dir, "bad.txt")
-        File.WriteAllText(bad, "1 2" & vbLf & "3" & vbLf)
+        Dim bad As String = WriteLines("bad.txt", {"1 2", "3"})
         Opt.ckbIgnoreCorruptDataLines.Checked = False
         Dim ok As Boolean = True
-        Dim msgs As List(Of String) = Answering(Sub() ok = M.LoadCurve(bad))
+        Dim msgs As List(Of String) = Answer(Sub() ok = M.LoadCurve(bad))
         Assert.False(ok)
         Assert.Single(msgs)
         Assert.Equal(4, Plot.CurveList.Count)
@@ -153,7 +80,7 @@ Public Class MainTests
         Assert.Equal(2, M.MdiChildren.Length)
         Assert.Equal("g", Plot.CurveList(0).title)
         Assert.NotNull(M.ActiveXYplotPicturebox().Image)   ' drawn in its new window
-        Answering(Sub() M.menuEditDeleteGraph.PerformClick())
+        Answer(Sub() M.menuEditDeleteGraph.PerformClick())
         Assert.Equal(0, M.ActiveWindow().TabControl1.TabCount)
     End Sub
 

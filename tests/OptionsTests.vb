@@ -6,35 +6,10 @@ Imports main
 ' Load gives the same options back.
 Public Class OptionsTests
 
-    Private Shared ReadOnly Dir As String = Path.Combine(Path.GetTempPath(), "vp_optionstests")
-
-    Private Shared ReadOnly Property M As Global.main.Main
-        Get
-            Return Global.main.My.MyProject.Forms.Main
-        End Get
-    End Property
-
-    Private Shared ReadOnly Property Opt As Global.main.Options
-        Get
-            Return Global.main.My.MyProject.Forms.Options
-        End Get
-    End Property
-
     ' Main and the dialog shown (not modal, so the test can drive it), palette reset.
     Private Shared Sub ShowOptions()
-        If Not M.Visible Then
-            ' Start-up reads the runner's command line as files to open; its messages get OK.
-            Dim t As New Timer With {.Interval = 50}
-            AddHandler t.Tick, Sub()
-                                   For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray
-                                       If f.GetType().Name.Contains("MessageBox") Then f.DialogResult = DialogResult.OK
-                                   Next
-                               End Sub
-            t.Start()
-            M.Show()
-            t.Stop()
-        End If
-        If Not Opt.Visible Then Opt.Show()
+        Reset()
+        Opt.Show()
         Application.DoEvents()
         Opt.ctmColorReset.PerformClick()
     End Sub

@@ -3,20 +3,6 @@ Imports main
 
 Public Class ScriptTests
 
-    Private Shared ReadOnly Dir As String = Path.Combine(Path.GetTempPath(), "vp_scripttests")
-
-    Private Shared ReadOnly Property MainForm As Global.main.Main
-        Get
-            Return Global.main.My.MyProject.Forms.Main
-        End Get
-    End Property
-
-    Private Shared ReadOnly Property Opt As Global.main.Options
-        Get
-            Return Global.main.My.MyProject.Forms.Options
-        End Get
-    End Property
-
     Private Shared ReadOnly Property ErrDlg As Global.main.ScriptErrorDialog
         Get
             Return Global.main.My.MyProject.Forms.ScriptErrorDialog
@@ -31,55 +17,27 @@ Public Class ScriptTests
     End Function
 
     ' Runs a script; every error dialog is answered with "answer" (after "edit" replaced the
-    ' line, if given). Returns the messages the dialog showed.
+    ' line, if given), "Save the corrected script?" after a retry with No. Returns the messages
+    ' the error dialog showed.
     Private Shared Function RunScript(ByVal file As String, ByVal onlyOptions As Boolean, _
                                       Optional ByVal answer As DialogResult = DialogResult.Ignore, _
                                       Optional ByVal edit As String = Nothing) As List(Of String)
         Dim shown As New List(Of String)
-        Dim t As New Timer With {.Interval = 50}
-        AddHandler t.Tick, Sub()
-                               If ErrDlg.Visible Then
-                                   shown.Add(ErrDlg.lblErrorType.Text & "|" & ErrDlg.txtErrorLine.Text)
-                                   If edit IsNot Nothing Then ErrDlg.txtErrorLine.Text = edit : edit = Nothing
-                                   ErrDlg.DialogResult = answer
-                               End If
-                               ' "Save the corrected script?" after a retry: answer No.
-                               Dim forms As New List(Of Form)
-                               For Each f As Form In Application.OpenForms
-                                   forms.Add(f)
-                               Next
-                               For Each f As Form In forms
-                                   If f.Text = "Save changes to script?" Then f.DialogResult = DialogResult.No
-                               Next
-                           End Sub
-        t.Start()
-        Try
-            Assert.True(Global.main.Script.LoadScriptFromFile(file, onlyOptions, True, False))
-        Finally
-            t.Stop()
-        End Try
+        TestProgram.Answer(Sub() Assert.True(Global.main.Script.LoadScriptFromFile(file, onlyOptions, True, False)),
+                           Function(f)
+                               If f.Text = "Save changes to script?" Then Return DialogResult.No
+                               If f IsNot ErrDlg Then Return DialogResult.None
+                               shown.Add(ErrDlg.lblErrorType.Text & "|" & ErrDlg.txtErrorLine.Text)
+                               If edit IsNot Nothing Then ErrDlg.txtErrorLine.Text = edit : edit = Nothing
+                               Return answer
+                           End Function)
         Return shown
     End Function
 
+    ' No windows; under Mono a scripted resize raises ResizeEnd, whose redraw needs a graph in the window.
     Private Shared Sub ShowMain()
-        If Not MainForm.Visible Then
-            ' Start-up treats the test runner's arguments as data files; answer its messages.
-            Dim t As New Timer With {.Interval = 100}
-            AddHandler t.Tick, Sub()
-                                   For Each f As Form In Application.OpenForms
-                                       If f.Modal Then f.DialogResult = DialogResult.Cancel : Exit For
-                                   Next
-                               End Sub
-            t.Start()
-            MainForm.Show()
-            Application.DoEvents()
-            t.Stop()
-        End If
-        ' Under Mono a scripted resize raises ResizeEnd, whose redraw needs a graph in the window.
+        Reset()
         Opt.ckbRedrawSizeChange.Checked = False
-        While MainForm.MdiChildren.Length > 0
-            MainForm.MdiChildren(0).Close()
-        End While
         ' Let the window system finish the closing before new windows are made active.
         Dim until As Date = Now.AddMilliseconds(300)
         While Now < until
@@ -89,18 +47,16 @@ Public Class ScriptTests
     End Sub
 
     Private Shared Function DataFile() As String
-        Directory.CreateDirectory(Dir)
         Dim lines As New List(Of String) From {"title: Ramp", "# x y z"}
         For i As Integer = 0 To 20
             lines.Add(i.ToString & ", " & (i * 2).ToString & "m" & vbTab & (-i).ToString)
         Next
-        Dim f As String = Path.Combine(Dir, "ramp.txt")
-        File.WriteAllLines(f, lines)
-        Return f
+        Return WriteLines("ramp.txt", lines)
     End Function
 
     <Fact>
     Public Sub OptionsScriptSetsDefaultsAndSkipsSessionCommands()
+        Reset()
         Dim f As String = WriteFile("opts.vps", _
             "# options", _
             "graphdefault headline=""a=b c"" legend=yes", _
@@ -108,21 +64,22 @@ Public Class ScriptTests
             "addwindow ti=""never""", _
             "colorclearall", _
             "colordef 2 ""Red"" 255 0 0")
-        Dim windows As Integer = MainForm.MdiChildren.Length
+        Dim windows As Integer = M.MdiChildren.Length
         Assert.Empty(RunScript(f, True))
         ' A value is everything after the first "=", quotes removed.
         Assert.Equal("a=b c", Opt.txtHeadline.Text)
         Assert.True(Opt.ckbShowLegend.Checked)
         Assert.True(Opt.ckbInitialWindow.Checked)
-        Assert.Equal(windows, MainForm.MdiChildren.Length)
+        Assert.Equal(windows, M.MdiChildren.Length)
         ' colordef past the end appends; the palette starts again with Black.
-        Assert.Equal(2, MainForm.ColorList.Count)
-        Assert.Equal(Color.FromArgb(255, 0, 0).ToArgb, MainForm.ColorList(1).color.ToArgb)
-        Assert.Equal(f, MainForm.SessionFilename)
+        Assert.Equal(2, M.ColorList.Count)
+        Assert.Equal(Color.FromArgb(255, 0, 0).ToArgb, M.ColorList(1).color.ToArgb)
+        Assert.Equal(f, M.SessionFilename)
     End Sub
 
     <Fact>
     Public Sub ErrorDialogSkipAbortAndRetry()
+        Reset()
         Dim f As String = WriteFile("err.vps", "graphdefault legend=maybe", "graphdefault headline=after", "graphdefault headline=last")
         Opt.txtHeadline.Text = ""
         ' Skip: the message names value, parameter and line; the script goes on.
@@ -163,9 +120,9 @@ Public Class ScriptTests
             "  addgraph ti=""G2""", _
             "addwindow ti=""Win B""")
         Assert.Empty(RunScript(f, False))
-        Assert.Equal(2, MainForm.MdiChildren.Length)
+        Assert.Equal(2, M.MdiChildren.Length)
         Assert.True(File.Exists(Path.Combine(Dir, "ramp.png")))
-        Dim winA As Child = CType(MainForm.MdiChildren(0), Child)
+        Dim winA As Child = CType(M.MdiChildren(0), Child)
         Dim plot As XYplot = CType(winA.TabControl1.TabPages(0), xyPlotTab).xyGraph
         Assert.Equal(2, winA.TabControl1.TabPages.Count)
         Assert.Equal("G1", winA.TabControl1.TabPages(0).Text)
@@ -188,8 +145,8 @@ Public Class ScriptTests
         Assert.Contains("location=10:20 size=500:400", text)
         ShowMain()
         Assert.Empty(RunScript(saved, False))
-        Assert.Single(MainForm.MdiChildren)
-        winA = CType(MainForm.MdiChildren(0), Child)
+        Assert.Single(M.MdiChildren)
+        winA = CType(M.MdiChildren(0), Child)
         Assert.Equal("Win A", winA.Text)
         plot = CType(winA.TabControl1.TabPages(0), xyPlotTab).xyGraph
         Assert.Equal({"two", "minus"}, {plot.CurveList(0).title, plot.CurveList(1).title})
@@ -198,7 +155,6 @@ Public Class ScriptTests
         Assert.Equal(10.0, plot.NoteList(0).yco)
         Assert.Equal(-20.0, plot.Yrange.min)
         Assert.Equal(Path.Combine(Dir, "ramp.png"), plot.GraphicsFile)
-        ShowMain()
     End Sub
 
     <Fact>

@@ -2,15 +2,9 @@ Imports main
 
 Public Class XYplotTests
 
-    Private Shared ReadOnly Property MainForm As Global.main.Main
-        Get
-            Return Global.main.My.MyProject.Forms.Main
-        End Get
-    End Property
-
     Private Shared Function MakeCurve(ByVal n As Integer, ByVal x0 As Double, ByVal x1 As Double, ByVal f As Func(Of Double, Double), _
                                       Optional ByVal color As Integer = 0) As curve
-        MainForm.initColors()
+        M.initColors()
         Dim c As New curve With {.title = "c" & color, .samples = n, .linewidth = 2, .linecolorno = color, .connect = connectstyles.linear}
         ReDim c.data(n - 1)
         For i As Integer = 0 To n - 1
@@ -44,7 +38,7 @@ Public Class XYplotTests
     End Function
 
     Private Shared Function CurveColour(ByVal c As curve) As Color
-        Return MainForm.ColorFromNo(c.linecolorno).color
+        Return M.ColorFromNo(c.linecolorno).color
     End Function
 
     Private Shared Function PlotArea(ByVal xy As XYplot) As Rectangle
@@ -62,39 +56,21 @@ Public Class XYplotTests
 
     <Fact>
     Public Sub RedrawOfTabShowsCurveAxesAndLegend()
-        ' Main's Load opens the test runner's arguments as data files; the timer closes the
-        ' message boxes that follow.
-        Dim t As New Timer With {.Interval = 50}
-        AddHandler t.Tick, Sub()
-                               For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-                                   If f.Modal Then f.DialogResult = DialogResult.OK
-                               Next
-                           End Sub
-        t.Start()
-        If Not MainForm.Visible Then MainForm.Show() : Application.DoEvents()
-        t.Stop()
-        While MainForm.MdiChildren.Length > 0
-            MainForm.MdiChildren(0).Close()
-        End While
-        Dim window As Child = MainForm.AddWindow(False)
-        Try
-            MainForm.addGraph(window)
-            Dim tab As xyPlotTab = MainForm.ActiveTab(window)
-            Dim c As curve = MakeCurve(51, 0, 10, Function(x) x * x)
-            tab.xyGraph.AddCurve(c)
-            MainForm.RedrawXYandCursorsOfTab(tab, True, True, False, True, False)
-            Dim xy As XYplot = tab.xyGraph
-            Dim bmp As New Bitmap(MainForm.XYplotPictureboxOfTab(tab).Image)
-            Assert.Equal(New Double() {0, 10}, New Double() {xy.Xrange.min, xy.Xrange.max})
-            AssertCurveAt(xy, bmp, c, 1, 3, 5, 7, 9)
-            ' The legend line (position 1, top left inside the plot) is drawn in the curve colour.
-            If xy.EnableLegend And xy.LegendPosition = 1 Then Assert.True(CountColour(bmp, CurveColour(c), New Rectangle(xy.MarginLeft, xy.MarginTop, 60, 30)) > 10)
-            ' Frame colour (FontColor) is no longer empty after the draw.
-            Assert.NotEqual(Color.Empty, xy.FontColor)
-        Finally
-            window.Close()
-            MainForm.Dispose()  ' a shown Main left alive crashes Mono's finalizers at unload
-        End Try
+        Reset()
+        Dim window As Child = M.AddWindow(False)
+        M.addGraph(window)
+        Dim tab As xyPlotTab = M.ActiveTab(window)
+        Dim c As curve = MakeCurve(51, 0, 10, Function(x) x * x)
+        tab.xyGraph.AddCurve(c)
+        M.RedrawXYandCursorsOfTab(tab, True, True, False, True, False)
+        Dim xy As XYplot = tab.xyGraph
+        Dim bmp As New Bitmap(M.XYplotPictureboxOfTab(tab).Image)
+        Assert.Equal(New Double() {0, 10}, New Double() {xy.Xrange.min, xy.Xrange.max})
+        AssertCurveAt(xy, bmp, c, 1, 3, 5, 7, 9)
+        ' The legend line (position 1, top left inside the plot) is drawn in the curve colour.
+        If xy.EnableLegend And xy.LegendPosition = 1 Then Assert.True(CountColour(bmp, CurveColour(c), New Rectangle(xy.MarginLeft, xy.MarginTop, 60, 30)) > 10)
+        ' Frame colour (FontColor) is no longer empty after the draw.
+        Assert.NotEqual(Color.Empty, xy.FontColor)
     End Sub
 
     <Fact>

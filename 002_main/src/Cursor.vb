@@ -265,9 +265,12 @@ Public Class CursorXY
         End Get
     End Property
 
+    ' Own state: picboxH.Visible reads False while the cursor's tab page is hidden.
+    Private m_visible As Boolean = False
+
     Public Property visible As Boolean
         Get
-            Return picboxH.Visible
+            Return m_visible
         End Get
         Set(value As Boolean)
             ' Showing a cursor first places it if it has never been placed.
@@ -280,6 +283,7 @@ Public Class CursorXY
                     If XYtab.Cursor1.visible = True Then XYtab.ActiveCursorIndex = 1
                 End If
             End If
+            m_visible = value
             picboxH.Visible = value
             picboxV.Visible = value
             picboxL.Visible = (value And showlabel)

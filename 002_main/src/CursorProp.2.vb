@@ -75,6 +75,12 @@ Partial Public Class CursorProp
         ' Once set, later opens reuse the saved spot as long as the remember-position option stays
         ' on.
         My.Forms.Main.LastCursorPropLocValid = True
+        ' Closing by the user only hides the form and keeps this instance (callers refresh it with
+        ' getValuesFromGraph before Show).
+        If e.CloseReason = CloseReason.UserClosing Then
+            e.Cancel = True
+            Hide()
+        End If
     End Sub
 
     Private Sub CursorProp_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown

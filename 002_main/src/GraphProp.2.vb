@@ -3,8 +3,9 @@ Partial Public Class GraphProp
 
 #Region "variables"
     'Flag to determine whether program or user is changing values
-
-    Private suppressEvents As Boolean
+    ' True from construction until Load fills the controls: the designer's Checked = True lines
+    ' must not write a half-built dialog into the active graph.
+    Private suppressEvents As Boolean = True
     Private suspressXrangeUpdate, suspressYrangeUpdate As Boolean
 
 #End Region 'variables

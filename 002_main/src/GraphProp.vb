@@ -101,9 +101,9 @@ Partial Public Class GraphProp
                     cmbLineWidth.SelectedIndex = -1
                 End If
                 If .Commonlinecolorno Then
-                    ' linecolorno is used directly as an index into Main.ColorList and cmbColor,
-                    ' so it must be valid for both.
-                    pbxColor.BackColor = Main.ColorList(.linecolorno).color
+                    ' The colour wraps around the palette (ColorFromNo); linecolorno is used
+                    ' directly as an index into cmbColor.
+                    pbxColor.BackColor = Main.ColorFromNo(.linecolorno).color
                     cmbColor.SelectedIndex = .linecolorno
                 Else
                     pbxColor.BackColor = Color.White

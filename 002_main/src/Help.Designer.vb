@@ -22,6 +22,7 @@ Partial Class Help
         Me.WebBrowser1 = New System.Windows.Forms.WebBrowser()
         Me.btnBack = New System.Windows.Forms.Button()
         Me.btnForward = New System.Windows.Forms.Button()
+        Me.txtManual = New System.Windows.Forms.TextBox()
         Me.SuspendLayout()
         '
         'WebBrowser1
@@ -51,6 +52,18 @@ Partial Class Help
         Me.btnForward.UseVisualStyleBackColor = True
         Me.btnForward.Visible = False
         '
+        'txtManual
+        '
+        Me.txtManual.Location = New System.Drawing.Point(12, 34)
+        Me.txtManual.Multiline = True
+        Me.txtManual.Name = "txtManual"
+        Me.txtManual.ReadOnly = True
+        Me.txtManual.ScrollBars = System.Windows.Forms.ScrollBars.Vertical
+        Me.txtManual.Size = New System.Drawing.Size(768, 520)
+        Me.txtManual.TabIndex = 3
+        Me.txtManual.TabStop = False
+        Me.txtManual.Visible = False
+        '
         'Help
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
@@ -59,6 +72,7 @@ Partial Class Help
         Me.Controls.Add(Me.btnForward)
         Me.Controls.Add(Me.btnBack)
         Me.Controls.Add(Me.WebBrowser1)
+        Me.Controls.Add(Me.txtManual)
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedToolWindow
         Me.MaximizeBox = False
         Me.Name = "Help"
@@ -71,4 +85,5 @@ Partial Class Help
     Friend WithEvents WebBrowser1 As System.Windows.Forms.WebBrowser
     Friend WithEvents btnBack As System.Windows.Forms.Button
     Friend WithEvents btnForward As System.Windows.Forms.Button
+    Friend WithEvents txtManual As System.Windows.Forms.TextBox
 End Class

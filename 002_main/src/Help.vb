@@ -8,6 +8,26 @@ Public Class Help
         WebBrowser1.GoForward()
     End Sub
 
+    ''' <summary>
+    ''' Shows a page of the manual. Under Mono the browser control has no engine and stays blank,
+    ''' so the page is shown as plain text instead: tags removed, one line per paragraph, heading
+    ''' and list item, entities decoded.
+    ''' </summary>
+    Friend Sub ShowManual(ByVal file As String)
+        If Type.GetType("Mono.Runtime") Is Nothing Then
+            WebBrowser1.Navigate(file)
+            Exit Sub
+        End If
+        Dim page As String = System.IO.File.ReadAllText(file)
+        page = System.Text.RegularExpressions.Regex.Replace(page, "<head.*?</head>|\s+", " ", System.Text.RegularExpressions.RegexOptions.Singleline)
+        page = System.Text.RegularExpressions.Regex.Replace(page, "<li[^>]*>", vbCrLf & "  - ")
+        page = System.Text.RegularExpressions.Regex.Replace(page, "</?(p|h\d|ul|ol|br|div|pre|table|tr)\b[^>]*>", vbCrLf)
+        page = System.Net.WebUtility.HtmlDecode(System.Text.RegularExpressions.Regex.Replace(page, "<[^>]*>", ""))
+        txtManual.Text = System.Text.RegularExpressions.Regex.Replace(page, "( *\r\n *)+", vbCrLf).Trim()
+        WebBrowser1.Visible = False
+        txtManual.Visible = True
+    End Sub
+
     Private Sub set_buttons()
         btnBack.Enabled = WebBrowser1.CanGoBack
         btnForward.Enabled = WebBrowser1.CanGoForward

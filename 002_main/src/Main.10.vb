@@ -399,6 +399,9 @@ Partial Public Class Main
         End If
         UpdateWindowList()
     End Sub
+    Private Sub WindowManagerToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles WindowManagerToolStripMenuItem.Click
+        WindowManager.ShowDialog()
+    End Sub
     ''' <summary>
     ''' Attaches a 1x1 throwaway child to this form, shows it, hides it and disposes it; it is
     ''' called after a window is renamed.

@@ -599,7 +599,7 @@ Partial Public Class Main
       Process.Start(helpfile)
     Catch ex As Exception
       'If no window for file is associated, use Browser to show content:
-      Help.WebBrowser1.Navigate(helpfile)
+      Help.ShowManual(helpfile)
       Help.Show()
     End Try
   End Sub

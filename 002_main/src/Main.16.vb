@@ -25,7 +25,7 @@ Partial Public Class Main
     Private Sub tz(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butGraphAppearance.DropDownOpening
         Dim iic As Integer, ddi As ToolStripMenuItem
         'reset all to unchecked
-        For iic = 0 To butGraphAppearance.DropDownItems.Count
+        For iic = 0 To butGraphAppearance.DropDownItems.Count - 1
             Try
                 ddi = butGraphAppearance.DropDownItems(iic)
                 ddi.Checked = False

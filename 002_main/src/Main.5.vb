@@ -455,7 +455,7 @@ Partial Public Class Main
             ' With Option Strict Off the quotient is rounded to Integer. For example, centres
             ' spanning 100 to 700 in 3 columns give sp = 200. A centre at 700 yields column 4,
             ' which the next line clamps to 3.
-            sp = (xR - xL) / columns
+            sp = System.Math.Max(1, (xR - xL) / columns) ' centres closer than the count of columns would give 0
 
             For i = 0 To MdiChildren.Length - 1
                 CType(MdiChildren(i), Child).column = CInt(System.Math.Floor(((CType(MdiChildren(i), Child).Xcenter) - xL) / sp)) + 1
@@ -575,7 +575,7 @@ Partial Public Class Main
                 CType(MdiChildren(i), Child).row = 1
             Next i
         Else
-            sp = (xR - xL) / rows
+            sp = System.Math.Max(1, (xR - xL) / rows) ' centres closer than the count of rows would give 0
 
             For i = 0 To MdiChildren.Length - 1
                 CType(MdiChildren(i), Child).row = CInt(System.Math.Floor(((CType(MdiChildren(i), Child).Ycenter) - xL) / sp)) + 1

@@ -470,7 +470,6 @@ Partial Class Main
         Me.menuFileSaveWindowGraphBitmaps.Name = "menuFileSaveWindowGraphBitmaps"
         Me.menuFileSaveWindowGraphBitmaps.Size = New System.Drawing.Size(192, 22)
         Me.menuFileSaveWindowGraphBitmaps.Text = "Save all Window Bitmaps"
-        Me.menuFileSaveWindowGraphBitmaps.Visible = False
         '
         'ToolStripSeparator4
         '
@@ -496,7 +495,6 @@ Partial Class Main
         Me.menuFileChangeDirectory.Name = "menuFileChangeDirectory"
         Me.menuFileChangeDirectory.Size = New System.Drawing.Size(192, 22)
         Me.menuFileChangeDirectory.Text = "Change Directory"
-        Me.menuFileChangeDirectory.Visible = False
         '
         'menuFileProgramOptions
         '
@@ -624,14 +622,12 @@ Partial Class Main
         '
         Me.ToolStripSeparator7.Name = "ToolStripSeparator7"
         Me.ToolStripSeparator7.Size = New System.Drawing.Size(227, 6)
-        Me.ToolStripSeparator7.Visible = False
         '
         'WindowManagerToolStripMenuItem
         '
         Me.WindowManagerToolStripMenuItem.Name = "WindowManagerToolStripMenuItem"
         Me.WindowManagerToolStripMenuItem.Size = New System.Drawing.Size(230, 22)
         Me.WindowManagerToolStripMenuItem.Text = "Project Manager (experimental!)"
-        Me.WindowManagerToolStripMenuItem.Visible = False
         '
         'TestToolStripMenuItem1
         '
@@ -882,7 +878,6 @@ Partial Class Main
         Me.menuWindowArrangeIcons.Name = "menuWindowArrangeIcons"
         Me.menuWindowArrangeIcons.Size = New System.Drawing.Size(245, 22)
         Me.menuWindowArrangeIcons.Text = "Arrange Icons"
-        Me.menuWindowArrangeIcons.Visible = False
         '
         'menuWindowCascade
         '
@@ -895,14 +890,12 @@ Partial Class Main
         Me.menuWindowTileHorizontal.Name = "menuWindowTileHorizontal"
         Me.menuWindowTileHorizontal.Size = New System.Drawing.Size(245, 22)
         Me.menuWindowTileHorizontal.Text = "Tile Horizontal"
-        Me.menuWindowTileHorizontal.Visible = False
         '
         'menuWindowTileVertical
         '
         Me.menuWindowTileVertical.Name = "menuWindowTileVertical"
         Me.menuWindowTileVertical.Size = New System.Drawing.Size(245, 22)
         Me.menuWindowTileVertical.Text = "Tile Vertical"
-        Me.menuWindowTileVertical.Visible = False
         '
         'menuWindowArrangeWindowsInColumns
         '

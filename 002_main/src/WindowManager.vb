@@ -263,11 +263,16 @@ Partial Public Class WindowManager
         End Select
         mychild = CType(mynode.Tag, Child)
 
+        ' The new graph goes after the selected graph (or the graph of the selected curve); with a
+        ' project selected it goes last.
+        Dim graphIndex As Integer = mynode.Nodes.Count
+        If TreeView1.SelectedNode.Level = 1 Then graphIndex = TreeView1.SelectedNode.Index + 1
+        If TreeView1.SelectedNode.Level = 2 Then graphIndex = TreeView1.SelectedNode.Parent.Index + 1
         mychild.BringToFront()
-        Main.addGraph(TreeView1.SelectedNode.Index + 1)
+        Main.addGraph(mychild, graphIndex)
         ' mynode is the node of the child
-        Dim thePage As xyPlotTab = CType(mychild.TabControl1.TabPages(TreeView1.SelectedNode.Index + 1), xyPlotTab)
-        newnode = mynode.Nodes.Insert(TreeView1.SelectedNode.Index + 1, thePage.Text)
+        Dim thePage As xyPlotTab = CType(mychild.TabControl1.TabPages(graphIndex), xyPlotTab)
+        newnode = mynode.Nodes.Insert(graphIndex, thePage.Text)
         newnode.Tag = thePage
         newnode.ImageIndex = 1
         newnode.SelectedImageIndex = 1

@@ -180,23 +180,20 @@ Partial Public Class XYplot
       If LogX Then forcegreatervisdecadeX()  'ensure the range is at least one decade
    End Sub
    '----------------------------------------------------------------------------------------
-   'widens a log range to at least one decade around its geometric centre: 20 to 50 gives 10 to 100
    Private Sub forcegreatervisdecadeX()
-      Dim r As range = Xrange
-      If r.min <= 0 Or r.max <= 0 Or Math.Abs(Math.Log10(r.max / r.min)) >= 1 Then Return
-      Dim centre As Double = Math.Sqrt(r.min * r.max)
-      r.min = centre / Math.Sqrt(10)
-      r.max = centre * Math.Sqrt(10)
-      Xrange = r
+      Xrange = atLeastOneDecade(Xrange)
    End Sub
    Private Sub forcegreatervisdecadeY()
-      Dim r As range = Yrange
-      If r.min <= 0 Or r.max <= 0 Or Math.Abs(Math.Log10(r.max / r.min)) >= 1 Then Return
+      Yrange = atLeastOneDecade(Yrange)
+   End Sub
+   'widens a log range to at least one decade around its geometric centre: 20 to 50 gives 10 to 100
+   Private Function atLeastOneDecade(ByVal r As range) As range
+      If r.min <= 0 Or r.max <= 0 Or Math.Abs(Math.Log10(r.max / r.min)) >= 1 Then Return r
       Dim centre As Double = Math.Sqrt(r.min * r.max)
       r.min = centre / Math.Sqrt(10)
       r.max = centre * Math.Sqrt(10)
-      Yrange = r
-   End Sub
+      Return r
+   End Function
    '----------------------------------------------------------------------------------------
    'major X grid value at or above x (up), or the one strictly below x
    Private Function RoundToTick(ByVal x As Double, ByVal up As Boolean) As Double

@@ -786,6 +786,26 @@ Partial Public Class Main
 
         PD1Printdoc1.DocumentName = "Print XY-Graph"
 
+        ' Without an installed printer (PrintDialog and PrintPreviewDialog need one) the page is
+        ' drawn into a bitmap of a Letter page at 100 dpi, shown in a preview window.
+        If System.Drawing.Printing.PrinterSettings.InstalledPrinters.Count = 0 Then
+            Dim page As New Bitmap(850, 1100)
+            Dim g As Graphics = Graphics.FromImage(page)
+            g.Clear(Color.White)
+            PrintDocument_PrintPage(PD1Printdoc1, New System.Drawing.Printing.PrintPageEventArgs(g, New Rectangle(100, 100, 650, 900), New Rectangle(0, 0, 850, 1100), Nothing))
+            g.Dispose()
+            Dim preview As New Form
+            preview.Text = PD1Printdoc1.DocumentName & " - Preview (no printer installed)"
+            preview.ClientSize = New Size(425, 550)
+            Dim pb As New PictureBox
+            pb.Dock = DockStyle.Fill
+            pb.SizeMode = PictureBoxSizeMode.Zoom
+            pb.Image = page
+            preview.Controls.Add(pb)
+            preview.Show()
+            Exit Sub
+        End If
+
         Dim PDprintDialog As New PrintDialog()
         PDprintDialog.Document = PD1Printdoc1
         Dim Result As DialogResult = PDprintDialog.ShowDialog()
