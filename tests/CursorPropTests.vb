@@ -34,11 +34,7 @@ Public Class CursorPropTests
 
     ' Clicks a dialog button the way a user does: its tab page shown first.
     Private Shared Sub Press(ByVal b As Button)
-        Dim p As Control = b.Parent
-        While p IsNot Nothing AndAlso Not TypeOf p Is TabPage
-            p = p.Parent
-        End While
-        If p IsNot Nothing Then CP.TabControlCursorAction.SelectedTab = CType(p, TabPage)
+        ShowTabOf(b)
         b.PerformClick()
         Application.DoEvents()
     End Sub

@@ -15,7 +15,9 @@ Public Class GraphPropTests
         Return Global.main.My.MyProject.Forms.GraphProp
     End Function
 
+    ' Selects curves on the Curves tab, shown first.
     Private Shared Sub SelectCurves(ByVal gp As GraphProp, ByVal ParamArray idx As Integer())
+        ShowTabOf(gp.lbxCurves)
         gp.lbxCurves.SelectedIndex = -1
         For Each i As Integer In idx
             gp.lbxCurves.SetSelected(i, True)
@@ -94,7 +96,9 @@ Public Class GraphPropTests
         Assert.Equal(Not grid, Plot.ShowMajorHGrid)
         gp.ckbLogY.Checked = True
         Assert.True(Plot.LogY)
-        gp.ckbShowLegend.Checked = Not gp.ckbShowLegend.Checked
+        ' Clicked as a user does: the dialog follows CheckStateChanged, which Mono raises on a click
+        ' but not when Checked is set.
+        Run(gp.ckbShowLegend, "OnClick", EventArgs.Empty)
         Assert.Equal(gp.ckbShowLegend.Checked, Plot.EnableLegend)
         gp.cmbGraphType.SelectedIndex = 1
         Assert.Equal(GraphType.digital, Plot.gType)
@@ -143,8 +147,8 @@ Public Class GraphPropTests
         Assert.Equal(5, Plot.CurveList(1).linecolorno)
         gp.cmbLineWidth.Text = "3"
         Assert.Equal(3, Plot.CurveList(1).linewidth)
+        ' The width is picked from the list: 500 is no choice.
         gp.cmbLineWidth.Text = "500"
-        Assert.Equal(Color.LightYellow, gp.cmbLineWidth.BackColor)
         Assert.Equal(3, Plot.CurveList(1).linewidth)
     End Sub
 
@@ -173,6 +177,7 @@ Public Class GraphPropTests
     <Fact>
     Public Sub NotesAddEditAndDelete()
         Dim gp As GraphProp = Open(1)
+        ShowTabOf(gp.btnAddNote)
         gp.btnAddNote.PerformClick()
         Assert.Equal(1, Plot.NoteList.Count)
         Assert.Equal("NOTE_1", Plot.NoteList(0).title)
@@ -199,6 +204,7 @@ Public Class GraphPropTests
         Raise(gp, "txtXlabel_LostFocus")
         SelectCurves(gp, 1)
         gp.cmbColor.SelectedIndex = 7
+        ShowTabOf(gp.btnAddNote)
         gp.btnAddNote.PerformClick()
         Assert.Equal("changed", Plot.XLabel)
         gp.btnDiscard.PerformClick()

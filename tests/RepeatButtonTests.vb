@@ -11,14 +11,6 @@ Public Class RepeatButtonTests
         End Sub
     End Class
 
-    Private Shared Sub Pump(ByVal ms As Integer)
-        Dim t As Date = Now.AddMilliseconds(ms)
-        While Now < t
-            Application.DoEvents()
-            Threading.Thread.Sleep(5)
-        End While
-    End Sub
-
     <Fact>
     Public Sub ClickRepeatsWhileHeldAndStopsOnRelease()
         Using b As New HeldButton

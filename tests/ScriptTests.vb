@@ -39,11 +39,7 @@ Public Class ScriptTests
         Reset()
         Opt.ckbRedrawSizeChange.Checked = False
         ' Let the window system finish the closing before new windows are made active.
-        Dim until As Date = Now.AddMilliseconds(300)
-        While Now < until
-            Application.DoEvents()
-            Threading.Thread.Sleep(10)
-        End While
+        Pump(300)
     End Sub
 
     Private Shared Function DataFile() As String

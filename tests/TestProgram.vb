@@ -74,7 +74,12 @@ Public Module TestProgram
         Opt.ckbAskBeforeCloseWindow.Checked = False
         Opt.ckbAskBeforeDeleteCurve.Checked = False
         Opt.ckbAskBeforeReloadCurve.Checked = False
+        ' Under Mono, a ShowInTaskbar change in Load makes a new window handle and leaves the old one
+        ' in the paint queue; once the dialog is closed, that paint fails on every message loop.
+        Opt.ckbGraphPropTaskbar.Checked = True
+        Opt.ckbCursorPropTaskBar.Checked = True
         M.initColors()
+        M.LastGraphPropTabOpen = 0
         M.menuSessionSynchNoneRange.PerformClick()
         M.menuSessionLockNone.PerformClick()
         While M.MdiChildren.Length > 0
@@ -169,6 +174,27 @@ Public Module TestProgram
         f.BeginInvoke(New Action(AddressOf b.PerformClick))
         Return True
     End Function
+
+    ' Runs the message loop for ms milliseconds: lets the window system finish activations and
+    ' closings that arrive late under Mono.
+    Public Sub Pump(ByVal ms As Integer)
+        Dim until As Date = Now.AddMilliseconds(ms)
+        While Now < until
+            Application.DoEvents()
+            Threading.Thread.Sleep(5)
+        End While
+    End Sub
+
+    ' Brings c to view the way a user does, by selecting the tab pages that hold it (controls on
+    ' hidden pages get no handle: no click, no change events under Mono).
+    Public Sub ShowTabOf(ByVal c As Control)
+        Dim p As Control = c.Parent
+        While p IsNot Nothing
+            If TypeOf p Is TabPage Then CType(p.Parent, TabControl).SelectedTab = CType(p, TabPage)
+            p = p.Parent
+        End While
+        Application.DoEvents()
+    End Sub
 
     ' The visible open form of type T, if any.
     Public Function Find(Of T As Form)() As T

@@ -258,6 +258,10 @@ Public Class WindowsOutputTests
         Raise(wm, "btnAddGraph_Click")
         Assert.Equal(2, ws(0).TabControl1.TabCount)
         Assert.Equal(1, ws(1).TabControl1.TabCount)
+        wm.TreeView1.SelectedNode = wm.TreeView1.Nodes(1)
+        Raise(wm, "btnDelProject_Click")
+        Assert.Equal(1, wm.TreeView1.Nodes.Count)
+        Assert.Equal({ws(0)}, M.MdiChildren)
         wm.Dispose()
     End Sub
 

@@ -71,9 +71,13 @@ Partial Public Class GraphProp
         If Not txtWindowNameChanged Then Exit Sub
         Main.ActiveWindow.Text = txtWindowName.Text
         Main.UpdateWindowList()
+        txtWindowNameChanged = False
     End Sub
 
     Private Sub txtWindowName_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtWindowName.TextChanged
+        ' Filling the box with the window's name is no rename (a rename re-activates the window,
+        ' which takes a new Discard snapshot).
+        If suppressEvents Then Exit Sub
         txtWindowNameChanged = True
     End Sub
 

@@ -641,7 +641,7 @@ Partial Public Class GraphProp
         cmbConnect.Focus()
     End Sub
 
-    Private Sub cmbMarkSize_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbMarkSize.TextChanged
+    Private Sub cmbMarkSize_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbMarkSize.SelectedIndexChanged
         If suppressEvents Then Exit Sub
         ' Non-numeric size text changes no curve, but redrawNoPropChange still runs. CInt rounds
         ' half to even, e.g. "2.5" gives 2.
@@ -685,7 +685,7 @@ Partial Public Class GraphProp
         End If
         redrawNoPropChange()
     End Sub
-    Private Sub cmbLineWidth_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbLineWidth.TextChanged
+    Private Sub cmbLineWidth_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbLineWidth.SelectedIndexChanged
         If suppressEvents Then Exit Sub
         Dim lwd As Double
         If parseEng(cmbLineWidth.Text, lwd) Then

@@ -242,6 +242,7 @@ Partial Public Class WindowManager
         ' The project window is closed before its node goes, so the node is only removed once its
         ' Child has been closed.
         myChild.Close()
+        If Not myChild.IsDisposed Then Exit Sub ' closing was cancelled (ckbAskBeforeCloseWindow)
         TreeView1.Nodes.Remove(mynode)
         doEnables()
     End Sub
