@@ -74,10 +74,6 @@ Public Module TestProgram
         Opt.ckbAskBeforeCloseWindow.Checked = False
         Opt.ckbAskBeforeDeleteCurve.Checked = False
         Opt.ckbAskBeforeReloadCurve.Checked = False
-        ' Under Mono, a ShowInTaskbar change in Load makes a new window handle and leaves the old one
-        ' in the paint queue; once the dialog is closed, that paint fails on every message loop.
-        Opt.ckbGraphPropTaskbar.Checked = True
-        Opt.ckbCursorPropTaskBar.Checked = True
         M.initColors()
         M.LastGraphPropTabOpen = 0
         M.menuSessionSynchNoneRange.PerformClick()

@@ -118,7 +118,6 @@ Partial Public Class CursorProp
             o.Y = My.Forms.Main.LastCursorPropY
         End If
         Location = o
-        ShowInTaskbar = My.Forms.Options.ckbCursorPropTaskBar.Checked
         ' The digits choice is reset on every open and is not remembered.
         cmbDigits.SelectedIndex = 2
         ' The saved tab is restored only when smart selection is off; otherwise the current tab is

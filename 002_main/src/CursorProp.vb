@@ -151,6 +151,8 @@ Partial Public Class CursorProp
         MyBase.New()
 
         InitializeComponent()
+        ' Set before the window exists (see GraphProp.New).
+        ShowInTaskbar = My.Forms.Options.ckbCursorPropTaskBar.Checked
 
     End Sub
 

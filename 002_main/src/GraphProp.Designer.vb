@@ -217,6 +217,9 @@ Partial Class GraphProp
 
     Public Sub New()
         InitializeComponent()
+        ' Set before the window exists: a later change makes a new window, and under Mono the old
+        ' one stays behind and takes the mouse messages.
+        Me.ShowInTaskbar = My.Forms.Options.ckbGraphPropTaskbar.Checked
     End Sub
 
     <System.Diagnostics.DebuggerNonUserCode()>

@@ -65,7 +65,6 @@ Partial Class GraphProp
             mypoint.Y = My.Forms.Main.LastGraphPropY
         End If
         Me.Location = mypoint
-        Me.ShowInTaskbar = My.Forms.Options.ckbGraphPropTaskbar.Checked
         ' Reopens the tab that was last shown.
         Me.tabControlGraphProp.SelectedIndex = My.Forms.Main.LastGraphPropTabOpen
         get_all_graphdata(True, True)
