@@ -6,7 +6,13 @@ dotnet build tests/Tests.vbproj 2>&1 | grep -E " error |Build succeeded" | sort 
 [ "${PIPESTATUS[0]}" -eq 0 ] || { echo "build failed"; exit 1; }
 export MONO_IOMAP=all
 out=$(mktemp)
+# The tests get an application-data folder of their own (Mono's is $XDG_CONFIG_HOME), prepared before
+# each run as the program's first start prepares it: VaryPlot/ holding the options script template.
+export XDG_CONFIG_HOME=$(mktemp -d)
+trap 'rm -rf "$XDG_CONFIG_HOME"' EXIT
 run() {
+    rm -rf "$XDG_CONFIG_HOME/VaryPlot" && mkdir -p "$XDG_CONFIG_HOME/VaryPlot"
+    cp 002_main/src/Templates/VaryPlotini.vps "$XDG_CONFIG_HOME/VaryPlot/"
     # One test at a time in the runner's own domain: the forms share one UI thread.
     xvfb-run -a -s "-screen 0 1280x1024x24" timeout -k 10 600 mono ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe \
         tests/bin/Debug/net48/Tests.dll -noshadow -parallel none -appdomains denied "$@" 2>&1 | grep -v -E "Pango-WARNING|GLib-WARNING|^$" | tee "$out"
