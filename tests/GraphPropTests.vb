@@ -181,6 +181,7 @@ Public Class GraphPropTests
         gp.btnAddNote.PerformClick()
         Assert.Equal(1, Plot.NoteList.Count)
         Assert.Equal("NOTE_1", Plot.NoteList(0).title)
+        Assert.True(gp.btnDiscard.Enabled)
         gp.txtNoteText.Text = "hello"
         Raise(gp, "txtNoteText_LostFocus")
         Assert.Equal("hello", Plot.NoteList(0).text)

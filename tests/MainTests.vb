@@ -60,6 +60,17 @@ Public Class MainTests
         M.menuSessionAutoReloadChangedData.PerformClick()
         Assert.Equal(100.0, Plot.CurveList(0).data(20).y, 6)
         M.menuSessionAutoReloadChangedData.PerformClick()
+        ' A corrupt file: its curve is removed on Yes and the graph drawn without it.
+        Dim f2 As String = Data("r2.txt", 2)
+        M.LoadCurve(f2)
+        Dim drawn As Image = M.ActiveXYplotPicturebox().Image
+        WriteLines("r2.txt", {"2 x"})
+        File.SetLastWriteTime(f2, Date.Now.AddMinutes(2))
+        Opt.ckbIgnoreCorruptDataLines.Checked = False
+        Answer(Sub() M.menuSessionAutoReloadChangedData.PerformClick(), DialogResult.Yes)
+        Assert.Single(Plot.CurveList)
+        Assert.NotSame(drawn, M.ActiveXYplotPicturebox().Image)
+        M.menuSessionAutoReloadChangedData.PerformClick()
     End Sub
 
     <Fact>

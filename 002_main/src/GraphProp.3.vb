@@ -210,6 +210,7 @@ Partial Public Class GraphProp
 
         redrawNoPropChange()
         Main.UpdateActiveGraphMenus()
+        btnDiscard.Enabled = True
     End Sub
 
     Private Sub ctmNotesDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ctmNotesDelete.Click

@@ -69,6 +69,8 @@ Partial Public Class Main
                                 If Antw = DialogResult.Yes Then
                                     'User wants to delete curve
                                     plot.DelCurve(k)
+                                    ' The tab is redrawn as for a reloaded curve.
+                                    filereloaded = True
                                     'update Graph Property dialog values
                                     If GraphProp.Visible Then
                                         GraphProp.get_all_graphdata(False, True)
