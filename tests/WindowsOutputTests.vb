@@ -80,6 +80,7 @@ Public Class WindowsOutputTests
         Assert.All(ws, Sub(c) Assert.InRange(c.Width, M.mdiAreaWidth() \ 2 - 1, M.mdiAreaWidth() \ 2 + 1))
         M.menuWindowFreeze.PerformClick()
         Assert.False(M.menuWindowFreeze.Checked)
+        Assert.True(M.menuWindowSizePos.Enabled)
         M.Width -= 200
     End Sub
 
@@ -92,6 +93,26 @@ Public Class WindowsOutputTests
         Assert.Equal(300, M.mdiAreaWidth())
         Assert.Equal(200, M.mdiAreaHeight())
         M.Size = New Size(900, 700)
+    End Sub
+
+    ' Mono activates a window the user clicks (title, graph, Window menu list) through its MDI client,
+    ' without MdiChildActivate.
+    <Fact>
+    Public Sub UserActivationOfAWindowIsFollowedByTitleMenusAndCursorProperties()
+        Dim ws As List(Of Child) = Windows(2)
+        ws(0).Activate()
+        M.LoadCurve(Data("ua.txt", 2))
+        ws(1).Activate()
+        Dim cp As CursorProp = Global.main.My.MyProject.Forms.CursorProp
+        cp.Show()
+        Application.DoEvents()
+        Assert.False(M.menuGraphShowCursors.Enabled)
+        Dim client As MdiClient = M.Controls.OfType(Of MdiClient)().Single()
+        client.GetType().GetMethod("ActivateChild", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(client, {ws(0)})
+        Application.DoEvents()
+        Assert.EndsWith("[" & ws(0).Text & "]", M.Text)
+        Assert.True(M.menuGraphShowCursors.Enabled)
+        Assert.Equal(ws(0).Text, cp.txtWindowName.Text)
     End Sub
 
     <Fact>

@@ -810,29 +810,8 @@ Partial Public Class Main
     Catch ex As Exception
 
     End Try
-    ' The cursor forms and options are brought forward last, so they end up above the forms
-    ' handled above.
-    FrontAllCursorFormsAndOptions()
-  End Sub
-
-  Private Sub FrontAllCursorFormsAndOptions()
-    Try
-      If CursorProp.Visible Then CursorProp.BringToFront()
-    Catch ex As Exception
-
-    End Try
-
-    Try
-      If GraphProp.Visible Then GraphProp.BringToFront()
-    Catch ex As Exception
-
-    End Try
-
-    Try
-      If Options.Visible Then Options.BringToFront()
-    Catch ex As Exception
-
-    End Try
+    ' Graph and Cursor Properties are not raised here: under Mono raising a window activates it, which
+    ' closed Main's menus as they opened. Their "on top" options keep them in front.
   End Sub
 
   '-----------------------------------------------------------------------------

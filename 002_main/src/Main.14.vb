@@ -615,6 +615,10 @@ Partial Public Class Main
 
     'CHILD GRAPHWINDOW ACTIVATED
     Private Sub enterWindow(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.MdiChildActivate
+        ' Once for each window activated: Mono raises MdiChildActivate only for activations from
+        ' code, and a user's activation is taken from the focus it gives the window's tabs.
+        If ActiveWindow() Is enteredWindow Then Exit Sub
+        enteredWindow = ActiveWindow()
         UpdateActiveWindowMenus()
         UpdateActiveGraphMenus()
         UpdateCursors(ActiveTab)
@@ -633,6 +637,8 @@ Partial Public Class Main
         End If
     End Sub
 
+
+    Private enteredWindow As Child
 
     Private Sub SetHoverValues(ByVal sender As Object, ByVal e As System.EventArgs)
         'Graph under mouse when mouse wheel is activated to zoom

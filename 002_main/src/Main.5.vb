@@ -296,6 +296,7 @@ Partial Public Class Main
             MinimumSize = kj
         End If
 
+        UpdateActiveWindowMenus()
         UpdateActiveGraphMenus()
 
         Options.ckbRedrawWhileResize.Checked = rrsc
@@ -371,6 +372,7 @@ Partial Public Class Main
     Public Function AddWindow(ByVal AddGraph1 As Boolean) As Child
         Dim wi1 As Child
         wi1 = New Child()
+        AddHandler wi1.TabControl1.GotFocus, AddressOf enterWindow
         wi1.MdiParent = Me
         wi1.Text = "Window_" & CStr(WindowCounter)
         ' The counter only grows, so window titles stay distinct even after windows are closed.
