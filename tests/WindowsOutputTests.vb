@@ -279,11 +279,64 @@ Public Class WindowsOutputTests
         Raise(wm, "btnAddGraph_Click")
         Assert.Equal(2, ws(0).TabControl1.TabCount)
         Assert.Equal(1, ws(1).TabControl1.TabCount)
-        wm.TreeView1.SelectedNode = wm.TreeView1.Nodes(1)
-        Raise(wm, "btnDelProject_Click")
-        Assert.Equal(1, wm.TreeView1.Nodes.Count)
-        Assert.Equal({ws(0)}, M.MdiChildren)
         wm.Dispose()
+    End Sub
+
+    Private Shared Function Titles(ByVal w As Child) As String()
+        Return w.TabControl1.TabPages.Cast(Of TabPage).Select(Function(p) p.Text).ToArray()
+    End Function
+
+    ' As Edit > Project Manager shows it (modal): Up, Down, Delete Graph, Close Project.
+    <Fact>
+    Public Sub ProjectManagerMovesAndDeletesGraphsAndClosesAProject()
+        Dim ws As List(Of Child) = Windows(2)
+        M.addGraph(ws(0))
+        M.addGraph(ws(1))
+        M.addGraph(ws(1))
+        Dim a As String() = Titles(ws(0)), b As String() = Titles(ws(1))
+        Dim tabsB As String() = Nothing, nodesB As String() = Nothing, projects As Integer = -1
+        Drive(Sub() M.WindowManagerToolStripMenuItem.PerformClick(), DialogResult.OK,
+            Function()
+                Dim wm As WindowManager = Find(Of WindowManager)()
+                If wm Is Nothing Then Return False
+                With wm.TreeView1
+                    .SelectedNode = .Nodes(0).Nodes(1)
+                    wm.btnUp.PerformClick()
+                    .SelectedNode = .Nodes(1).Nodes(0)
+                    wm.btnDown.PerformClick()
+                    .SelectedNode = .Nodes(1).Nodes(2)
+                    wm.btnDelGraph.PerformClick()
+                    tabsB = Titles(ws(1))
+                    nodesB = .Nodes(1).Nodes.Cast(Of TreeNode).Select(Function(n) n.Text).ToArray()
+                    .SelectedNode = .Nodes(1)
+                    wm.btnDelProject.PerformClick()
+                    projects = .Nodes.Count
+                End With
+                wm.btnOK.PerformClick()
+                Return True
+            End Function)
+        Assert.Equal({a(1), a(0)}, Titles(ws(0)))
+        Assert.Equal(0, ws(0).TabControl1.SelectedIndex)
+        Assert.Equal({b(1), b(0)}, tabsB)
+        Assert.Equal(tabsB, nodesB)
+        Assert.Equal(1, projects)
+        Assert.Equal({ws(0)}, M.MdiChildren)
+    End Sub
+
+    <Fact>
+    Public Sub GraphLeftAndRightSwapTheActiveGraphWithItsNeighbour()
+        Dim w As Child = Windows(1)(0)
+        M.addGraph(w)
+        M.addGraph(w)
+        Dim t As String() = Titles(w)
+        w.TabControl1.SelectedIndex = 1
+        M.butGraphLeft.PerformClick()
+        Assert.Equal({t(1), t(0), t(2)}, Titles(w))
+        Assert.Equal(0, w.TabControl1.SelectedIndex)
+        M.butGraphRight.PerformClick()
+        M.butGraphRight.PerformClick()
+        Assert.Equal({t(0), t(2), t(1)}, Titles(w))
+        Assert.Equal(2, w.TabControl1.SelectedIndex)
     End Sub
 
     <Fact>

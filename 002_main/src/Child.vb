@@ -77,7 +77,7 @@ Public Class Child
         End Try
     End Sub
 
-    Private Sub Child_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    Friend Sub Child_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         ' A hidden window closes without asking.
         If Not Me.Visible Then Exit Sub
 

@@ -371,12 +371,7 @@ Partial Public Class Main
         ActiveTabControl.TabPages.Item(target) = t_tab
     End Sub
     Friend Sub swapTabPages(ByVal page1 As Integer, ByVal page2 As Integer)
-        If page1 = page2 Or page1 < 0 Or page2 < 0 Then Exit Sub
-        If ActiveTabControl() Is Nothing Then Exit Sub
-        If (ActiveTabControl.TabCount <= Math.Max(page1, page2)) Then Exit Sub
-        Dim t_tab As TabPage = ActiveTabControl().TabPages.Item(page1)
-        ActiveTabControl.TabPages.Item(page1) = ActiveTabControl().TabPages.Item(page2)
-        ActiveTabControl.TabPages.Item(page2) = t_tab
+        swapTabPages(page1, page2, ActiveTabControl())
     End Sub
     ''' <summary>
     ''' Same as the overload above, but for a given tab control instead of the active one.
@@ -385,9 +380,16 @@ Partial Public Class Main
         If page1 = page2 Or page1 < 0 Or page2 < 0 Then Exit Sub
         If tabcontrol1 IsNot Nothing Then
             If tabcontrol1.TabCount <= Math.Max(page1, page2) Then Exit Sub
-            Dim t_tab As TabPage = tabcontrol1.TabPages.Item(page1)
-            tabcontrol1.TabPages.Item(page1) = tabcontrol1.TabPages.Item(page2)
-            tabcontrol1.TabPages.Item(page2) = t_tab
+            ' Moved with Remove and Insert: under Mono, writing a page into TabPages removes the
+            ' page at that index first and one page is lost. The selected index stays as it was.
+            Dim selected As Integer = tabcontrol1.SelectedIndex
+            Dim t_tab As TabPage = tabcontrol1.TabPages.Item(Math.Max(page1, page2))
+            tabcontrol1.TabPages.Remove(t_tab)
+            tabcontrol1.TabPages.Insert(Math.Min(page1, page2), t_tab)
+            t_tab = tabcontrol1.TabPages.Item(Math.Min(page1, page2) + 1)
+            tabcontrol1.TabPages.Remove(t_tab)
+            tabcontrol1.TabPages.Insert(Math.Max(page1, page2), t_tab)
+            tabcontrol1.SelectedIndex = selected
         End If
     End Sub
 

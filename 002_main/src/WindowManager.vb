@@ -240,9 +240,12 @@ Partial Public Class WindowManager
         End Select
         Dim myChild As Child = CType(mynode.Tag, Child)
         ' The project window is closed before its node goes, so the node is only removed once its
-        ' Child has been closed.
-        myChild.Close()
-        If Not myChild.IsDisposed Then Exit Sub ' closing was cancelled (ckbAskBeforeCloseWindow)
+        ' Child has been closed. Mono ignores Close while this dialog is modal: the window's own
+        ' closing handler asks, then the window is disposed.
+        Dim closing As New FormClosingEventArgs(CloseReason.UserClosing, False)
+        myChild.Child_FormClosing(myChild, closing)
+        If closing.Cancel Then Exit Sub ' closing was cancelled (ckbAskBeforeCloseWindow)
+        myChild.Dispose()
         TreeView1.Nodes.Remove(mynode)
         doEnables()
     End Sub
@@ -314,7 +317,7 @@ Partial Public Class WindowManager
         Main.UpdateActiveGraphMenus()
         Main.UpdateCursors(Main.ActiveTab)
         If (CursorProp.Visible) Then CursorProp.getValuesFromGraph()
-        TreeView1.Nodes.Remove(gNode)
+        gNode.Remove()
         doEnables()
     End Sub
 
