@@ -84,9 +84,13 @@ Public Class MainTests
         M.menuEditPasteGraph.PerformClick()
         Assert.Equal(3, w.TabControl1.TabCount)
         Assert.Equal(1, Plot.CurveList.Count)
+        w.TabControl1.SelectedIndex = 0
+        Dim cut As TabPage = w.TabControl1.SelectedTab
         M.menuEditCutGraph.PerformClick()
         Assert.Equal(2, w.TabControl1.TabCount)
-        w.TabControl1.SelectedIndex = 0
+        Assert.True(cut.IsDisposed)   ' no mouse message reaches a cut graph
+        Assert.True(w.TabControl1.SelectedTab.Visible)
+        w.TabControl1.SelectedIndex = 1
         M.menuEditDuplicateGraph.PerformClick()
         Assert.Equal(2, M.MdiChildren.Length)
         Assert.Equal("g", Plot.CurveList(0).title)

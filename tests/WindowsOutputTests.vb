@@ -115,6 +115,23 @@ Public Class WindowsOutputTests
         Assert.Equal(ws(0).Text, cp.txtWindowName.Text)
     End Sub
 
+    ' The throwaway window that refreshes the window list resizes a maximized window while no
+    ' graph is active.
+    <Fact>
+    Public Sub RenameMaximizedWindowWithCursors()
+        Dim w As Child = Windows(1)(0)
+        M.LoadCurve(Data("rn.txt", 2))
+        w.WindowState = FormWindowState.Maximized
+        M.menuGraphShowCursors.PerformClick()
+        Answer(Sub() M.menuEditRenameWindow.PerformClick(),
+               Function(f)
+                   f.Controls.OfType(Of TextBox)().Single().Text = "Run2"
+                   Return DialogResult.OK
+               End Function)
+        Assert.Equal("Run2", w.Text)
+        Reset()   ' fails on an exception in the message loop
+    End Sub
+
     <Fact>
     Public Sub PreviousAndNextWindowFollowTheWindowList()
         Dim ws As List(Of Child) = Windows(3)

@@ -213,12 +213,15 @@ Partial Public Class Main
         CopyGraphTitle = ActiveTab().Text
         ' The index is read before removal, for the reselection below.
         Dim p As Integer = ActiveTabIndex()
-        ActiveTabControl().TabPages.Remove(ActiveTab())
+        ' Disposed, not only removed: under Mono the removed graph still got the mouse entering it.
+        ActiveTab().Dispose()
         Try
             ' Selects the tab before the removed one; removing the first tab selects the new first
             ' tab at index 0. Any exception from reselecting or redrawing is ignored here.
             If p < 1 Then p = 1
             ActiveTabControl().SelectedIndex = p - 1
+            ' Mono leaves the page hidden when the selected index stays the same.
+            ActiveTabControl().SelectedTab?.Show()
             RedrawSynchActiveXY(False, False, False, False)
         Catch ex As Exception
         End Try
@@ -248,12 +251,13 @@ Partial Public Class Main
 
         If Sure Then
             Dim p As Integer = ActiveTabIndex()
-            ActiveTabControl().TabPages.Remove(ActiveTab())
+            ActiveTab().Dispose()
             Try
                 ' Same reselection as in cut: removing index 3 selects index 2, and removing index
                 ' 0 selects index 0. Here an exception is reported instead of ignored.
                 If p < 1 Then p = 1
                 ActiveTabControl().SelectedIndex = p - 1
+                ActiveTabControl().SelectedTab?.Show()
                 RedrawSynchActiveXY(False, False, False, False)
             Catch ex As Exception
                 MsgBox("FAILED")

@@ -67,7 +67,7 @@ Partial Public Class Main
 
             End If
 
-            If Cursor1.xpix + Cursor1.picboxL.Width + 4 > ActiveXYplotPicturebox.Width Then
+            If Cursor1.xpix + Cursor1.picboxL.Width + 4 > XYplotPictureboxOfTab(Cursor1.XYtab).Width Then
                 blnCanLabln5 = False
                 blnCanLabln6 = False
                 blnCanLabln7 = False
@@ -94,7 +94,7 @@ Partial Public Class Main
             End If
 
 
-            If Cursor1.ypix + Cursor1.picboxL.Height + 4 > ActiveXYplotPicturebox.Height Then
+            If Cursor1.ypix + Cursor1.picboxL.Height + 4 > XYplotPictureboxOfTab(Cursor1.XYtab).Height Then
                 blnCanLabln9 = False
                 blnCanLabln10 = False
                 blnCanLabln11 = False
@@ -129,7 +129,7 @@ Partial Public Class Main
 
             End If
 
-            If Cursor2.xpix + Cursor2.picboxL.Width + 4 > ActiveXYplotPicturebox.Width Then
+            If Cursor2.xpix + Cursor2.picboxL.Width + 4 > XYplotPictureboxOfTab(Cursor2.XYtab).Width Then
                 blnCanLabln2 = False
                 blnCanLabln6 = False
                 blnCanLabln10 = False
@@ -155,7 +155,7 @@ Partial Public Class Main
             End If
 
 
-            If Cursor2.ypix + Cursor2.picboxL.Height + 4 > ActiveXYplotPicturebox.Height Then
+            If Cursor2.ypix + Cursor2.picboxL.Height + 4 > XYplotPictureboxOfTab(Cursor2.XYtab).Height Then
                 blnCanLabln3 = False
                 blnCanLabln7 = False
                 blnCanLabln11 = False
