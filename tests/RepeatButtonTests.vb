@@ -23,8 +23,8 @@ Public Class RepeatButtonTests
             Dim afterRelease As Integer = clicks
             Pump(300)
             Assert.Equal(afterRelease, clicks)
-            ' The next press waits the initial delay set on release.
-            Assert.Equal(500, b.Interval)
+            ' The next press waits the initial delay set through Interval again.
+            Assert.Equal(300, b.Interval)
         End Using
     End Sub
 

@@ -2,6 +2,7 @@ Public Class RepeatButton
     Inherits System.Windows.Forms.Button
 
     Public Timer As System.Windows.Forms.Timer
+    Private _interval As Integer
 
     Public Sub New()
         Timer = New System.Windows.Forms.Timer
@@ -15,6 +16,7 @@ Public Class RepeatButton
             Return Timer.Interval
         End Get
         Set(ByVal value As Integer)
+            _interval = value
             Timer.Interval = value
         End Set
     End Property
@@ -34,9 +36,9 @@ Public Class RepeatButton
     Private Sub RepeatButton_MouseUp(ByVal sender As Object, _
         ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseUp
         Timer.Enabled = False
-        ' Sets the initial delay for the next press to 500 ms, replacing any value set through
+        ' Restores the initial delay for the next press to the value set through
         ' Interval.
-        Timer.Interval = 500
+        Timer.Interval = _interval
     End Sub
 
 End Class
