@@ -20,6 +20,8 @@ Public Class AdvancedLoadCurve
         If Main.ofdLoadCurve.ShowDialog() = DialogResult.OK Then
             txtFileName.Text = Main.ofdLoadCurve.FileName
             m_strFileName = System.IO.Path.GetFileNameWithoutExtension(txtFileName.Text)
+        Else
+            Exit Sub
         End If
         'try to find column headers automatically from file
         'This ONLY applies to the Y column title, and is carried out every time the btnBrowse
@@ -87,7 +89,8 @@ Public Class AdvancedLoadCurve
             ' The X header is used only if the plot has no X label yet, and only within the column
             ' count from the last header read. With 3 header columns and X column 1, the label
             ' becomes m_clngHeaderList(0).
-            If (m_intNumberOfColumnsInFile >= nudXcolumn.Value) And _
+            If Options.ckbUseCurveHeaders.Checked And _
+                (m_intNumberOfColumnsInFile >= nudXcolumn.Value) And _
                 Main.activeXYplot.XLabel.Length = 0 And _
                  nudXcolumn.Value > 0 Then _
                     Main.activeXYplot.XLabel = m_clngHeaderList(nudXcolumn.Value - 1)
@@ -134,7 +137,7 @@ Public Class AdvancedLoadCurve
     End Sub
 
     Private Sub txtFileName_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtFileName.TextChanged
-
+        m_intNumberOfColumnsInFile = 0
     End Sub
 
     Private Sub txtTitle_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtTitle.TextChanged
