@@ -69,7 +69,7 @@ Public Class CursorXY
         End If ' End if, no curves
         ' Check if current curve selected has traces
         Dim curve As curve = XYgraph.CurveList.Item(curveIDX)
-        If (((curve.visible = True) And (curve.forwardtrace = True) And (curve.posSweepStartIdx.Count > 0)) Or ((curve.backtrace = True And (curve.negSweepStartIdx.Count > 0)))) Then
+        If ((curve.visible = True) And (((curve.forwardtrace = True) And (curve.posSweepStartIdx.Count > 0)) Or ((curve.backtrace = True) And (curve.negSweepStartIdx.Count > 0)))) Then
             ' Cursor's current curve selected OK
             ' Check that sweep direction is OK
         Else ' Try to find visible curve
