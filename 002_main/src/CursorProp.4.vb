@@ -40,7 +40,7 @@ Partial Public Class CursorProp
         ' stops on the first sample of a run of equal values. Digital stops on the last sample
         ' before a change, compared as integers.
         If ckbSkipEqualY.Checked Then
-            Do While n < cursor.XYgraph.CurveList(cursor.curveIDX).samples - 2 AndAlso n >= 1
+            Do While n < cursor.XYgraph.CurveList(cursor.curveIDX).samples - 1 AndAlso n >= 1
                 If cursor.XYgraph.gType = graphtype.analog Then
                     If cursor.XYgraph.CurveList(cursor.curveIDX).data(n).y = cursor.XYgraph.CurveList(cursor.curveIDX).data(n - 1).y Then
                         n -= 1
