@@ -779,6 +779,7 @@ Partial Public Class GraphProp
         Next
         If [single] And Options.ckbAutoFirstCurve.Checked Or Options.ckbAutoSubsequentCurves.Checked Then 'first curve, do autoscale
             Main.RedrawSynchActiveXY(True, True, True, False)
+            getGraphParameters()
         End If
         redrawNow(True)
         updateCurveList()
