@@ -136,16 +136,14 @@ Partial Public Class GraphProp
         ' by it. Afterwards it is set back to the user option.
         Me.TopMost = True
         Dim targetWindow As Form = Main.PrevWindow()
-        If targetWindow Is Nothing Then Exit Sub
-        targetWindow.Activate()
+        If targetWindow IsNot Nothing Then targetWindow.Activate()
         Me.TopMost = Options.ckbGraphPropOnTop.Checked
     End Sub
 
     Private Sub btnNextWindow_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnNextWindow.Click
         Me.TopMost = True
         Dim targetWindow As Form = Main.NextWindow()
-        If targetWindow Is Nothing Then Exit Sub
-        targetWindow.Activate()
+        If targetWindow IsNot Nothing Then targetWindow.Activate()
         Me.TopMost = Options.ckbGraphPropOnTop.Checked
     End Sub
 
