@@ -275,6 +275,7 @@ Partial Public Class GraphProp
         End If
         textBrush.Dispose()
         colorBrush.Dispose()
+        colorpen.Dispose()
     End Sub
 
     Private Sub lbxCurves_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles lbxCurves.KeyPress
