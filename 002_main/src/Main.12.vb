@@ -446,9 +446,9 @@ Partial Public Class Main
 
         If activeXYplot() Is Nothing Then Exit Sub
 
-        Dim wBrush As SolidBrush = New SolidBrush(Color.White)
         n = activeXYplot.CurveList.Count - 1
         If n < 0 Then Exit Sub
+        Dim wBrush As SolidBrush = New SolidBrush(Color.White)
         ' Item i stands for curve i, and Tag holds that index for ctmShowCurvesClick.
         For i = 0 To n
             name = activeXYplot.CurveList(i).title
@@ -464,12 +464,15 @@ Partial Public Class Main
                 b = New SolidBrush(ColorFromNo(activeXYplot.CurveList(i).linecolorno).color)
                 g.FillRectangle(b, 2, 2, 12, 12)
                 If Not visible Then g.FillRectangle(wBrush, 5, 5, 6, 6)
+                b.Dispose()
+                g.Dispose()
                 .Image = colorImage
                 ' The items are recreated on each opening, so handlers are attached to new items
                 ' each time.
                 AddHandler .Click, AddressOf ctmShowCurvesClick
             End With
         Next i
+        wBrush.Dispose()
         ' Item n+1 is this separator, which puts the command items at n+2 onward.
         Dim ts As New ToolStripSeparator
         butShowCurves.DropDownItems.Add(ts)
