@@ -404,6 +404,7 @@ Public Class WindowsOutputTests
         M.UpdateActiveGraphMenus()
         Raise(w, "Child_ResizeEnd")
         Assert.False(M.menuFilePrintGraph.Enabled)
+        Run(M, "Main_KeyDown", M, New KeyEventArgs(Keys.Z))
     End Sub
 
     <Fact>

@@ -488,7 +488,7 @@ Partial Public Class Main
         If e.Alt AndAlso ActiveTab() IsNot Nothing AndAlso ActiveTab().ActiveCursor.visible = True Then Exit Sub
         Me.menuViewAutoscaleY.PerformClick()
       Case Keys.Z
-        If e.Alt AndAlso ActiveTab() IsNot Nothing AndAlso ActiveTab().Cursor1.visible = True And ActiveTab().Cursor2.visible = True Then Exit Sub
+        If e.Alt AndAlso ActiveTab() IsNot Nothing AndAlso ActiveTab().Cursor1.visible = True AndAlso ActiveTab().Cursor2.visible = True Then Exit Sub
 
         '---arrows - move active cursor, or pan the graph when no cursor is visible
       Case Keys.Right, Keys.NumPad6
@@ -551,6 +551,7 @@ Partial Public Class Main
           Else
             CursorProp.MoveActiveCursorPixelLeft()
           End If
+          UpdateCursors()
         Else
           'pan left
           If Not IsNumeric(Options.cmbPanFactor.Text) Then Exit Sub
