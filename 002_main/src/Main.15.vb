@@ -346,6 +346,8 @@ Partial Public Class Main
         Dim s As New System.Drawing.Bitmap(ActiveXYplotPicturebox().Width, ActiveXYplotPicturebox().Height)
         BitmapFromActiveXYplot(s)
         e.Graphics.DrawImage(s, marginX, marginY, CSng(perc * imgWidth), CSng(perc * imgHeight))
+        s.Dispose()
+        PrintFont.Dispose()
 
     End Sub
 
@@ -662,7 +664,11 @@ Partial Public Class Main
                 Dim g As Graphics = Graphics.FromImage(s)
                 Dim b = New SolidBrush(Color.Gray)
                 g.FillRectangle(b, 4, 4, 8, 8)
+                g.Dispose()
+                b.Dispose()
+                Dim oldImage As Image = butMarkTransparent.Image
                 butMarkTransparent.Image = s
+                If oldImage IsNot Nothing Then oldImage.Dispose()
         End Select
 
 
