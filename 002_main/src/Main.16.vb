@@ -143,9 +143,12 @@ Partial Public Class Main
             Dim br As New Drawing.SolidBrush(ColorFromNo(Me.activeXYplot.CurveList(ic).linecolorno).color)
             gfx.FillRectangle(br, 2, 2, 12, 12)
             If Not vis Then gfx.FillRectangle(brObsc, 5, 5, 6, 6)
+            gfx.Dispose()
+            br.Dispose()
             newM.Image = bm
             AddHandler newM.Click, AddressOf Me.ctmShowCurvesClick
         Next
+        brObsc.Dispose()
         Dim ctiSep As New ToolStripSeparator
         Me.ctmShowCurves.DropDownItems.Add(ctiSep)
         Me.ctmShowCurves.DropDownItems.Add("None")
@@ -296,6 +299,8 @@ fastfinished:       Exit Try
                 gfx = Drawing.Graphics.FromImage(bm)
                 Dim br As New Drawing.SolidBrush(ColorFromNo(Me.activeXYplot.CurveList(ic).linecolorno).color)
                 gfx.FillRectangle(br, 2, 2, 12, 12)
+                gfx.Dispose()
+                br.Dispose()
                 newM.Image = bm
                 AddHandler newM.Click, AddressOf Me.ctmHighlightCurveClick
                 icms += 1
@@ -452,9 +457,12 @@ fastfinished:       Exit Try
             Dim br As New Drawing.SolidBrush(ColorFromNo(Me.activeXYplot.CurveList(ic).linecolorno).color)
             gfx.FillRectangle(br, 2, 2, 12, 12)
             If Not vis Then gfx.FillRectangle(brObsc, 5, 5, 6, 6)
+            gfx.Dispose()
+            br.Dispose()
             newM.Image = bm
             AddHandler newM.Click, AddressOf Me.ctmStatisticsCurveClick
         Next
+        brObsc.Dispose()
     End Sub
 
     Private Sub ctmStatisticsCurveClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
@@ -493,6 +501,8 @@ fastfinished:       Exit Try
             Dim gfx As Drawing.Graphics = Drawing.Graphics.FromImage(bm)
             Dim br As New Drawing.SolidBrush(ColorFromNo(Me.activeXYplot.CurveList(ic).linecolorno).color)
             gfx.FillRectangle(br, 2, 2, 12, 12)
+            gfx.Dispose()
+            br.Dispose()
             newM.Image = bm
             AddHandler newM.Click, AddressOf Me.ctmCopyCurveClick
             icms += 1
@@ -529,6 +539,7 @@ fastfinished:       Exit Try
     ''' by copyMe, so the same clipboard can be pasted repeatedly.
     ''' </summary>
     Private Sub uy(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ctmPasteCurve.Click
+        If Me.activeXYplot Is Nothing Then Exit Sub
         With Me.activeXYplot
             Dim ic, ic2, noc As Integer, newc As curve
             noc = .CurveList.Count
@@ -574,6 +585,8 @@ fastfinished:       Exit Try
             Dim gfx As Drawing.Graphics = Drawing.Graphics.FromImage(bm)
             Dim br As New Drawing.SolidBrush(ColorFromNo(Me.activeXYplot.CurveList(ic).linecolorno).color)
             gfx.FillRectangle(br, 2, 2, 12, 12)
+            gfx.Dispose()
+            br.Dispose()
             newM.Image = bm
             AddHandler newM.Click, AddressOf Me.ctmCutCurveClick
             icms += 1
@@ -629,10 +642,13 @@ fastfinished:       Exit Try
             Dim br As New Drawing.SolidBrush(ColorFromNo(Me.activeXYplot.CurveList(ic).linecolorno).color)
             gfx.FillRectangle(br, 2, 2, 12, 12)
             If Not vis Then gfx.FillRectangle(brObsc, 5, 5, 6, 6)
+            gfx.Dispose()
+            br.Dispose()
             newM.Image = bm
             AddHandler newM.Click, AddressOf Me.ctmYscaleToCurveClick
             icms += 1
         Next
+        brObsc.Dispose()
     End Sub
 
     Private Sub ctmYscaleToCurveClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
