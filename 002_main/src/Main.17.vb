@@ -9,7 +9,15 @@ Partial Public Class Main
     ''' Rebuilt on every opening, so the items track the active plot's current visible curves.
     ''' </summary>
     Private Sub ctmXscaleToCurve_DropDownOpening(ByVal sender As Object, ByVal e As System.EventArgs) Handles ctmXscaleToCurve.DropDownOpening
+        Dim oldItems(ctmXscaleToCurve.DropDownItems.Count - 1) As ToolStripItem
+        ctmXscaleToCurve.DropDownItems.CopyTo(oldItems, 0)
         ctmXscaleToCurve.DropDownItems.Clear()
+        For Each oldItem As ToolStripItem In oldItems
+            Dim oldImage As Image = oldItem.Image
+            oldItem.Image = Nothing
+            If oldImage IsNot Nothing Then oldImage.Dispose()
+            oldItem.Dispose()
+        Next
         If activeXYplot() Is Nothing Then Exit Sub
 
         Dim i As Integer
@@ -19,7 +27,10 @@ Partial Public Class Main
         Dim b As SolidBrush = New SolidBrush(Color.White)
         Dim maxindex As Integer = activeXYplot.CurveList.Count - 1
 
-        If maxindex < 0 Then Exit Sub
+        If maxindex < 0 Then
+            b.Dispose()
+            Exit Sub
+        End If
 
         Dim cmitem As ToolStripMenuItem
         Dim pos As Integer = 0
@@ -42,11 +53,14 @@ Partial Public Class Main
                 If Not vis Then
                     g.FillRectangle(b, 5, 5, 6, 6)
                 End If
+                sb.Dispose()
+                g.Dispose()
                 cmitem.Image = bm
                 AddHandler cmitem.Click, AddressOf ctmXscaleToCurve_Click
                 pos += 1
             End If
         Next
+        b.Dispose()
     End Sub
 
     Private Sub ctmXscaleToCurve_Click(ByVal sender As Object, ByVal e As System.EventArgs)
