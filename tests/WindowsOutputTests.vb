@@ -296,6 +296,10 @@ Public Class WindowsOutputTests
         Raise(wm, "btnAddGraph_Click")
         Assert.Equal(2, ws(0).TabControl1.TabCount)
         Assert.Equal(1, ws(1).TabControl1.TabCount)
+        ' A graph node adds the new graph right after it, and the new graph is the one shown.
+        wm.TreeView1.SelectedNode = wm.TreeView1.Nodes(0).Nodes(0)
+        Raise(wm, "btnAddGraph_Click")
+        Assert.Equal(1, ws(0).TabControl1.SelectedIndex)
         wm.Dispose()
     End Sub
 

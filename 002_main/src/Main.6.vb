@@ -69,7 +69,7 @@ Partial Public Class Main
         AddHandler DirectCast(newtab.Controls("grpic"), PictureBox).DragEnter, AddressOf grpic_DragEnter
         AddHandler DirectCast(newtab.Controls("grpic"), PictureBox).DragDrop, AddressOf grpic_DragDrop
 
-        TabControl(window1).SelectedIndex = TabControl(window1).TabCount - 1
+        TabControl(window1).SelectedTab = newtab
         RedrawXYandCursorsOfWindow(window1, False, False, False, True, False)
         UpdateBitmapSizeLabel()
         UpdateWindowSizePosLabel()
