@@ -330,12 +330,16 @@ Partial Public Class Main
             g.DrawString(cursor1.labelTextDistance, labelFont, textBrush, 5, lineY)
             lineY += lineHeight
         End If
+        Dim oldImage As System.Drawing.Image = cursor1.picboxL.Image
         cursor1.picboxL.Image = bmp
+        If oldImage IsNot Nothing Then oldImage.Dispose()
         ' The label is kept above the crosshair picture boxes.
         cursor1.picboxL.BringToFront()
         bgBrush.Dispose()
         textBrush.Dispose()
         borderPen.Dispose()
+        g.Dispose()
+        labelFont.Dispose()
     End Sub
 
     Private Sub CursorXY_setStatusTextAndLabels(ByVal cursor1 As CursorXY, ByVal cursor2 As CursorXY, ByVal curve2plot As XYplot)
