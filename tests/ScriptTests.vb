@@ -92,10 +92,11 @@ Public Class ScriptTests
         Assert.Single(shown)
         Assert.True(Opt.ckbShowLegend.Checked)
         ' Unknown commands and a missing "=" are errors too.
-        f = WriteFile("err2.vps", "bogus x", "graphdefault legend")
+        f = WriteFile("err2.vps", "bogus x", "graphdefault legend", "graphdefault legendpos=1.5")
         shown = RunScript(f, True)
         Assert.StartsWith("Unknown keyword ""bogus in line 1", shown(0))
         Assert.StartsWith("Missing value after parameter ""legend"" in line 2", shown(1))
+        Assert.StartsWith("Wrong value ""1.5"" for parameter ""legendpos"" in line 3", shown(2))
     End Sub
 
     <Fact>

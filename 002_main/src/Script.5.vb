@@ -65,12 +65,12 @@ Partial Module Script
                     Case "framegraph", "fg" : If Not setCheckBoxOption(.ckbFrameGraph, s) Then Return "Wrong value """ & s & """ for parameter """ & b & """"
                     ' The position given is 1-based, so "lp 2" selects index 1. The upper bound
                     ' follows the number of items in the combo box.
-                    Case "legendpos", "lp" : If Not IsNumeric(s) OrElse Integer.Parse(s) < 1 OrElse Integer.Parse(s) > .cmbLegendPosition.Items.Count Then Return "Wrong value """ & s & """ for parameter """ & b & """" Else .cmbLegendPosition.SelectedIndex = Integer.Parse(s) - 1
+                    Case "legendpos", "lp" : If Not Integer.TryParse(s, Nothing) OrElse Integer.Parse(s) < 1 OrElse Integer.Parse(s) > .cmbLegendPosition.Items.Count Then Return "Wrong value """ & s & """ for parameter """ & b & """" Else .cmbLegendPosition.SelectedIndex = Integer.Parse(s) - 1
                     ' The column count is limited to 1 through 100 before it is assigned to the
                     ' numeric control.
-                    Case "legendcol", "lc" : If Not IsNumeric(s) OrElse Integer.Parse(s) < 1 OrElse Integer.Parse(s) > 100 Then Return "Wrong value """ & s & """ for parameter """ & b & """" Else .nudLegendColumns.Value = Integer.Parse(s)
+                    Case "legendcol", "lc" : If Not Integer.TryParse(s, Nothing) OrElse Integer.Parse(s) < 1 OrElse Integer.Parse(s) > 100 Then Return "Wrong value """ & s & """ for parameter """ & b & """" Else .nudLegendColumns.Value = Integer.Parse(s)
                     ' Unlike legendpos, this value is used directly as a 0-based index.
-                    Case "areaext", "ae" : If Not IsNumeric(s) OrElse Integer.Parse(s) < 0 OrElse Integer.Parse(s) >= .cmbAreaExtension.Items.Count Then Return "Wrong value """ & s & """ for parameter """ & b & """" Else .cmbAreaExtension.SelectedIndex = Integer.Parse(s)
+                    Case "areaext", "ae" : If Not Integer.TryParse(s, Nothing) OrElse Integer.Parse(s) < 0 OrElse Integer.Parse(s) >= .cmbAreaExtension.Items.Count Then Return "Wrong value """ & s & """ for parameter """ & b & """" Else .cmbAreaExtension.SelectedIndex = Integer.Parse(s)
                     Case "logx", "lx" : If Not setCheckBoxOption(.ckbLogX, s) Then Return "Wrong value """ & s & """ for parameter """ & b & """"
                     Case "logy", "ly" : If Not setCheckBoxOption(.ckbLogY, s) Then Return "Wrong value """ & s & """ for parameter """ & b & """"
                     ' Both a and d must be numeric, or the axis range is left unchanged.
@@ -78,10 +78,10 @@ Partial Module Script
                     Case "yrange", "yr" : SplitString(s, ":", a, d) : If Not (IsNumeric(a)) Or Not (IsNumeric(d)) Then Return "Wrong value """ & s & """ for parameter """ & b & """" Else .txtYmin.Text = a : .txtYmax.Text = d
                     ' The size is written back in parsed form, so "+012" is stored as "12". Valid
                     ' sizes are 2 through 100.
-                    Case "headsize", "hds" : If Not IsNumeric(s) OrElse Integer.Parse(s) < 2 OrElse Integer.Parse(s) > 100 Then Return "Wrong value """ & s & """ for parameter """ & b & """" Else .cmbHeadFontSize.Text = Integer.Parse(s).ToString()
-                    Case "legendsize", "les" : If Not IsNumeric(s) OrElse Integer.Parse(s) < 2 OrElse Integer.Parse(s) > 100 Then Return "Wrong value """ & s & """ for parameter """ & b & """" Else .cmbLegendFontSize.Text = Integer.Parse(s).ToString()
-                    Case "labelsize", "las" : If Not IsNumeric(s) OrElse Integer.Parse(s) < 2 OrElse Integer.Parse(s) > 100 Then Return "Wrong value """ & s & """ for parameter """ & b & """" Else .cmbLabelFontSize.Text = Integer.Parse(s).ToString()
-                    Case "axissize", "axs" : If Not IsNumeric(s) OrElse Integer.Parse(s) < 2 OrElse Integer.Parse(s) > 100 Then Return "Wrong value """ & s & """ for parameter """ & b & """" Else .cmbGridFontSize.Text = Integer.Parse(s).ToString()
+                    Case "headsize", "hds" : If Not Integer.TryParse(s, Nothing) OrElse Integer.Parse(s) < 2 OrElse Integer.Parse(s) > 100 Then Return "Wrong value """ & s & """ for parameter """ & b & """" Else .cmbHeadFontSize.Text = Integer.Parse(s).ToString()
+                    Case "legendsize", "les" : If Not Integer.TryParse(s, Nothing) OrElse Integer.Parse(s) < 2 OrElse Integer.Parse(s) > 100 Then Return "Wrong value """ & s & """ for parameter """ & b & """" Else .cmbLegendFontSize.Text = Integer.Parse(s).ToString()
+                    Case "labelsize", "las" : If Not Integer.TryParse(s, Nothing) OrElse Integer.Parse(s) < 2 OrElse Integer.Parse(s) > 100 Then Return "Wrong value """ & s & """ for parameter """ & b & """" Else .cmbLabelFontSize.Text = Integer.Parse(s).ToString()
+                    Case "axissize", "axs" : If Not Integer.TryParse(s, Nothing) OrElse Integer.Parse(s) < 2 OrElse Integer.Parse(s) > 100 Then Return "Wrong value """ & s & """ for parameter """ & b & """" Else .cmbGridFontSize.Text = Integer.Parse(s).ToString()
                     Case Else : Return "Unknown parameter """ & b & """"
                 End Select
             End With
