@@ -137,17 +137,17 @@ Partial Module Script
                 Case "curveidx", "cri"
                     ' -1 is the lowest accepted index. Larger values are clamped to the last
                     ' curve: with 3 curves, 7 becomes 2. With no curves the result is -1.
-                    If Not IsNumeric(parval) OrElse Int32.Parse(parval) < -1 Then Return "Wrong value """ & parval & """ for parameter """ & parname & """"
+                    If Not Integer.TryParse(parval, 0) OrElse Int32.Parse(parval) < -1 Then Return "Wrong value """ & parval & """ for parameter """ & parname & """"
                     C.curveIDX = Math.Min(Int32.Parse(parval), Tab.xyGraph.CurveList.Count - 1)
 
                 Case "color", "col"
                     ' The upper limit follows the entry count of CursorProp.cmbColor. Adding
                     ' colours there widens the accepted range.
-                    If Not IsNumeric(parval) OrElse Int32.Parse(parval) < 0 OrElse Int32.Parse(parval) > CursorProp.cmbColor.Items.Count - 1 Then Return "Wrong value """ & parval & """ for parameter """ & parname & """"
+                    If Not Integer.TryParse(parval, 0) OrElse Int32.Parse(parval) < 0 OrElse Int32.Parse(parval) > CursorProp.cmbColor.Items.Count - 1 Then Return "Wrong value """ & parval & """ for parameter """ & parname & """"
                     C.colormode = Int32.Parse(parval)
 
                 Case "width", "wi"
-                    If Not IsNumeric(parval) OrElse Int32.Parse(parval) < 1 OrElse Int32.Parse(parval) > 9 Then Return "Wrong value """ & parval & """ for parameter """ & parname & """"
+                    If Not Integer.TryParse(parval, 0) OrElse Int32.Parse(parval) < 1 OrElse Int32.Parse(parval) > 9 Then Return "Wrong value """ & parval & """ for parameter """ & parname & """"
                     ' The width sets line thickness. The vertical box width and the horizontal box
                     ' height are kept equal, range 1 to 9.
                     C.picboxV.Width = Int32.Parse(parval)
@@ -155,7 +155,7 @@ Partial Module Script
 
 
                 Case "height", "hi"
-                    If Not IsNumeric(parval) OrElse Int32.Parse(parval) < 1 OrElse Int32.Parse(parval) > 99999 Then Return "Wrong value """ & parval & """ for parameter """ & parname & """"
+                    If Not Integer.TryParse(parval, 0) OrElse Int32.Parse(parval) < 1 OrElse Int32.Parse(parval) > 99999 Then Return "Wrong value """ & parval & """ for parameter """ & parname & """"
                     ' The height sets line length. The vertical box height and the horizontal box
                     ' width are kept equal, range 1 to 99999.
                     C.picboxV.Height = Int32.Parse(parval)
@@ -163,21 +163,21 @@ Partial Module Script
 
                 Case "labelloc", "lal"
                     ' Only the four positions 0 to 3 are accepted.
-                    If Not IsNumeric(parval) OrElse Int32.Parse(parval) < 0 OrElse Int32.Parse(parval) > 3 Then Return "Wrong value """ & parval & """ for parameter """ & parname & """"
+                    If Not Integer.TryParse(parval, 0) OrElse Int32.Parse(parval) < 0 OrElse Int32.Parse(parval) > 3 Then Return "Wrong value """ & parval & """ for parameter """ & parname & """"
                     C.labelLocation = Int32.Parse(parval)
 
                 Case "labelfontsize", "lsi"
                     ' Font size is limited to 2 through 100.
-                    If Not IsNumeric(parval) OrElse Int32.Parse(parval) < 2 OrElse Int32.Parse(parval) > 100 Then Return "Wrong value """ & parval & """ for parameter """ & parname & """"
+                    If Not Integer.TryParse(parval, 0) OrElse Int32.Parse(parval) < 2 OrElse Int32.Parse(parval) > 100 Then Return "Wrong value """ & parval & """ for parameter """ & parname & """"
                     C.labelFontSize = Int32.Parse(parval)
 
                 Case "labeldigits", "ldi"
                     ' Digits are limited to 1 through 12.
-                    If Not IsNumeric(parval) OrElse Int32.Parse(parval) < 1 OrElse Int32.Parse(parval) > 12 Then Return "Wrong value """ & parval & """ for parameter """ & parname & """"
+                    If Not Integer.TryParse(parval, 0) OrElse Int32.Parse(parval) < 1 OrElse Int32.Parse(parval) > 12 Then Return "Wrong value """ & parval & """ for parameter """ & parname & """"
                     C.labelDigits = Int32.Parse(parval)
 
                 Case "sweep", "swp"
-                    If Not IsNumeric(parval) Then Return "Wrong value """ & parval & """ for parameter """ & parname & """"
+                    If Not Integer.TryParse(parval, 0) Then Return "Wrong value """ & parval & """ for parameter """ & parname & """"
                     ' No range check is made here. Put "sweep" before "x" in a line, because the
                     ' move below uses the cursor's sweep at that point.
                     C.sweep = Int32.Parse(parval)
