@@ -284,7 +284,7 @@ Partial Module Script
                     ' The accepted positions run from 1 to the number of entries in the legend
                     ' position list of the properties dialog. This keeps the script range the
                     ' same as the range offered in the dialog.
-                    If Not IsNumeric(val) OrElse Integer.Parse(val) < 1 OrElse _
+                    If Not Integer.TryParse(val, Nothing) OrElse Integer.Parse(val) < 1 OrElse _
                        Integer.Parse(val) > GraphProp.cmbLegendPosition.Items.Count Then
                         Return "Wrong value """ + val + """ for parameter """ + value + """"
                     Else
@@ -296,7 +296,7 @@ Partial Module Script
                     ' -------------------------------------------------------------
                 Case "legendcol", "lc"
                     ' A legend can have from 1 to 99 columns.
-                    If Not IsNumeric(val) OrElse Integer.Parse(val) < 1 OrElse _
+                    If Not Integer.TryParse(val, Nothing) OrElse Integer.Parse(val) < 1 OrElse _
                        Integer.Parse(val) > 99 Then
                         Return "Wrong value """ + val + """ for parameter """ + value + """"
                     Else
@@ -308,7 +308,7 @@ Partial Module Script
                     ' -------------------------------------------------------------
                 Case "areaext", "ae"
                     ' The accepted values are the indexes of the area extension list.
-                    If Not IsNumeric(val) OrElse Integer.Parse(val) < 0 OrElse _
+                    If Not Integer.TryParse(val, Nothing) OrElse Integer.Parse(val) < 0 OrElse _
                        Integer.Parse(val) > GraphProp.cmbAreaExtension.Items.Count - 1 Then
                         Return "Wrong value """ + val + """ for parameter """ + value + """"
                     Else
@@ -385,7 +385,7 @@ Partial Module Script
                 Case "headsize", "hds"
                     ' Head, legend, label and axis font sizes all accept whole numbers from 2
                     ' to 100.
-                    If Not IsNumeric(val) OrElse Integer.Parse(val) < 2 OrElse _
+                    If Not Integer.TryParse(val, Nothing) OrElse Integer.Parse(val) < 2 OrElse _
                       Integer.Parse(val) > 100 Then
                         Return "Wrong value """ + val + """ for parameter """ + value + """"
                     Else
@@ -396,7 +396,7 @@ Partial Module Script
                     ' legend font size --> legendsize (les)
                     ' -------------------------------------------------------------
                 Case "legendsize", "les"
-                    If Not IsNumeric(val) OrElse Integer.Parse(val) < 2 OrElse _
+                    If Not Integer.TryParse(val, Nothing) OrElse Integer.Parse(val) < 2 OrElse _
                       Integer.Parse(val) > 100 Then
                         Return "Wrong value """ + val + """ for parameter """ + value + """"
                     Else
@@ -407,7 +407,7 @@ Partial Module Script
                     ' label font size --> labelsize (las)
                     ' -------------------------------------------------------------
                 Case "labelsize", "las"
-                    If Not IsNumeric(val) OrElse Integer.Parse(val) < 2 OrElse _
+                    If Not Integer.TryParse(val, Nothing) OrElse Integer.Parse(val) < 2 OrElse _
                       Integer.Parse(val) > 100 Then
                         Return "Wrong value """ + val + """ for parameter """ + value + """"
                     Else
@@ -418,7 +418,7 @@ Partial Module Script
                     ' grid font size --> axissize (axs)
                     ' -------------------------------------------------------------
                 Case "axissize", "axs"
-                    If Not IsNumeric(val) OrElse Integer.Parse(val) < 2 OrElse _
+                    If Not Integer.TryParse(val, Nothing) OrElse Integer.Parse(val) < 2 OrElse _
                       Integer.Parse(val) > 100 Then
                         Return "Wrong value """ + val + """ for parameter """ + value + """"
                     Else
