@@ -58,10 +58,10 @@ Partial Module Script
                     If parseBool(n.visible, param) = False Then Return "Wrong value """ & param & """ for parameter """ & value & """"
                 Case "orientation", "or"
                     ' Only 1 to 9 is accepted, and the value is stored unchanged.
-                    If IsNumeric(param) = False OrElse Integer.Parse(param) < 1 OrElse Integer.Parse(param) > 9 Then Return "Wrong value """ & param & """ for parameter """ & value & """" _
+                    If Integer.TryParse(param, Nothing) = False OrElse Integer.Parse(param) < 1 OrElse Integer.Parse(param) > 9 Then Return "Wrong value """ & param & """ for parameter """ & value & """" _
                                                                                                  Else n.orientation = Integer.Parse(param)
                 Case "fontsize", "fs"
-                    If IsNumeric(param) = False OrElse Integer.Parse(param) < 2 OrElse Integer.Parse(param) > 100 Then Return "Wrong value """ & param & """ for parameter """ & value & """" _
+                    If Integer.TryParse(param, Nothing) = False OrElse Integer.Parse(param) < 2 OrElse Integer.Parse(param) > 100 Then Return "Wrong value """ & param & """ for parameter """ & value & """" _
                                                                                                 Else n.fontsize = Integer.Parse(param)
             End Select
             col += 1
@@ -94,23 +94,23 @@ Partial Module Script
                 ' The title is taken as given, with no check on its content.
                 Case "title", "ti"
                     n.title = param
-                Case "color", "cl" : If IsNumeric(param) = False OrElse Integer.Parse(param) < 1 Then Return "Wrong value """ & param & """ for parameter """ & value & """" _
+                Case "color", "cl" : If Integer.TryParse(param, Nothing) = False OrElse Integer.Parse(param) < 1 Then Return "Wrong value """ & param & """ for parameter """ & value & """" _
                                                                                              Else res = Integer.Parse(param) - 1
                     ' Script colours are 1-based and stored 0-based, wrapping past the end of
                     ' ColorList. With 8 colours, color=10 gives res 9, and 9 Mod 8 = 1, the second
                     ' colour.
                     res = res Mod My.Forms.Main.ColorList.Count : n.linecolorno = res
 
-                Case "linewidth", "lw" : If IsNumeric(param) = False OrElse Integer.Parse(param) < 1 OrElse Integer.Parse(param) > 100 Then Return "Wrong value """ & param & """ for parameter """ & value & """" _
+                Case "linewidth", "lw" : If Integer.TryParse(param, Nothing) = False OrElse Integer.Parse(param) < 1 OrElse Integer.Parse(param) > 100 Then Return "Wrong value """ & param & """ for parameter """ & value & """" _
                                                                                                                Else n.linewidth = Integer.Parse(param)
                 ' marksize may be 0, while linewidth must be at least 1.
-                Case "marksize", "ms" : If IsNumeric(param) = False OrElse Integer.Parse(param) < 0 OrElse Integer.Parse(param) > 100 Then Return "Wrong value """ & param & """ for parameter """ & value & """" _
+                Case "marksize", "ms" : If Integer.TryParse(param, Nothing) = False OrElse Integer.Parse(param) < 0 OrElse Integer.Parse(param) > 100 Then Return "Wrong value """ & param & """ for parameter """ & value & """" _
                                                                                                               Else n.marksize = Integer.Parse(param)
                 ' The upper bound follows the number of entries in GraphProp.cmbMarkType, so
                 ' adding items there widens the accepted range without changing this code.
-                Case "marktype", "mt" : If IsNumeric(param) = False OrElse Integer.Parse(param) < 0 OrElse Integer.Parse(param) > GraphProp.cmbMarkType.Items.Count - 1 Then Return "Wrong value """ & param & """ for parameter """ & value & """" _
+                Case "marktype", "mt" : If Integer.TryParse(param, Nothing) = False OrElse Integer.Parse(param) < 0 OrElse Integer.Parse(param) > GraphProp.cmbMarkType.Items.Count - 1 Then Return "Wrong value """ & param & """ for parameter """ & value & """" _
                                                                                                          Else n.marktype = Integer.Parse(param)
-                Case "markfreq", "mf" : If IsNumeric(param) = False OrElse Integer.Parse(param) < 0 OrElse Integer.Parse(param) > GraphProp.cmbMarkFreq.Items.Count - 1 Then Return "Wrong value """ & param & """ for parameter """ & value & """" _
+                Case "markfreq", "mf" : If Integer.TryParse(param, Nothing) = False OrElse Integer.Parse(param) < 0 OrElse Integer.Parse(param) > GraphProp.cmbMarkFreq.Items.Count - 1 Then Return "Wrong value """ & param & """ for parameter """ & value & """" _
                                                                                                          Else n.markfreq = Integer.Parse(param)
                 Case "marktrans", "mr" : If parseBool(n.transpmarker, param) = False Then Return "Wrong value """ & param & """ for parameter """ & value & """"
                 Case "visible", "vi" : If parseBool(n.visible, param) = False Then Return "Wrong value """ & param & """ for parameter """ & value & """"
@@ -120,13 +120,13 @@ Partial Module Script
                 Case "verticaltrace", "vt" : If parseBool(n.verticaltrace, param) = False Then Return "Wrong value """ & param & """ for parameter """ & value & """"
                 ' Like marktype and markfreq, the allowed range comes from the item count of the
                 ' matching GraphProp combo box.
-                Case "connect", "cn" : If IsNumeric(param) = False OrElse Integer.Parse(param) < 0 OrElse Integer.Parse(param) > GraphProp.cmbConnect.Items.Count - 1 Then Return "Wrong value """ & param & """ for parameter """ & value & """" _
+                Case "connect", "cn" : If Integer.TryParse(param, Nothing) = False OrElse Integer.Parse(param) < 0 OrElse Integer.Parse(param) > GraphProp.cmbConnect.Items.Count - 1 Then Return "Wrong value """ & param & """ for parameter """ & value & """" _
                                                                                                          Else n.connect = Integer.Parse(param)
-                Case "clip", "cp" : If IsNumeric(param) = False OrElse Integer.Parse(param) < 0 OrElse Integer.Parse(param) > 2 Then Return "Wrong value """ & param & """ for parameter """ & value & """" _
+                Case "clip", "cp" : If Integer.TryParse(param, Nothing) = False OrElse Integer.Parse(param) < 0 OrElse Integer.Parse(param) > 2 Then Return "Wrong value """ & param & """ for parameter """ & value & """" _
                                                                                                          Else n.clip = Integer.Parse(param)
                 ' The script accepts 1 to 5, but digiDisplayType is stored 0-based, so dd=1 stores
                 ' 0.
-                Case "digidisplay", "dd" : If IsNumeric(param) = False OrElse Integer.Parse(param) < 1 OrElse Integer.Parse(param) > 5 Then Return "Wrong value """ & param & """ for parameter """ & value & """" _
+                Case "digidisplay", "dd" : If Integer.TryParse(param, Nothing) = False OrElse Integer.Parse(param) < 1 OrElse Integer.Parse(param) > 5 Then Return "Wrong value """ & param & """ for parameter """ & value & """" _
                                                                                                          Else n.digiDisplayType = Integer.Parse(param) - 1
                 ' digiThreshold is set only when parseEng returns True. It is the only curve value
                 ' read through parseEng instead of IsNumeric and Integer.Parse.
