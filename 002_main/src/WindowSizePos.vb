@@ -22,15 +22,16 @@ Public Class WindowSizePos
 
         Dim screenWidth As Integer
         Dim screenHeight As Integer
-        screenWidth = Screen.PrimaryScreen.Bounds.Width
-        screenHeight = Screen.PrimaryScreen.Bounds.Height
+        Dim screenBounds As Rectangle = Screen.FromPoint(MousePosition).Bounds
+        screenWidth = screenBounds.Width
+        screenHeight = screenBounds.Height
 
-        p.X = Math.Max(0, p.X)
-        p.Y = Math.Max(0, p.Y)
+        p.X = Math.Max(screenBounds.Left, p.X)
+        p.Y = Math.Max(screenBounds.Top, p.Y)
 
-        ' Runs after the zero clamp, so it wins when the dialog exceeds the screen.
-        p.X = Math.Min(screenWidth - Me.Width, p.X)
-        p.Y = Math.Min(screenHeight - Me.Height, p.Y)
+        ' Runs after the edge clamp, so it wins when the dialog exceeds the screen.
+        p.X = Math.Min(screenBounds.Left + screenWidth - Me.Width, p.X)
+        p.Y = Math.Min(screenBounds.Top + screenHeight - Me.Height, p.Y)
 
         Me.Location = p
 
