@@ -820,13 +820,13 @@ Partial Public Class XYplot
       lowPen.EndCap = System.Drawing.Drawing2D.LineCap.Flat
       For i = 0 To curve1.samples - 1
          y1 = curve1.data(i).y
-         ' Here a sample equal to digiThreshold counts as high.
-         pt1.Y = CInt(IIf(y1 < curve1.digiThreshold, yLow, yHigh))
+         ' A sample equal to digiThreshold counts as low, as for the markers.
+         pt1.Y = CInt(IIf(y1 <= curve1.digiThreshold, yLow, yHigh))
          x1 = curve1.data(i).x
          x1In = valueIsInRange(x1, xmin, xmax)
          If i < curve1.samples - 1 Then
             y2 = curve1.data(i + 1).y
-            pt2.Y = CInt(IIf(y2 < curve1.digiThreshold, yLow, yHigh))
+            pt2.Y = CInt(IIf(y2 <= curve1.digiThreshold, yLow, yHigh))
             x2 = curve1.data(i + 1).x
          Else
             ' Without the hold option the last sample draws nothing. With it, the level
@@ -870,5 +870,6 @@ Partial Public Class XYplot
          End If
       Next
       highPen.Dispose()
+      lowPen.Dispose()
    End Sub
 End Class 'XYplot
