@@ -172,7 +172,7 @@ Partial Public Class XYplot
         ' If either edge end is still unclamped, at least part of the crossing is visible. deltaY
         ' scales the slope height by the visible share of the edge width. With deltaLowX = -5 and
         ' x4 - x3 = -6, deltaY = -20 * -6 / -10 = -12 of the 20-pixel lane.
-        If x3 = left - deltaLowX Or x4 = left + deltaLowX Then
+        If deltaLowX <> 0 AndAlso (x3 = left - deltaLowX Or x4 = left + deltaLowX) Then
             Dim deltaY As Integer = CInt(deltaTop * (x4 - x3) / (2 * deltaLowX))
             ' With x3 unclamped, the slopes start at full bottom and top at x3 and stop part way
             ' at x4. Otherwise they start part way and reach the rails at x4.
@@ -247,7 +247,7 @@ Partial Public Class XYplot
                     Dim fontSize As Integer
                     fontSize = LegendFontSz
                     Do
-                        Dim myFont As New Font("Arial", fontSize, FontStyle.Italic)
+                        Using myFont As New Font("Arial", fontSize, FontStyle.Italic)
                         maxTextWidth = CInt(e.MeasureString(digitalstring, myFont).Width)
 
                         'measure the maximum width that can be used for the string
@@ -263,7 +263,13 @@ Partial Public Class XYplot
                                 Exit Do
                             End If
                         End If
+                        End Using
                     Loop Until False
+                    sf.Dispose()
+                    brush1.Dispose()
+                    bgBrush.Dispose()
+                    e.Dispose()
+                    WordmeasureBmp.Dispose()
                 End If
             End If
         ElseIf (LastLevelPix >= 0) And (left > x2pix(Xrange.min)) And (left < x2pix(Xrange.max)) Then
@@ -281,6 +287,7 @@ Partial Public Class XYplot
         ' The next level's rails start where this edge ends at x3. The caller carries this value
         ' between calls through the ByRef argument.
         LastLevelPix = x3
+        pen1.Dispose()
     End Sub
     ''' <summary>
     ''' Inverts each channel, then shifts all three by a third of the amount needed to bring the
@@ -437,6 +444,7 @@ Partial Public Class XYplot
             End If
 
         Next i
+        pen1.Dispose()
 
     End Sub
     ''' <summary>
@@ -551,6 +559,7 @@ Partial Public Class XYplot
                 End If
             End If
         Next i
+        pen1.Dispose()
 
     End Sub
     ''' <summary>
@@ -738,6 +747,7 @@ Partial Public Class XYplot
                 End If
             End If
         Next i
+        pen1.Dispose()
 
     End Sub
 
