@@ -127,6 +127,7 @@ Partial Public Class XYplot
             End If
 
         Next
+        DP1.Dispose()
     End Sub
 
     Private Sub CurveNormLine(ByVal CVE As curve, ByVal HLC As Boolean)
@@ -246,7 +247,7 @@ Partial Public Class XYplot
             DP1 = New Pen(Main.ColorFromNo(CVE.linecolorno).color)
             DP1.Width = CVE.linewidth
         End If
-        DB1 = New SolidBrush(Main.ColorFromNo(CVE.linecolorno).color)
+        DB1 = New SolidBrush(DP1.Color)
         DP1.StartCap = Drawing2D.LineCap.Round
         DP1.EndCap = Drawing2D.LineCap.Round
 
@@ -326,6 +327,8 @@ Partial Public Class XYplot
             End If
         Next
         G.SmoothingMode = SMT
+        DP1.Dispose()
+        DB1.Dispose()
     End Sub
 
     Private Sub DrawMarkerBmp(ByRef TP As Point, ByRef Grbmp As Bitmap)
@@ -350,6 +353,8 @@ Partial Public Class XYplot
         zy = zx
         markerbitmap = New Bitmap(seitenlaenge, seitenlaenge)
         gra = Drawing.Graphics.FromImage(markerbitmap)
+        Dim backBrush As New SolidBrush(BackColor)
+        Dim penBrush As New SolidBrush(drawpen.Color)
         If Options.ckbSmoothCurves.Checked Then
             gra.TextRenderingHint = Drawing.Text.TextRenderingHint.ClearTypeGridFit
             gra.SmoothingMode = System.Drawing.Drawing2D.SmoothingMode.AntiAlias
@@ -372,15 +377,15 @@ Partial Public Class XYplot
             Case 3 'Square
                 ' The background fill hides the curve under a hollow marker. It comes before the
                 ' outline so the outline stays on top.
-                If Not Transparent Then gra.FillRectangle(New SolidBrush(BackColor), zx - marksize, zy - marksize, marksize * 2, marksize * 2)
+                If Not Transparent Then gra.FillRectangle(backBrush, zx - marksize, zy - marksize, marksize * 2, marksize * 2)
                 gra.DrawRectangle(drawpen, zx - marksize, zy - marksize, marksize * 2, marksize * 2)
             Case 4 'Circle
-                If Not Transparent Then gra.FillEllipse(New SolidBrush(BackColor), zx - marksize, zy - marksize, 2 * marksize, 2 * marksize)
+                If Not Transparent Then gra.FillEllipse(backBrush, zx - marksize, zy - marksize, 2 * marksize, 2 * marksize)
                 gra.DrawEllipse(drawpen, zx - marksize, zy - marksize, marksize * 2, marksize * 2)
             Case 5 'diamond
                 Dim pnt As Point()
                 pnt = New Point() {New Point(zx - marksize, zy), New Point(zx, zy - marksize), New Point(zx + marksize, zy), New Point(zx, zy + marksize)}
-                If Not Transparent Then gra.FillPolygon(New SolidBrush(BackColor), pnt)
+                If Not Transparent Then gra.FillPolygon(backBrush, pnt)
                 gra.DrawPolygon(drawpen, pnt)
             Case 6 'x+
                 gra.DrawLine(drawpen, zx - marksize, zy - marksize, zx + marksize, zy + marksize)
@@ -393,58 +398,61 @@ Partial Public Class XYplot
                 marksize = CInt(marksize * 0.75)
                 Dim pnt As Point()
                 pnt = New Point() {New Point(zx - 2 * marksize, zy + marksize), New Point(zx + 2 * marksize, zy + marksize), New Point(zx, zy - 2 * marksize)}
-                If Not Transparent Then gra.FillPolygon(New SolidBrush(BackColor), pnt)
+                If Not Transparent Then gra.FillPolygon(backBrush, pnt)
                 gra.DrawPolygon(drawpen, pnt)
             Case 8 'triangle left
                 marksize = CInt(marksize * 0.75)
                 Dim pnt As Point()
                 pnt = New Point() {New Point(zx - marksize, zy + 2 * marksize), New Point(zx - marksize, zy - 2 * marksize), New Point(zx + 2 * marksize, zy)}
-                If Not Transparent Then gra.FillPolygon(New SolidBrush(BackColor), pnt)
+                If Not Transparent Then gra.FillPolygon(backBrush, pnt)
                 gra.DrawPolygon(drawpen, pnt)
             Case 9 'triangle up
                 marksize = CInt(marksize * 0.75)
                 Dim pnt As Point()
                 pnt = New Point() {New Point(zx - 2 * marksize, zy - marksize), New Point(zx + 2 * marksize, zy - marksize), New Point(zx, zy + 2 * marksize)}
-                If Not Transparent Then gra.FillPolygon(New SolidBrush(BackColor), pnt)
+                If Not Transparent Then gra.FillPolygon(backBrush, pnt)
                 gra.DrawPolygon(drawpen, pnt)
             Case 10 'triangle right
                 marksize = CInt(marksize * 0.75)
                 Dim pnt As Point()
                 pnt = New Point() {New Point(zx + marksize, zy + 2 * marksize), New Point(zx + marksize, zy - 2 * marksize), New Point(zx - 2 * marksize, zy)}
-                If Not Transparent Then gra.FillPolygon(New SolidBrush(BackColor), pnt)
+                If Not Transparent Then gra.FillPolygon(backBrush, pnt)
                 gra.DrawPolygon(drawpen, pnt)
             Case 11 'SquareColor
-                gra.FillRectangle(New SolidBrush(drawpen.Color), zx - marksize, zy - marksize, marksize * 2, marksize * 2)
+                gra.FillRectangle(penBrush, zx - marksize, zy - marksize, marksize * 2, marksize * 2)
                 gra.DrawRectangle(drawpen, zx - marksize, zy - marksize, marksize * 2, marksize * 2)
             Case 12 'CircleColor
-                gra.FillEllipse(New SolidBrush(drawpen.Color), zx - marksize, zy - marksize, 2 * marksize, 2 * marksize)
+                gra.FillEllipse(penBrush, zx - marksize, zy - marksize, 2 * marksize, 2 * marksize)
                 gra.DrawEllipse(drawpen, zx - marksize, zy - marksize, marksize * 2, marksize * 2)
             Case 13 'diamondColor
                 Dim pnt As Point()
                 pnt = New Point() {New Point(zx - marksize, zy), New Point(zx, zy - marksize), New Point(zx + marksize, zy), New Point(zx, zy + marksize)}
-                gra.FillPolygon(New SolidBrush(drawpen.Color), pnt)
+                gra.FillPolygon(penBrush, pnt)
                 gra.DrawPolygon(drawpen, pnt)
             Case 14 'triangle down Color
                 marksize = CInt(marksize * 0.75)
                 Dim pnt As Point()
                 pnt = New Point() {New Point(zx - 2 * marksize, zy + marksize), New Point(zx + 2 * marksize, zy + marksize), New Point(zx, zy - 2 * marksize)}
-                gra.FillPolygon(New SolidBrush(drawpen.Color), pnt)
+                gra.FillPolygon(penBrush, pnt)
             Case 15 'triangle left Color
                 marksize = CInt(marksize * 0.75)
                 Dim pnt As Point()
                 pnt = New Point() {New Point(zx - marksize, zy + 2 * marksize), New Point(zx - marksize, zy - 2 * marksize), New Point(zx + 2 * marksize, zy)}
-                gra.FillPolygon(New SolidBrush(drawpen.Color), pnt)
+                gra.FillPolygon(penBrush, pnt)
             Case 16 'triangle up Color
                 marksize = CInt(marksize * 0.75)
                 Dim pnt As Point()
                 pnt = New Point() {New Point(zx - 2 * marksize, zy - marksize), New Point(zx + 2 * marksize, zy - marksize), New Point(zx, zy + 2 * marksize)}
-                gra.FillPolygon(New SolidBrush(drawpen.Color), pnt)
+                gra.FillPolygon(penBrush, pnt)
             Case 17 'triangle right Color
                 marksize = CInt(marksize * 0.75)
                 Dim pnt As Point()
                 pnt = New Point() {New Point(zx + marksize, zy + 2 * marksize), New Point(zx + marksize, zy - 2 * marksize), New Point(zx - 2 * marksize, zy)}
-                gra.FillPolygon(New SolidBrush(drawpen.Color), pnt)
+                gra.FillPolygon(penBrush, pnt)
         End Select
+        backBrush.Dispose()
+        penBrush.Dispose()
+        gra.Dispose()
         Return markerbitmap
     End Function
 
