@@ -22,15 +22,16 @@ Public Class Xmatch
 
         Dim screenWidth As Integer
         Dim screenHeight As Integer
-        screenWidth = Screen.PrimaryScreen.Bounds.Width
-        screenHeight = Screen.PrimaryScreen.Bounds.Height
+        Dim screenBounds As Rectangle = Screen.FromPoint(MousePosition).Bounds
+        screenWidth = screenBounds.Width
+        screenHeight = screenBounds.Height
 
-        p.X = Math.Max(0, p.X)
-        p.Y = Math.Max(0, p.Y)
+        p.X = Math.Max(screenBounds.Left, p.X)
+        p.Y = Math.Max(screenBounds.Top, p.Y)
 
-        ' Clamped last, so the far edges win over zero.
-        p.X = Math.Min(screenWidth - Me.Width, p.X)
-        p.Y = Math.Min(screenHeight - Me.Height, p.Y)
+        ' Clamped last, so the far edges win over the near edges.
+        p.X = Math.Min(screenBounds.Left + screenWidth - Me.Width, p.X)
+        p.Y = Math.Min(screenBounds.Top + screenHeight - Me.Height, p.Y)
 
         Me.Location = p
 
