@@ -641,8 +641,9 @@ Public Class curve
 
     Private Sub copyMySweeps(ByVal toCurve As curve)
         Dim i As Integer
-        ' Adds to the target's lists without clearing them, so entries already there stay in front
-        ' of the copied ones.
+        ' Clears the target's lists first, so they hold only the copied entries.
+        toCurve.posSweepStartIdx.Clear()
+        toCurve.negSweepStartIdx.Clear()
         For i = 0 To posSweepStartIdx.Count - 1
             toCurve.posSweepStartIdx.Add(posSweepStartIdx.Item(i))
         Next
