@@ -229,7 +229,7 @@ Partial Public Class Main
                     blnCanLabln13 = False
                 End If
 
-                If Cursor1.ypix > Cursor2.ypix - 4 Then
+                If Cursor1.ypix > Cursor2.ypix - 2 Then
                     blnCanLabln4 = False
                     blnCanLabln8 = False
                     blnCanLabln12 = False
@@ -578,6 +578,7 @@ Partial Public Class Main
 
         bmp.Dispose()
         g.Dispose()
+        f.Dispose()
 
     End Sub
 
@@ -886,6 +887,7 @@ Partial Public Class Main
             ctmCenterCursorX.Enabled = False
             menuViewCenterCursorY.Enabled = False
             ctmCenterCursorY.Enabled = False
+            ctmZCursors.Enabled = False
             menuViewZoomToCursor.Enabled = False
             ctmZoomBothCursors.Enabled = False
             menuEditCreateNoteFromCursor.Enabled = False
