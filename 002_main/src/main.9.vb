@@ -163,6 +163,7 @@ Partial Public Class Main
                         cursorGraphics.DrawEllipse(pn, 4, 4, 11, 11)
                     End If
 
+                    If lblCursor1Cross.Image IsNot Nothing Then lblCursor1Cross.Image.Dispose()
                     lblCursor1Cross.Image = cursorIcon
                     cursorGraphics.Dispose()
                     pn.Dispose()
@@ -209,6 +210,7 @@ Partial Public Class Main
                         cursorGraphics.DrawEllipse(pn, 4, 4, 11, 11)
                     End If
 
+                    If lblCursor2Cross.Image IsNot Nothing Then lblCursor2Cross.Image.Dispose()
                     lblCursor2Cross.Image = cursorIcon
                     cursorGraphics.Dispose()
                     pn.Dispose()
@@ -226,6 +228,8 @@ Partial Public Class Main
                     End If
 
                 End With
+                temporaryGraphics.Dispose()
+                temporaryBitmap.Dispose()
             End If
 
             lblCursor1x.Visible = ShowCursors
