@@ -64,27 +64,27 @@ Partial Module Script
                 Case "panstep"
                     ' The accepted range is 1 to 100. The text is parsed again before it is shown,
                     ' so the combo box gets a normalised number: "007" is shown as "7".
-                    If Not IsNumeric(optionname) OrElse Integer.Parse(optionname) < 1 OrElse Integer.Parse(optionname) > 100 _
+                    If Not Integer.TryParse(optionname, Nothing) OrElse Integer.Parse(optionname) < 1 OrElse Integer.Parse(optionname) > 100 _
                         Then Return "Wrong value """ & optionname & """ for parameter """ & value & """"
                     Options.cmbPanFactor.Text = Integer.Parse(optionname).ToString
                 Case "zoomstep"
                     ' The accepted range is 101 to 1000, so the zoom step is always above 100. For
                     ' example, "150" is accepted and "100" is rejected. The stored text is
                     ' normalised as for panstep.
-                    If Not IsNumeric(optionname) OrElse Integer.Parse(optionname) < 101 OrElse Integer.Parse(optionname) > 1000 _
+                    If Not Integer.TryParse(optionname, Nothing) OrElse Integer.Parse(optionname) < 101 OrElse Integer.Parse(optionname) > 1000 _
                         Then Return "Wrong value """ & optionname & """ for parameter """ & value & """"
                     Options.cmbZoomFactor.Text = Integer.Parse(optionname).ToString
                 Case "unitwrapper"
                     ' The number is an item index, valid from 0 to Items.Count - 1. For example,
                     ' with 4 items only 0 to 3 are accepted. If the list is empty, every number is
                     ' rejected.
-                    If Not IsNumeric(optionname) OrElse Integer.Parse(optionname) < 0 OrElse Integer.Parse(optionname) > Options.cmbUnitWrapper.Items.Count - 1 _
+                    If Not Integer.TryParse(optionname, Nothing) OrElse Integer.Parse(optionname) < 0 OrElse Integer.Parse(optionname) > Options.cmbUnitWrapper.Items.Count - 1 _
                         Then Return "Wrong value """ & optionname & """ for parameter """ & value & """"
                     Options.cmbUnitWrapper.SelectedIndex = Integer.Parse(optionname)
                 Case "decplaces"
                     ' Same index rule as unitwrapper, checked against the items of
                     ' cmbAutoDecimalPlaces.
-                    If Not IsNumeric(optionname) OrElse Integer.Parse(optionname) < 0 OrElse Integer.Parse(optionname) > Options.cmbAutoDecimalPlaces.Items.Count - 1 _
+                    If Not Integer.TryParse(optionname, Nothing) OrElse Integer.Parse(optionname) < 0 OrElse Integer.Parse(optionname) > Options.cmbAutoDecimalPlaces.Items.Count - 1 _
                         Then Return "Wrong value """ & optionname & """ for parameter """ & value & """"
                     Options.cmbAutoDecimalPlaces.SelectedIndex = Integer.Parse(optionname)
                 Case "minxgridpix"
@@ -92,22 +92,22 @@ Partial Module Script
                     ' Minimum or Maximum changes what scripts accept without touching this code.
                     ' Checking before the assignment keeps Value inside the control's range, which
                     ' NumericUpDown would otherwise reject with an exception.
-                    If Not IsNumeric(optionname) OrElse Integer.Parse(optionname) < Options.nudMinGridDistX.Minimum OrElse Integer.Parse(optionname) > Options.nudMinGridDistX.Maximum _
+                    If Not Integer.TryParse(optionname, Nothing) OrElse Integer.Parse(optionname) < Options.nudMinGridDistX.Minimum OrElse Integer.Parse(optionname) > Options.nudMinGridDistX.Maximum _
                         Then Return "Wrong value """ & optionname & """ for parameter """ & value & """"
                     Options.nudMinGridDistX.Value = Integer.Parse(optionname)
                 Case "minygridpix"
                     ' Same rule as the X distance, with bounds taken from nudMinGridDistY.
-                    If Not IsNumeric(optionname) OrElse Integer.Parse(optionname) < Options.nudMinGridDistY.Minimum OrElse Integer.Parse(optionname) > Options.nudMinGridDistY.Maximum _
+                    If Not Integer.TryParse(optionname, Nothing) OrElse Integer.Parse(optionname) < Options.nudMinGridDistY.Minimum OrElse Integer.Parse(optionname) > Options.nudMinGridDistY.Maximum _
                         Then Return "Wrong value """ & optionname & """ for parameter """ & value & """"
                     Options.nudMinGridDistY.Value = Integer.Parse(optionname)
                 Case "xycontextmenu"
                     ' Same index rule, checked against the items of cmbXYgraphContextMenu.
-                    If Not IsNumeric(optionname) OrElse Integer.Parse(optionname) < 0 OrElse Integer.Parse(optionname) > Options.cmbXYgraphContextMenu.Items.Count - 1 _
+                    If Not Integer.TryParse(optionname, Nothing) OrElse Integer.Parse(optionname) < 0 OrElse Integer.Parse(optionname) > Options.cmbXYgraphContextMenu.Items.Count - 1 _
                         Then Return "Wrong value """ & optionname & """ for parameter """ & value & """"
                     Options.cmbXYgraphContextMenu.SelectedIndex = Integer.Parse(optionname)
                 Case "digixsteepness"
                     ' Bounds come from nudDigiWordXSteep, as for the grid distances.
-                    If Not IsNumeric(optionname) OrElse Integer.Parse(optionname) < Options.nudDigiWordXSteep.Minimum OrElse Integer.Parse(optionname) > Options.nudDigiWordXSteep.Maximum _
+                    If Not Integer.TryParse(optionname, Nothing) OrElse Integer.Parse(optionname) < Options.nudDigiWordXSteep.Minimum OrElse Integer.Parse(optionname) > Options.nudDigiWordXSteep.Maximum _
                         Then Return "Wrong value """ & optionname & """ for parameter """ & value & """"
                     Options.nudDigiWordXSteep.Value = Integer.Parse(optionname)
                 Case "tlbloadscript"

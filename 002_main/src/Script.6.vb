@@ -173,18 +173,18 @@ Partial Module Script
                 Case "linewidth", "lw"
                     ' Each numeric value is range-checked before the control is set, so a rejected
                     ' value never reaches the form.
-                    If Not IsNumeric(v) OrElse Integer.Parse(v) < 1 OrElse Integer.Parse(v) > 100 Then Return "Wrong value """ & v & """ for parameter """ & _val & """"
+                    If Not Integer.TryParse(v, Nothing) OrElse Integer.Parse(v) < 1 OrElse Integer.Parse(v) > 100 Then Return "Wrong value """ & v & """ for parameter """ & _val & """"
                     My.Forms.Options.cmbLineWidth.Text = v
                 Case "marksize", "ms"
-                    If Not IsNumeric(v) OrElse Integer.Parse(v) < 0 OrElse Integer.Parse(v) > 100 Then Return "Wrong value """ & v & """ for parameter """ & _val & """"
+                    If Not Integer.TryParse(v, Nothing) OrElse Integer.Parse(v) < 0 OrElse Integer.Parse(v) > 100 Then Return "Wrong value """ & v & """ for parameter """ & _val & """"
                     My.Forms.Options.cmbMarkSize.Text = v
                 Case "marktype", "mt"
                     ' mt and mf are zero-based indexes. Their upper bound follows the combo box's
                     ' item count.
-                    If Not IsNumeric(v) OrElse Integer.Parse(v) < 0 OrElse Integer.Parse(v) > My.Forms.Options.cmbMarkType.Items.Count - 1 Then Return "Wrong value """ & v & """ for parameter """ & _val & """"
+                    If Not Integer.TryParse(v, Nothing) OrElse Integer.Parse(v) < 0 OrElse Integer.Parse(v) > My.Forms.Options.cmbMarkType.Items.Count - 1 Then Return "Wrong value """ & v & """ for parameter """ & _val & """"
                     My.Forms.Options.cmbMarkType.SelectedIndex = CInt(v)
                 Case "markfreq", "mf"
-                    If Not IsNumeric(v) OrElse Integer.Parse(v) < 0 OrElse Integer.Parse(v) > My.Forms.Options.cmbMarkFreq.Items.Count - 1 Then Return "Wrong value """ & v & """ for parameter """ & _val & """"
+                    If Not Integer.TryParse(v, Nothing) OrElse Integer.Parse(v) < 0 OrElse Integer.Parse(v) > My.Forms.Options.cmbMarkFreq.Items.Count - 1 Then Return "Wrong value """ & v & """ for parameter """ & _val & """"
                     My.Forms.Options.cmbMarkFreq.SelectedIndex = CInt(v)
                 Case "marktrans", "mr" : If Not setCheckBoxOption(My.Forms.Options.ckbTransparentMarkers, v) Then Return "Wrong value """ & v & """ for parameter """ & _val & """"
                 Case "visible", "vi" : If Not setCheckBoxOption(My.Forms.Options.ckbCurveVisible, v) Then Return "Wrong value """ & v & """ for parameter """ & _val & """"
@@ -194,15 +194,15 @@ Partial Module Script
                 Case "verticaltrace", "vt" : If Not setCheckBoxOption(My.Forms.Options.ckbCurveVerticaltrace, v) Then Return "Wrong value """ & v & """ for parameter """ & _val & """"
                 Case "connect", "cn"
                     ' connect accepts the indexes of cmbConnect and clip accepts 0..2 as direct indexes.
-                    If Not IsNumeric(v) OrElse Integer.Parse(v) < 0 OrElse Integer.Parse(v) > My.Forms.Options.cmbConnect.Items.Count - 1 Then Return "Wrong value """ & v & """ for parameter """ & _val & """"
+                    If Not Integer.TryParse(v, Nothing) OrElse Integer.Parse(v) < 0 OrElse Integer.Parse(v) > My.Forms.Options.cmbConnect.Items.Count - 1 Then Return "Wrong value """ & v & """ for parameter """ & _val & """"
                     My.Forms.Options.cmbConnect.SelectedIndex = Integer.Parse(v)
                 Case "clip", "cp"
-                    If Not IsNumeric(v) OrElse Integer.Parse(v) < 0 OrElse Integer.Parse(v) > 2 Then Return "Wrong value """ & v & """ for parameter """ & _val & """"
+                    If Not Integer.TryParse(v, Nothing) OrElse Integer.Parse(v) < 0 OrElse Integer.Parse(v) > 2 Then Return "Wrong value """ & v & """ for parameter """ & _val & """"
                     My.Forms.Options.cmbClip.SelectedIndex = Integer.Parse(v)
                 Case "digidisplay", "dd"
                     ' dd is 1-based, so dd=1 selects item 0 and the upper bound is the item count
                     ' itself.
-                    If Not IsNumeric(v) OrElse Integer.Parse(v) < 1 OrElse Integer.Parse(v) > My.Forms.Options.cmbDigitalDisplayType.Items.Count Then Return "Wrong value """ & v & """ for parameter """ & _val & """"
+                    If Not Integer.TryParse(v, Nothing) OrElse Integer.Parse(v) < 1 OrElse Integer.Parse(v) > My.Forms.Options.cmbDigitalDisplayType.Items.Count Then Return "Wrong value """ & v & """ for parameter """ & _val & """"
                     My.Forms.Options.cmbDigitalDisplayType.SelectedIndex = Integer.Parse(v) - 1
                 Case "digithresh", "dt"
                     My.Forms.Options.txtDigitalThreshold.Text = v
@@ -243,10 +243,10 @@ Partial Module Script
                 Case "useco", "uc" : If Not setCheckBoxOption(My.Forms.Options.ckbNoteUseCoordinates, v) Then Return "Wrong value """ & v & """ for parameter """ & _val & """"
                 Case "orientation", "or"
                     ' Orientation is 1-based like dd: or=1 selects item 0.
-                    If Not IsNumeric(v) OrElse Integer.Parse(v) < 1 OrElse Integer.Parse(v) > My.Forms.Options.cmbNoteOrientation.Items.Count Then Return "Wrong value """ & v & """ for parameter """ & _val & """"
+                    If Not Integer.TryParse(v, Nothing) OrElse Integer.Parse(v) < 1 OrElse Integer.Parse(v) > My.Forms.Options.cmbNoteOrientation.Items.Count Then Return "Wrong value """ & v & """ for parameter """ & _val & """"
                     My.Forms.Options.cmbNoteOrientation.SelectedIndex = CInt(v) - 1
                 Case "fontsize", "fs"
-                    If Not IsNumeric(v) OrElse Integer.Parse(v) < 2 OrElse Integer.Parse(v) > 100 Then Return "Wrong value """ & v & """ for parameter """ & _val & """"
+                    If Not Integer.TryParse(v, Nothing) OrElse Integer.Parse(v) < 2 OrElse Integer.Parse(v) > 100 Then Return "Wrong value """ & v & """ for parameter """ & _val & """"
                     ' The parsed number is written back, so "08" is stored as "8".
                     My.Forms.Options.cmbNoteFontSize.Text = Integer.Parse(v).ToString
                 Case Else : Return "Unknown parameter """ & _val & """"
