@@ -12,17 +12,17 @@ Partial Public Class Main
     ' Mono raises DropDownOpening only for items that already have sub-items, so the curve and
     ' note lists are also built when the context menu opens.
     Private Sub ctmXYgraph_Opening(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles ctmXYgraph.Opening
-        uj(ctmShowCurves, e)
-        un(ctmHighlightCurve, e)
-        uu(ctmShowNotes, e)
-        C70A0(ctmStatisticsCurve, e)
-        uw(ctmCopyCurve, e)
-        uz(ctmCutCurve, e)
-        vb(ctmYscaleToCurve, e)
+        ctmShowCurves_DropDownOpening(ctmShowCurves, e)
+        ctmHighlightCurve_DropDownOpening(ctmHighlightCurve, e)
+        ctmShowNotes_DropDownOpening(ctmShowNotes, e)
+        ctmStatisticsCurve_DropDownOpening(ctmStatisticsCurve, e)
+        ctmCopyCurve_DropDownOpening(ctmCopyCurve, e)
+        ctmCutCurve_DropDownOpening(ctmCutCurve, e)
+        ctmYscaleToCurve_DropDownOpening(ctmYscaleToCurve, e)
         ctmXscaleToCurve_DropDownOpening(ctmXscaleToCurve, e)
     End Sub
 
-    Private Sub tz(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butGraphAppearance.DropDownOpening
+    Private Sub butGraphAppearance_DropDownOpening(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butGraphAppearance.DropDownOpening
         Dim iic As Integer, ddi As ToolStripMenuItem
         'reset all to unchecked
         For iic = 0 To butGraphAppearance.DropDownItems.Count - 1
@@ -65,35 +65,35 @@ Partial Public Class Main
     ''' <summary>
     ''' Context items forward to the main menu items so both menus run one handler.
     ''' </summary>
-    Private Sub ua(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ctmPrevious.Click
+    Private Sub ctmPrevious_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ctmPrevious.Click
         Me.menuViewPrevious.PerformClick()
     End Sub
 
-    Private Sub B50AA(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ctmNext.Click
+    Private Sub ctmNext_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ctmNext.Click
         Me.menuViewNext.PerformClick()
     End Sub
 
-    Private Sub C50A0(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ctmRedraw.Click
+    Private Sub ctmRedraw_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ctmRedraw.Click
         Me.menuViewRedrawGraph.PerformClick()
     End Sub
 
-    Private Sub ub(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AutoscaleXYToolStripMenuItem.Click
+    Private Sub AutoscaleXYToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AutoscaleXYToolStripMenuItem.Click
         Me.menuViewAutoscale.PerformClick()
     End Sub
 
-    Private Sub uc(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AutoscaleXToolStripMenuItem.Click
+    Private Sub AutoscaleXToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AutoscaleXToolStripMenuItem.Click
         Me.menuViewAutoscaleX.PerformClick()
     End Sub
 
-    Private Sub ud(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AutoscaleYToolStripMenuItem.Click
+    Private Sub AutoscaleYToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AutoscaleYToolStripMenuItem.Click
         Me.menuViewAutoscaleY.PerformClick()
     End Sub
 
-    Private Sub ue(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ctmCopyToClipboard.Click
+    Private Sub ctmCopyToClipboard_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ctmCopyToClipboard.Click
         Me.menuEditCopyBMPToClipboard.PerformClick()
     End Sub
 
-    Private Sub uf(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ctmSaveBitmap.Click
+    Private Sub ctmSaveBitmap_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ctmSaveBitmap.Click
         ' When the plain Save item is disabled, Save As is used instead.
         If Me.menuFileSaveGraphBitmap.Enabled Then
             Me.menuFileSaveGraphBitmap.PerformClick()
@@ -102,15 +102,15 @@ Partial Public Class Main
         End If
     End Sub
 
-    Private Sub ug(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ctmCenterCursorX.Click
+    Private Sub ctmCenterCursorX_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ctmCenterCursorX.Click
         CursorProp.CenterActiveCursorX()
     End Sub
 
-    Private Sub uh(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ctmCenterCursorY.Click
+    Private Sub ctmCenterCursorY_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ctmCenterCursorY.Click
         CursorProp.CenterActiveCursorY()
     End Sub
 
-    Private Sub ui(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ctmZoomBothCursors.Click
+    Private Sub ctmZoomBothCursors_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ctmZoomBothCursors.Click
         CursorProp.ZoomCursors()
     End Sub
 
@@ -119,7 +119,7 @@ Partial Public Class Main
     ''' separator at last+1, None at last+2 (Tag -1), All at last+3 (Tag -2) and Invert at last+4
     ''' (Tag -3). ctmShowCurvesClick depends on these tags.
     ''' </summary>
-    Private Sub uj(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ctmShowCurves.DropDownOpening
+    Private Sub ctmShowCurves_DropDownOpening(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ctmShowCurves.DropDownOpening
         Me.ctmShowCurves.DropDownItems.Clear()
         If Me.activeXYplot Is Nothing Then Exit Sub
         Dim ic As Integer, nc As String, vis As Boolean
@@ -227,7 +227,7 @@ fastfinished:       Exit Try
     ''' The cursor property window is refreshed only while shown, so it matches the new cursor
     ''' state.
     ''' </summary>
-    Private Sub B60AA(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ctmShowNoCursor.Click
+    Private Sub ctmShowNoCursor_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ctmShowNoCursor.Click
         If ActiveTab() Is Nothing Then Exit Sub
         Me.ActiveTab.Cursor1.visible = False
         Me.ActiveTab.Cursor2.visible = False
@@ -235,7 +235,7 @@ fastfinished:       Exit Try
         If CursorProp.Visible Then CursorProp.getValuesFromGraph()
     End Sub
 
-    Private Sub C60A0(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ctmShowOneCursor.Click
+    Private Sub ctmShowOneCursor_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ctmShowOneCursor.Click
         If ActiveTab() Is Nothing Then Exit Sub
         Me.ActiveTab.Cursor1.visible = True
         Me.ActiveTab.Cursor2.visible = False
@@ -243,7 +243,7 @@ fastfinished:       Exit Try
         If CursorProp.Visible Then CursorProp.getValuesFromGraph()
     End Sub
 
-    Private Sub ul(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ctmShowBothCursors.Click
+    Private Sub ctmShowBothCursors_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ctmShowBothCursors.Click
         If ActiveTab() Is Nothing Then Exit Sub
         Me.ActiveTab.Cursor1.visible = True
         Me.ActiveTab.Cursor2.visible = True
@@ -251,7 +251,7 @@ fastfinished:       Exit Try
         If CursorProp.Visible Then CursorProp.getValuesFromGraph()
     End Sub
 
-    Private Sub um(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ctmShowCursors.DropDownOpening
+    Private Sub ctmShowCursors_DropDownOpening(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ctmShowCursors.DropDownOpening
         If ActiveTab() Is Nothing Then Exit Sub
         Dim vis(1) As Boolean
         vis(0) = Me.ActiveTab.Cursor1.visible
@@ -280,7 +280,7 @@ fastfinished:       Exit Try
     ''' Only visible curves are listed, so menu position (icms) differs from curve index. The Tag
     ''' keeps the curve index.
     ''' </summary>
-    Private Sub un(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ctmHighlightCurve.DropDownOpening
+    Private Sub ctmHighlightCurve_DropDownOpening(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ctmHighlightCurve.DropDownOpening
         Me.ctmHighlightCurve.DropDownItems.Clear()
         If Me.activeXYplot Is Nothing Then Exit Sub
         Dim ic As Integer, nc As String, vis As Boolean
@@ -337,23 +337,23 @@ fastfinished:       Exit Try
         End If
     End Sub
 
-    Private Sub up(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ctmLoadCuveCol12.Click
+    Private Sub ctmLoadCuveCol12_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ctmLoadCuveCol12.Click
         LoadCurve2FirstCol()
     End Sub
 
-    Private Sub uq(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ctmLoadCurveSelectCol.Click
+    Private Sub ctmLoadCurveSelectCol_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ctmLoadCurveSelectCol.Click
         AdvancedLoadCurve.ShowDialog()
     End Sub
 
-    Private Sub ur(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ctmLoadCurveMultiCol.Click
+    Private Sub ctmLoadCurveMultiCol_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ctmLoadCurveMultiCol.Click
         LoadMultiple.ShowDialog()
     End Sub
 
-    Private Sub us(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ctmReloadAllCurves.Click
+    Private Sub ctmReloadAllCurves_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ctmReloadAllCurves.Click
         ReloadAllCurves()
     End Sub
 
-    Private Sub ut(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ctmLoadCurveAllCol.Click
+    Private Sub ctmLoadCurveAllCol_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ctmLoadCurveAllCol.Click
         LoadAllColumns()
     End Sub
 
@@ -361,7 +361,7 @@ fastfinished:       Exit Try
     ''' Checkmarks mirror each note's visibility. Layout is notes at 0..last, separator, None at
     ''' last+2 (Tag -1) and All at last+3 (Tag -2).
     ''' </summary>
-    Private Sub uu(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ctmShowNotes.DropDownOpening
+    Private Sub ctmShowNotes_DropDownOpening(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ctmShowNotes.DropDownOpening
         Me.ctmShowNotes.DropDownItems.Clear()
         If Me.activeXYplot Is Nothing Then Exit Sub
         Dim ic As Integer, nc As String, vis As Boolean
@@ -439,7 +439,7 @@ fastfinished:       Exit Try
     ''' <summary>
     ''' This menu lists every curve, including hidden ones, and has no None item.
     ''' </summary>
-    Private Sub C70A0(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ctmStatisticsCurve.DropDownOpening
+    Private Sub ctmStatisticsCurve_DropDownOpening(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ctmStatisticsCurve.DropDownOpening
         Me.ctmStatisticsCurve.DropDownItems.Clear()
         If Me.activeXYplot Is Nothing Then Exit Sub
         Dim ic As Integer, nc As String, vis As Boolean
@@ -484,7 +484,7 @@ fastfinished:       Exit Try
     ''' <summary>
     ''' Every curve is added, so icms always equals ic here.
     ''' </summary>
-    Private Sub uw(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ctmCopyCurve.DropDownOpening
+    Private Sub ctmCopyCurve_DropDownOpening(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ctmCopyCurve.DropDownOpening
         Me.ctmCopyCurve.DropDownItems.Clear()
         If Me.activeXYplot Is Nothing Then Exit Sub
         Dim ic As Integer, nc As String, vis As Boolean
@@ -538,7 +538,7 @@ fastfinished:       Exit Try
     ''' Clipboard entries themselves are never inserted. Each paste builds new curve objects filled
     ''' by copyMe, so the same clipboard can be pasted repeatedly.
     ''' </summary>
-    Private Sub uy(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ctmPasteCurve.Click
+    Private Sub ctmPasteCurve_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ctmPasteCurve.Click
         If Me.activeXYplot Is Nothing Then Exit Sub
         With Me.activeXYplot
             Dim ic, ic2, noc As Integer, newc As curve
@@ -568,7 +568,7 @@ fastfinished:       Exit Try
         End With
     End Sub
 
-    Private Sub uz(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ctmCutCurve.DropDownOpening
+    Private Sub ctmCutCurve_DropDownOpening(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ctmCutCurve.DropDownOpening
         Me.ctmCutCurve.DropDownItems.Clear()
         If Me.activeXYplot Is Nothing Then Exit Sub
         Dim ic As Integer, nc As String, vis As Boolean
@@ -622,7 +622,7 @@ fastfinished:       Exit Try
     ''' Only visible curves are offered, and the Tag carries the real curve index because positions
     ''' skip hidden curves.
     ''' </summary>
-    Private Sub vb(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ctmYscaleToCurve.DropDownOpening
+    Private Sub ctmYscaleToCurve_DropDownOpening(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ctmYscaleToCurve.DropDownOpening
         Me.ctmYscaleToCurve.DropDownItems.Clear()
         If Me.activeXYplot Is Nothing Then Exit Sub
         Dim ic As Integer, nc As String, vis As Boolean
