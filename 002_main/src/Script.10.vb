@@ -20,13 +20,13 @@ Partial Module Script
         ' resolves them against; without a folder the current directory is used.
         If path = "" Then path = Main.VPcurdir
 
-        sw.Write(C0AA0 & "addgraph ti=""" & title & """")
+        sw.Write(graphIndent & "addgraph ti=""" & title & """")
         sw.Write(" type=" & IIf(xygraph.gType = graphtype.analog, "analog", "digital"))
 
         With xygraph
             'GENERAL parameters
             'filename
-            sw.Write(vbCrLf & C0AA0 & "setgraph")
+            sw.Write(vbCrLf & graphIndent & "setgraph")
             ' GetFullPath throws on an empty or invalid path, so a graph without a graphics file
             ' is written as gfxfile="".
             Try
@@ -40,42 +40,42 @@ Partial Module Script
             End Try
             sw.Write(" gfxfile=""" & curvefile & """")
             'labels for axes
-            sw.Write(vbCrLf & C0AA0 & "setgraph")
+            sw.Write(vbCrLf & graphIndent & "setgraph")
             sw.Write(" xlabel=""" & .XLabel & """")
             sw.Write(" xunit=""" & .Xunit & """")
-            sw.Write(vbCrLf & C0AA0 & "setgraph")
+            sw.Write(vbCrLf & graphIndent & "setgraph")
             sw.Write(" headline=""" & .Headline & """")
             sw.Write(" ylabel=""" & .YLabel & """")
             sw.Write(" yunit=""" & .Yunit & """")
-            sw.Write(vbCrLf & C0AA0 & "setgraph")
+            sw.Write(vbCrLf & graphIndent & "setgraph")
             sw.Write(" verticalylabel=" & IIf(.VerticalYLabel, "yes", "no"))
             sw.Write(" labelaxisends=" & IIf(.LabelsAtAxisEnds, "yes", "no"))
             sw.Write(" legend=" & IIf(.EnableLegend, "yes", "no"))
             sw.Write(" legendcol=" & .LegendColumns.ToString)
             sw.Write(" eng=" & IIf(.EnablePrefix, "yes", "no"))
             'GRIDS & GRAPH AREA
-            sw.Write(vbCrLf & C0AA0 & "setgraph")
+            sw.Write(vbCrLf & graphIndent & "setgraph")
             sw.Write(" majorhgrid=" & IIf(.ShowMajorHGrid, "yes", "no"))
             sw.Write(" majorvgrid=" & IIf(.ShowMajorVGrid, "yes", "no"))
             sw.Write(" minorhgrid=" & IIf(.ShowMinorHGrid, "yes", "no"))
             sw.Write(" minorvgrid=" & IIf(.ShowMinorVGrid, "yes", "no"))
-            sw.Write(vbCrLf & C0AA0 & "setgraph")
+            sw.Write(vbCrLf & graphIndent & "setgraph")
             sw.Write(" majorgridlinewidth=" & .MajorGridLineWidth.ToString)
             sw.Write(" minorgridlinewidth=" & .MinorGridLineWidth.ToString)
-            sw.Write(vbCrLf & C0AA0 & "setgraph")
+            sw.Write(vbCrLf & graphIndent & "setgraph")
             sw.Write(" legendpos=" & .LegendPosition.ToString)
             sw.Write(" areaext=" & .AutogridExtension.ToString)
             sw.Write(" invback=" & IIf(.InvertBackground, "yes", "no"))
             sw.Write(" framegraph=" & IIf(.FrameGraph, "yes", "no"))
             sw.Write(" dashgrid=" & IIf(.GridDashed, "yes", "no"))
             'MIN-MAX / LOG/ SCALES
-            sw.Write(vbCrLf & C0AA0 & "setgraph")
+            sw.Write(vbCrLf & graphIndent & "setgraph")
             sw.Write(" logx=" & IIf(.LogX, "yes", "no"))
             sw.Write(" logy=" & IIf(.LogY, "yes", "no"))
             ' Each range is written as min:max, e.g. xrange=0:10.5.
             sw.Write(" xrange=" & .Xrange.min.ToString(ci) & ":" & .Xrange.max.ToString(ci))
             sw.Write(" yrange=" & .Yrange.min.ToString(ci) & ":" & .Yrange.max.ToString(ci))
-            sw.Write(vbCrLf & C0AA0 & "setgraph")
+            sw.Write(vbCrLf & graphIndent & "setgraph")
             sw.Write(" xscale=")
             ' "auto" replaces the numeric scale, so a fixed scale is saved only while automatic
             ' scaling is off.
@@ -91,13 +91,13 @@ Partial Module Script
                 sw.Write(.AxisScaleY.ToString(ci))
             End If
             'FONTS
-            sw.Write(vbCrLf & C0AA0 & "setgraph")
+            sw.Write(vbCrLf & graphIndent & "setgraph")
             sw.Write(" headsize=" & .HeadFontSize.ToString)
             sw.Write(" legendsize=" & .LegendFontSize.ToString)
             sw.Write(" labelsize=" & .LabelFontSize.ToString)
             sw.Write(" axissize=" & .GridFontSize.ToString)
 
-            ' Curve and note lines use the bms prefix, while graph lines use C0AA0.
+            ' Curve and note lines use the graphItemIndent prefix, while graph lines use graphIndent.
             For curveIDX = 0 To .CurveList.Count - 1
                 'add CURVES, set CURVE properties
                 curvefile = .CurveList.Item(curveIDX).datafile
@@ -114,15 +114,15 @@ Partial Module Script
                     Return
                 End Try
                 ' Data file followed by its x and y column, e.g. addcurve "data.txt" 1:2.
-                sw.Write(vbCrLf & bms & "addcurve """ & curvefile & """ " & _
+                sw.Write(vbCrLf & graphItemIndent & "addcurve """ & curvefile & """ " & _
                                         (.CurveList.Item(curveIDX).xcolumn).ToString & ":" & _
                                         (.CurveList.Item(curveIDX).ycolumn).ToString)
-                sw.Write(vbCrLf & bms & "setcurve")
+                sw.Write(vbCrLf & graphItemIndent & "setcurve")
                 sw.Write(" title=""" & CStr(.CurveList.Item(curveIDX).title) & """")
                 sw.Write(" visible=" & IIf(.CurveList.Item(curveIDX).visible, "yes", "no"))
                 sw.Write(" inlegend=" & IIf(.CurveList.Item(curveIDX).inLegend, "yes", "no"))
                 'LINE
-                sw.Write(vbCrLf & bms & "setcurve")
+                sw.Write(vbCrLf & graphItemIndent & "setcurve")
                 sw.Write(" linewidth=" & (.CurveList.Item(curveIDX).linewidth).ToString)
                 ' The script colour number is one-based, e.g. linecolorno 0 is written as color=1.
                 sw.Write(" color=" & (.CurveList.Item(curveIDX).linecolorno + 1).ToString)
@@ -130,14 +130,14 @@ Partial Module Script
                 ' graphs write display type and threshold instead.
                 If .gType = graphtype.analog Then
                     'ONLY FOR ANALOG
-                    sw.Write(vbCrLf & bms & "setcurve")
+                    sw.Write(vbCrLf & graphItemIndent & "setcurve")
                     sw.Write(" connect=" & .CurveList.Item(curveIDX).connect)
                     sw.Write(" backtrace=" & IIf(.CurveList.Item(curveIDX).backtrace, "yes", "no"))
                     sw.Write(" forwardtrace=" & IIf(.CurveList.Item(curveIDX).forwardtrace, "yes", "no"))
                     sw.Write(" verticaltrace=" & IIf(.CurveList.Item(curveIDX).verticaltrace, "yes", "no"))
                     sw.Write(" clip=" & .CurveList.Item(curveIDX).clip)
                     'MARKS
-                    sw.Write(vbCrLf & bms & "setcurve")
+                    sw.Write(vbCrLf & graphItemIndent & "setcurve")
                     sw.Write(" marksize=" & .CurveList.Item(curveIDX).marksize.ToString)
                     sw.Write(" marktype=" & .CurveList.Item(curveIDX).marktype)
                     sw.Write(" markfreq=" & .CurveList.Item(curveIDX).markfreq)
@@ -146,7 +146,7 @@ Partial Module Script
                 'if graph is digital
                 If .gType = graphtype.digital Then
                     'ONLY FOR DIGITAL
-                    sw.Write(vbCrLf & bms & "setcurve")
+                    sw.Write(vbCrLf & graphItemIndent & "setcurve")
                     ' Same one-based shift as the colour: digiDisplayType 0 is written as
                     ' digidisplay=1.
                     sw.Write(" digidisplay=" & (.CurveList.Item(curveIDX).digiDisplayType + 1).ToString)
@@ -159,8 +159,8 @@ Partial Module Script
                 ' CRLF becomes a literal \n so a multi-line note stays on one script line; a lone
                 ' CR or LF is left as it is.
                 notetext = note.text.Replace(vbCrLf, "\n")
-                sw.Write(vbCrLf & bms & "addnote """ & CStr(note.title) & """ """ & CStr(notetext) & """")
-                sw.Write(vbCrLf & bms & "setnote visible=" & IIf(CType(.NoteList.Item(noteidx), Note).visible, "yes", "no"))
+                sw.Write(vbCrLf & graphItemIndent & "addnote """ & CStr(note.title) & """ """ & CStr(notetext) & """")
+                sw.Write(vbCrLf & graphItemIndent & "setnote visible=" & IIf(CType(.NoteList.Item(noteidx), Note).visible, "yes", "no"))
                 sw.Write(" transparent=" & IIf(note.transparent, "yes", "no"))
                 sw.Write(" arrow=" & IIf(note.showarrow, "yes", "no"))
                 sw.Write(" italic=" & IIf(note.italic, "yes", "no"))
@@ -168,10 +168,10 @@ Partial Module Script
                 ' Only the position pair that matches useco is written: data coordinates or a
                 ' location.
                 If note.usecoordinates Then
-                    sw.Write(vbCrLf & bms & "setnote xco=" & note.xco.ToString(ci))
+                    sw.Write(vbCrLf & graphItemIndent & "setnote xco=" & note.xco.ToString(ci))
                     sw.Write(" yco=" & note.yco.ToString(ci))
                 Else
-                    sw.Write(vbCrLf & bms & "setnote xloc=" & note.xloc.ToString(ci))
+                    sw.Write(vbCrLf & graphItemIndent & "setnote xloc=" & note.xloc.ToString(ci))
                     sw.Write(" yloc=" & note.yloc.ToString(ci))
                 End If
                 sw.Write(" orientation=" & CType(.NoteList.Item(noteidx), Note).orientation.ToString)
@@ -213,27 +213,27 @@ Partial Module Script
                     If Options.ckbSaveCursors.Checked And xygraph.CurveList.Count > 0 Then
                         'only save cursors if the graph contains at least one curve
                         'saving of cursors for vertical cursor 1
-                        sw.Write(vbCrLf & bms & "setcursor1")
+                        sw.Write(vbCrLf & graphItemIndent & "setcursor1")
                         saveCursorVToScript(tab.Cursor1, sw)
 
                         'saving of labelproperties of vertical cursor 1
-                        sw.Write(vbCrLf & bms & "setcursor1")
+                        sw.Write(vbCrLf & graphItemIndent & "setcursor1")
                         saveCursorVLabelToScript(tab.Cursor1, sw)
 
                         'saving of values (position etc.) of vertical cursor1
-                        sw.Write(vbCrLf & bms & "setcursor1")
+                        sw.Write(vbCrLf & graphItemIndent & "setcursor1")
                         saveCursorVValuesToScript(tab.Cursor1, sw)
 
                         'saving of cursors for vertical cursor 2
-                        sw.Write(vbCrLf & bms & "setcursor2")
+                        sw.Write(vbCrLf & graphItemIndent & "setcursor2")
                         saveCursorVToScript(tab.Cursor2, sw)
 
                         'saving of labelproperties of vertical cursor2
-                        sw.Write(vbCrLf & bms & "setcursor2")
+                        sw.Write(vbCrLf & graphItemIndent & "setcursor2")
                         saveCursorVLabelToScript(tab.Cursor2, sw)
 
                         'saving of values (position etc.) of vertical cursor 2
-                        sw.Write(vbCrLf & bms & "setcursor2")
+                        sw.Write(vbCrLf & graphItemIndent & "setcursor2")
                         saveCursorVValuesToScript(tab.Cursor2, sw)
                     End If
                     'end cursorsupport

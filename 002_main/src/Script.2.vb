@@ -1,7 +1,7 @@
 Partial Module Script
 
     ' ======================================================================================================================
-    ' ELABORA IL COMANDO BMT
+    ' ELABORA IL COMANDO SETAPPLICATION
     '
     ' Parametri:
     ' cp1	:la linea contenente il parametro da elaborare
@@ -10,7 +10,7 @@ Partial Module Script
     ' ""	avvenuta esecuzione del comando
     ' altro	mensaggio di errore
     ' ======================================================================================================================
-    Private Function bmt(ByVal cp1 As String) As String
+    Private Function setapplicationprop(ByVal cp1 As String) As String
 
         Dim cp2 As String
         Dim n As Integer

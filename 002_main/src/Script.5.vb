@@ -9,7 +9,7 @@ Partial Module Script
     ''' Otherwise it returns the message for the first bad setting, and settings applied before it
     ''' stay on the form.
     ''' </summary>
-    Private Function BAAAA(ByVal commandLine As String) As String
+    Private Function scriptGraphOptions(ByVal commandLine As String) As String
         Dim p As Integer
         Dim a, b, c, d As String
 

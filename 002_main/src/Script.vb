@@ -2,8 +2,8 @@ Imports System.IO
 
 Partial Module Script
 
-    Private C0AA0 As String = "  "
-    Private bms As String = "    "
+    Private graphIndent As String = "  "
+    Private graphItemIndent As String = "    "
 
     ''' <summary>
     ''' Lines are processed one at a time. With onlyOptions, commands that add or change windows,
@@ -305,7 +305,7 @@ Partial Module Script
 
 
                 Case "graphdefault", "gdef"
-                    returnerror = BAAAA(line)
+                    returnerror = scriptGraphOptions(line)
 
                 Case "cursordefault", "csdef"
                     returnerror = scriptCursorOptions(line)
@@ -364,7 +364,7 @@ Partial Module Script
                     ' script.
                     If ignoreSetapp Then Continue While
 
-                    returnerror = bmt(line)
+                    returnerror = setapplicationprop(line)
                     GoTo 901
 
                 Case "setcurve", "setc"
