@@ -400,9 +400,8 @@ Partial Public Class Main
     End Sub
 
     Private Sub MainLoad(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        ' kj keeps the designer's minimum size as the floor of the frozen minimum size.
-        kj = MinimumSize
-        MinimumSize = kj
+        ' designMinimumSize keeps the designer's minimum size as the floor of the frozen minimum size.
+        designMinimumSize = MinimumSize
 
         'initialize parsing variables for usage
         parseformat.NumberDecimalSeparator = "."

@@ -8,7 +8,7 @@ Partial Public Class Main
 
     Private d As PrintDocument      ' dokument für den Druckmanager
 
-    Private kj As Size 'näher: MinimumSize, die das Anwendungsfenster aufgrund der quadratischen Graphik hat
+    Private designMinimumSize As Size 'näher: MinimumSize, die das Anwendungsfenster aufgrund der quadratischen Graphik hat
 
     Private kk, kl As Integer
 
@@ -289,11 +289,11 @@ Partial Public Class Main
 
         If menuWindowFreeze.Checked Then
             ' When frozen, the minimum size comes from the children's frozen layout. Otherwise it
-            ' falls back to kj.
+            ' falls back to designMinimumSize.
             SetMinimumSizeFromChildren()
             'Parent-Window kann nun auch autoskaliert werden, wenn GratisRäume zwischen dessen child-windows gezogen werden
         Else
-            MinimumSize = kj
+            MinimumSize = designMinimumSize
         End If
 
         UpdateActiveWindowMenus()
@@ -353,9 +353,9 @@ Partial Public Class Main
         w = appWidth(CInt(System.Math.Ceiling(maxX)))
         h = appHeight(CInt(System.Math.Ceiling(maxY)))
 
-        ' The result never goes below kj, however small the frozen children are.
-        w = System.Math.Max(w, kj.Width)
-        h = System.Math.Max(h, kj.Height)
+        ' The result never goes below designMinimumSize, however small the frozen children are.
+        w = System.Math.Max(w, designMinimumSize.Width)
+        h = System.Math.Max(h, designMinimumSize.Height)
 
         MinimumSize = New Size(w, h)
 
