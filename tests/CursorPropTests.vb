@@ -1,6 +1,6 @@
 Imports main
 
-' Jobs of the Cursor Properties dialog (issue 9), driven through its own controls, then the searches and
+' Jobs of the Cursor Properties dialog, driven through its own controls, then the searches and
 ' the formatting the dialog rests on.
 Public Class CursorPropTests
 

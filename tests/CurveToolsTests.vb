@@ -1,6 +1,6 @@
 Imports main
 
-' Curve tools and loading dialogs (issue 12), reached from the Graph Properties curve-list menu.
+' Curve tools and loading dialogs, reached from the Graph Properties curve-list menu.
 Public Class CurveToolsTests
 
     ' The curve editor on curve k of a fresh graph, opened by the "Edit Samples" menu entry.

@@ -1,6 +1,6 @@
 Imports main
 
-' Graph Properties dialog (issue 8), opened as the program opens it (Graph > Graph Properties).
+' Graph Properties dialog, opened as the program opens it (Graph > Graph Properties).
 Public Class GraphPropTests
 
     ' One fresh window holding three curves (x = i, y = i), then Graph > Graph Properties.

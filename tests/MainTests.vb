@@ -1,7 +1,7 @@
 Imports System.IO
 Imports main
 
-' Jobs of the main window (issue 6) driven through Main's own menu items and handlers.
+' Jobs of the main window driven through Main's own menu items and handlers.
 Public Class MainTests
 
     ' One fresh window with one graph; drag and drop loads one curve per file.

@@ -2,7 +2,7 @@ Imports System.IO
 Imports System.Reflection
 Imports main
 
-' Program Options dialog (issue 10): settings take effect, the colour palette is edited, Save then
+' Program Options dialog: settings take effect, the colour palette is edited, Save then
 ' Load gives the same options back.
 Public Class OptionsTests
 

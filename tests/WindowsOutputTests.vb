@@ -1,7 +1,7 @@
 Imports System.IO
 Imports main
 
-' Issue 7: window layout, session locks and synchronisation, bitmaps, print, project manager, help,
+' Window layout, session locks and synchronisation, bitmaps, print, project manager, help,
 ' driven through Main's menu items and handlers.
 Public Class WindowsOutputTests
 
