@@ -34,7 +34,7 @@ Partial Public Class Main
                     ' The count is read again on every pass, so the loop bound follows any change
                     ' DelCurve makes to the list.
                     Do While k < plot.CurveList.Count
-                        Dim cCurve As curve = CType(plot.CurveList.Item(k), curve)
+                        Dim cCurve As curve = plot.CurveList.Item(k)
                         ' A curve without a data file has nothing to reload.
                         If cCurve.datafile = "" Then
                             k += 1

@@ -155,12 +155,12 @@ Partial Module Script
             Next
             'NOTES
             For noteidx As Integer = 0 To .NoteList.Count - 1
-                note = CType(.NoteList.Item(noteidx), Note)
+                note = .NoteList.Item(noteidx)
                 ' CRLF becomes a literal \n so a multi-line note stays on one script line; a lone
                 ' CR or LF is left as it is.
                 notetext = note.text.Replace(vbCrLf, "\n")
                 sw.Write(vbCrLf & graphItemIndent & "addnote """ & CStr(note.title) & """ """ & CStr(notetext) & """")
-                sw.Write(vbCrLf & graphItemIndent & "setnote visible=" & IIf(CType(.NoteList.Item(noteidx), Note).visible, "yes", "no"))
+                sw.Write(vbCrLf & graphItemIndent & "setnote visible=" & IIf(.NoteList.Item(noteidx).visible, "yes", "no"))
                 sw.Write(" transparent=" & IIf(note.transparent, "yes", "no"))
                 sw.Write(" arrow=" & IIf(note.showarrow, "yes", "no"))
                 sw.Write(" italic=" & IIf(note.italic, "yes", "no"))
@@ -174,8 +174,8 @@ Partial Module Script
                     sw.Write(vbCrLf & graphItemIndent & "setnote xloc=" & note.xloc.ToString(ci))
                     sw.Write(" yloc=" & note.yloc.ToString(ci))
                 End If
-                sw.Write(" orientation=" & CType(.NoteList.Item(noteidx), Note).orientation.ToString)
-                sw.Write(" fontsize=" & CType(.NoteList.Item(noteidx), Note).fontsize.ToString)
+                sw.Write(" orientation=" & .NoteList.Item(noteidx).orientation.ToString)
+                sw.Write(" fontsize=" & .NoteList.Item(noteidx).fontsize.ToString)
             Next
         End With
     End Sub
