@@ -13,9 +13,7 @@ Partial Public Class Main
         ctmXscaleToCurve.DropDownItems.CopyTo(oldItems, 0)
         ctmXscaleToCurve.DropDownItems.Clear()
         For Each oldItem As ToolStripItem In oldItems
-            Dim oldImage As Image = oldItem.Image
-            oldItem.Image = Nothing
-            If oldImage IsNot Nothing Then oldImage.Dispose()
+            If oldItem.Image IsNot Nothing Then oldItem.Image.Dispose()
             oldItem.Dispose()
         Next
         If activeXYplot() Is Nothing Then Exit Sub

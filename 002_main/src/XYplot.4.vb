@@ -248,21 +248,21 @@ Partial Public Class XYplot
                     fontSize = LegendFontSz
                     Do
                         Using myFont As New Font("Arial", fontSize, FontStyle.Italic)
-                        maxTextWidth = CInt(e.MeasureString(digitalstring, myFont).Width)
+                            maxTextWidth = CInt(e.MeasureString(digitalstring, myFont).Width)
 
-                        'measure the maximum width that can be used for the string
-                        If maxTextWidth + 1 <= x4 - LastLevelPix + Math.Abs(CInt(deltaTop / Steep)) Then
-                            ' The background box is as wide as the measured text and as high as
-                            ' the font size in points.
-                            g.FillRectangle(bgBrush, CInt(x0 - maxTextWidth / 2), CInt(y0 - myFont.Size / 2 - 1), maxTextWidth, myFont.Size)
-                            g.DrawString(digitalstring, myFont, brush1, x0, y0, sf)
-                            Exit Do
-                        Else
-                            fontSize -= 1
-                            If fontSize < 6 Or Not (Options.ckbDigiAutoDecreaseWordFont.Checked) Then
+                            'measure the maximum width that can be used for the string
+                            If maxTextWidth + 1 <= x4 - LastLevelPix + Math.Abs(CInt(deltaTop / Steep)) Then
+                                ' The background box is as wide as the measured text and as high as
+                                ' the font size in points.
+                                g.FillRectangle(bgBrush, CInt(x0 - maxTextWidth / 2), CInt(y0 - myFont.Size / 2 - 1), maxTextWidth, myFont.Size)
+                                g.DrawString(digitalstring, myFont, brush1, x0, y0, sf)
                                 Exit Do
+                            Else
+                                fontSize -= 1
+                                If fontSize < 6 Or Not (Options.ckbDigiAutoDecreaseWordFont.Checked) Then
+                                    Exit Do
+                                End If
                             End If
-                        End If
                         End Using
                     Loop Until False
                     sf.Dispose()
