@@ -48,7 +48,11 @@ Public Class CurveToolsTests
     <Fact>
     Public Sub GainAndOffsetOnXAndY()
         EditSamples(0,
-            Function() Ed() IsNot Nothing AndAlso Later(Ed(), Ed().btnGainOffset),
+            Function()
+                If Ed() Is Nothing Then Return False
+                Ed().lbxData.SelectedIndex = 3
+                Return Later(Ed(), Ed().btnGainOffset)
+            End Function,
             Function()
                 Dim g As GainOffset = Find(Of GainOffset)()
                 If g Is Nothing Then Return False
@@ -56,7 +60,12 @@ Public Class CurveToolsTests
                 g.btnOK.PerformClick()
                 Return True
             End Function,
-            Function() Ed() IsNot Nothing AndAlso Later(Ed(), Ed().btnOK))
+            Function()
+                If Ed() Is Nothing Then Return False
+                ' The list was filled again and nothing is selected: Down does nothing.
+                Ed().btnDown.PerformClick()
+                Return Later(Ed(), Ed().btnOK)
+            End Function)
         ' x = 5 -> 2*5+1, y = 5 -> 3*5-4
         Assert.Equal(11.0, Plot.CurveList(0).data(5).x, 6)
         Assert.Equal(11.0, Plot.CurveList(0).data(5).y, 6)

@@ -92,11 +92,12 @@ Public Class ScriptTests
         Assert.Single(shown)
         Assert.True(Opt.ckbShowLegend.Checked)
         ' Unknown commands and a missing "=" are errors too.
-        f = WriteFile("err2.vps", "bogus x", "graphdefault legend", "graphdefault legendpos=1.5")
+        f = WriteFile("err2.vps", "bogus x", "graphdefault legend", "graphdefault legendpos=1.5", "setoption currentdir=")
         shown = RunScript(f, True)
         Assert.StartsWith("Unknown keyword ""bogus in line 1", shown(0))
         Assert.StartsWith("Missing value after parameter ""legend"" in line 2", shown(1))
         Assert.StartsWith("Wrong value ""1.5"" for parameter ""legendpos"" in line 3", shown(2))
+        Assert.StartsWith("Missing value after parameter ""currentdir="" in line 4", shown(3))
     End Sub
 
     <Fact>

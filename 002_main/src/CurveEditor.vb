@@ -117,8 +117,8 @@ Public Class CurveEditor
 
         lbxData.BeginUpdate()
 
-        ' Clearing the items drops the selection, so every caller sets SelectedIndex again
-        ' afterwards.
+        ' Clearing the items drops the selection. The editing buttons set SelectedIndex again
+        ' afterwards; the scaling buttons leave nothing selected.
         lbxData.Items.Clear()
 
         With Main.activeXYplot().CurveList(GraphProp.lbxCurves.SelectedIndex)
@@ -253,7 +253,7 @@ Public Class CurveEditor
         index = lbxData.SelectedIndex
         c = Main.activeXYplot().CurveList(GraphProp.lbxCurves.SelectedIndex)
 
-        If index >= c.data.Length - 1 Then Exit Sub
+        If index < 0 Or index >= c.data.Length - 1 Then Exit Sub
 
         d = c.data(index + 1)
         c.data(index + 1) = c.data(index)

@@ -44,6 +44,7 @@ Partial Module Script
             Select Case value
                 ' "cd" runs the same code as "currentdir".
                 Case "currentdir", "cd"
+                    If optionname = "" Then Return "Missing value after parameter """ & parameter & """"
                     dir = New DirectoryInfo(optionname)
                     ' The working folder, the text box and CurrentDirChangedInScript change only
                     ' when the folder exists. A bad path leaves all three as they were.
