@@ -91,7 +91,7 @@ Public Class ScriptTests
         shown = RunScript(f, True, DialogResult.Retry, "graphdefault legend=yes")
         Assert.Single(shown)
         Assert.True(Opt.ckbShowLegend.Checked)
-        ' Unknown commands and a missing "=" are errors too.
+        ' Unknown commands, a missing "=" and an empty folder are errors too.
         f = WriteFile("err2.vps", "bogus x", "graphdefault legend", "graphdefault legendpos=1.5", "setoption currentdir=")
         shown = RunScript(f, True)
         Assert.StartsWith("Unknown keyword ""bogus in line 1", shown(0))
